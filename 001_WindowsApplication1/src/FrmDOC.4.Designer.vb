@@ -1,0 +1,61 @@
+Partial Class FrmDOC
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DGVhylbzk As System.Windows.Forms.DataGridView
+    Friend WithEvents Paninfo As System.Windows.Forms.Panel
+    Friend WithEvents PanBtn As System.Windows.Forms.Panel
+    Friend WithEvents BtnChg As System.Windows.Forms.Button
+    Friend WithEvents BtnDel As System.Windows.Forms.Button
+    Friend WithEvents BtnAdd As System.Windows.Forms.Button
+    Friend WithEvents Btnclose As System.Windows.Forms.Button
+    Friend WithEvents LbSou_Spbh As System.Windows.Forms.Label
+    Friend WithEvents BtnCls As System.Windows.Forms.Button
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents DGVfzb As System.Windows.Forms.DataGridView
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents btnDOC_Set As System.Windows.Forms.Button
+    Friend WithEvents txtZhjhsj As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents TabPage_fdjgb As System.Windows.Forms.TabPage
+    Friend WithEvents DGVStoreNamejg As System.Windows.Forms.DataGridView
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 设置商品录入窗口的默认值ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmbpp As System.Windows.Forms.ComboBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Save_xx_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents bh_Add_1_ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Chktjsp_flag As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents txttotaljhsl As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents txttotalsalesl As System.Windows.Forms.TextBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents txtZhsalesj As System.Windows.Forms.TextBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Timelivdog As System.Windows.Forms.Timer
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents BtnHelp As System.Windows.Forms.Button
+    Friend WithEvents Btnhelp_FDJG_Use As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmbqtsx1 As WindowsApplication1.ComboBoxTreeView
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents TabPage_XLH As System.Windows.Forms.TabPage
+    Friend WithEvents BtnXLH_cls As System.Windows.Forms.Button
+    Friend WithEvents BtnXLH_del As System.Windows.Forms.Button
+    Friend WithEvents BtnXLH_chg As System.Windows.Forms.Button
+    Friend WithEvents BtnXLH_add As System.Windows.Forms.Button
+    Friend WithEvents DGVXLH As System.Windows.Forms.DataGridView
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Btnqtsx1_GEt As System.Windows.Forms.Button
+    Friend WithEvents txtdxds As System.Windows.Forms.TextBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents ChkDxsp_Flag As System.Windows.Forms.CheckBox
+    Friend WithEvents BtnDgvSet As System.Windows.Forms.Button
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class Frmjh
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 从mdb文件导入商品与单据ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip_Look As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 查看本单的操作记录ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lbgys_qkxx As System.Windows.Forms.Label
+    Friend WithEvents cmbJgType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtjqbh As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ContextMenuStrip_sp As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 查看商品ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 复制商品编号ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 复制条形码ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 复制商品名称ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panrec As System.Windows.Forms.Panel
+    Friend WithEvents dgvjhjr As System.Windows.Forms.DataGridView
+    Friend WithEvents ContextMenuStrip_jhjr As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 查看供应商ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 查看本单的结算记录ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents dgvdocjginfo As System.Windows.Forms.DataGridView
+    Friend WithEvents 调整数量ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnFind_dj As System.Windows.Forms.Button
+    Friend WithEvents Uc_Gys1 As WindowsApplication1.Uc_Gys
+    Friend WithEvents btnnextdj As System.Windows.Forms.Button
+    Friend WithEvents btnupdj As System.Windows.Forms.Button
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents btndisp_jhjr As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStrip_disp_history As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 显示进货历史ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 显示对象ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 进货历史_所有供应商ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 进货历史_只显示当前供应商ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 显示方式ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 进货历史_汇总ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 进货历史_明细ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lbcjtzd As System.Windows.Forms.Label
+    Friend WithEvents lblock_readme As System.Windows.Forms.Label
+    Friend WithEvents lbdispic As System.Windows.Forms.LinkLabel
+    Friend WithEvents UC_ywdj_pic_list1 As WindowsApplication1.UC_ywdj_pic_list
+    Friend WithEvents 上移ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 下移ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lbgys_qkxx2 As System.Windows.Forms.Label
+    Friend WithEvents btnprnbjq As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 从Excel文件导入商品信息数量单价折扣ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

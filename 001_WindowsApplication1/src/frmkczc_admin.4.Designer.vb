@@ -1,0 +1,49 @@
+Partial Class frmkczc_admin
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmbckin_all As System.Windows.Forms.ComboBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents dtpzdrq2_all As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpzdrq1_all As System.Windows.Forms.DateTimePicker
+    Friend WithEvents cmbckout_all As System.Windows.Forms.ComboBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txtdjbh_all As System.Windows.Forms.TextBox
+    Friend WithEvents btnchg_djsl_nojssl_zc As System.Windows.Forms.Button
+    Friend WithEvents BtnHelp_temp As System.Windows.Forms.Button
+    Friend WithEvents btnhelp_zc As System.Windows.Forms.Button
+    Friend WithEvents btnhelp_zr As System.Windows.Forms.Button
+    Friend WithEvents btnhelp_all As System.Windows.Forms.Button
+    Friend WithEvents cmbckout_zc As System.Windows.Forms.ComboBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents cmbckin_zr As System.Windows.Forms.ComboBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Optdispmode_zc_dj As System.Windows.Forms.RadioButton
+    Friend WithEvents Optdispmode_zr_dj As System.Windows.Forms.RadioButton
+    Friend WithEvents Optdispmode_all_dj As System.Windows.Forms.RadioButton
+    Friend WithEvents btnfun_all As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStrip_fun_all As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 撤消为临时单据ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 更改商品的转仓数拒收数ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 选中商品全部接收ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 商品填写接收与拒收数量ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 选中商品全部拒收ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnclose_temp As System.Windows.Forms.Button
+    Friend WithEvents btnclose_zc As System.Windows.Forms.Button
+    Friend WithEvents btnclose_zr As System.Windows.Forms.Button
+    Friend WithEvents btnclose_all As System.Windows.Forms.Button
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmset_LS
+    Inherits System.Windows.Forms.Form
+
+End Class
