@@ -1,7 +1,6 @@
 Option Compare Text
 
 Partial Module Mdl_读系统表
-    Private pass_str As String
     Public Function Str_EncryptData(ByVal 要加密锁字符串 As String) As String
         Try
             Dim des As New EncryptDataStr.Simple3Des(pass_str)

@@ -1,0 +1,34 @@
+Option Compare Text
+Namespace OffLineSale
+    ''' <summary>
+    ''' Selling while the database server can't be reached: the settings read by read_gsxx, the
+    ''' current state and the test of the server link.
+    ''' </summary>
+    Module Mdl_断网销售
+        Public Cur_OffLine_State_Flag As Boolean = False
+        Public Cur_OfflineSale_UploadingOR_Downing_Flag As Boolean = False
+        Public LOC_Int_OffLineSale_Use As Integer = 0, LOC_Int_OffLineSale_Must As Integer = 0
+        Public LOC_Int_OffLineSale_Down_frequency As Integer = 1
+        Public LOC_Int_OffLineSale_Upload_Mode_ExitSystem As Integer = 1
+        Public LOC_Int_OffLineSale_Upload_Mode_Sleep As Integer = 0, LOC_Int_OffLineSale_Upload_Mode_Sleep_Time As Integer = 10
+        Public LOC_Int_Offline_Down_info_kcsl As Integer = 0, LOC_Int_Offline_Down_info_pic As Integer = 1
+        Public LOC_Str_Offline_Down_Mode As String = "增量", LOC_Str_Offline_Down_Date As String = ""
+
+        ''' <summary>True when the database server named in the settings answers.</summary>
+        Public Function Check_Link_Dbsys_Server() As Boolean
+            Dim Test_Db As New MyDB
+            Try
+                Test_Db.OpenDb(LOC_Str_DbType, LOC_Str_SQLDBname, LOC_Str_SQLUsername, LOC_Str_SQLPassword, LOC_Str_SQLServerName)
+                Return True
+            Catch ex As Exception
+                Return False
+            Finally
+                Test_Db.Close()
+            End Try
+        End Function
+
+        Public Sub Set_OffLine_Info(ByVal OffLine_Flag As Boolean)
+            Cur_OffLine_State_Flag = OffLine_Flag
+        End Sub
+    End Module
+End Namespace

@@ -1,0 +1,19 @@
+' Stand-in for the WeChat Pay and Alipay SDKs' settings (payment services). They hold the values
+' that the settings give them; nothing here reaches a payment service.
+Namespace WxPayAPI
+    Public Class WxPayConfig
+        Public Shared SUB_MCHID As String = "", Wxhyk_APPID As String = "", APPSECRET As String = ""
+        Public Shared WXHYK_ACTIVE_DEFAULT_HYLB As String = "", WXHYK_ACTIVE_DEFAULT_JFS As Integer = 0
+        Public Shared LOA_Int_Wx_hyk_use As Integer = 0, LOA_Str_Wx_http As String = ""
+        Public Shared LOA_Int_Wx_Sale_Zs_Hyk As Integer = 0, LOA_Str_Wx_Sale_Zs_Hyk_Card_id As String = ""
+        Public Shared LOA_Int_Wx_Sale_Zs_cash As Integer = 0
+        Public Shared LOA_Sng_Wx_Sale_Zs_cash_Je_1 As Single = 0, LOA_Str_Wx_Sale_Zs_cash_Card_id_1 As String = ""
+        Public Shared LOA_Sng_Wx_Sale_Zs_cash_Je_2 As Single = 0, LOA_Str_Wx_Sale_Zs_cash_Card_id_2 As String = ""
+    End Class
+End Namespace
+
+Namespace ZFB_config
+    Public Class Config
+        Public Shared sj_Zfbzh As String = ""
+    End Class
+End Namespace
