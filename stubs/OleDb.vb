@@ -135,7 +135,10 @@ Namespace Global.System.Data.OleDb
             If Transaction IsNot Nothing Then cmd.Transaction = Transaction.Sqlite
             ' OLE DB binds parameters by position, whatever their names.
             For i As Integer = 0 To Math.Min(names.Count, Parameters.Count) - 1
-                cmd.Parameters.Add(New SqliteParameter(names(i), If(Parameters(i).Value, DBNull.Value)))
+                Dim v As Object = If(Parameters(i).Value, DBNull.Value)
+                ' Jet's dates are kept as text in one sortable form.
+                If TypeOf v Is Date Then v = JetFunctions.DateText(CDate(v))
+                cmd.Parameters.Add(New SqliteParameter(names(i), v))
             Next
             Return cmd
         End Function

@@ -133,9 +133,9 @@ Partial Module Mdl_读系统表
             Config_val = Get_para_val("促销起始日期")
             ' CDate parses the text with the current culture's date rules, and text it cannot read
             ' aborts the load. OC_Min_Date is used only when the key is missing.
-            LOA_DT_spcxj_start_date = IIf(Config_val <> Con_NotStr, CDate(Config_val), OC_Min_Date)
+            LOA_DT_spcxj_start_date = If(Config_val <> Con_NotStr, CDate(Config_val), OC_Min_Date)
             Config_val = Get_para_val("促销终止日期")
-            LOA_DT_spcxj_end_date = IIf(Config_val <> Con_NotStr, CDate(Config_val), OC_Min_Date)
+            LOA_DT_spcxj_end_date = If(Config_val <> Con_NotStr, CDate(Config_val), OC_Min_Date)
             Config_val = Get_para_val("促销门店")
             LOA_Str_spcxj_StoreName = IIf(Config_val <> Con_NotStr, Config_val, ":所有门店:")
             Config_val = Get_para_val("含子类别")

@@ -38,8 +38,12 @@ Public Class MyDB
     End Sub
 
     ''' <summary>Date literals are written ###date###: # for Access, ' for SQL Server.</summary>
-    Private Function NewCommand(ByVal SQLstr As String) As OleDbCommand
-        Return New OleDbCommand(SQLstr.Replace("###", IIf(DbType = "access", "#", "'")), Conn, Tran)
+    Private Function NewCommand(ByVal SQLstr As String, ByVal ParamArray Values() As Object) As OleDbCommand
+        Dim Cmd As New OleDbCommand(SQLstr.Replace("###", IIf(DbType = "access", "#", "'")), Conn, Tran)
+        For Each Value As Object In Values
+            Cmd.Parameters.AddWithValue("?", Value)
+        Next
+        Return Cmd
     End Function
 
     Public Sub RunSql(ByVal SQLstr As String)
@@ -54,6 +58,16 @@ Public Class MyDB
     Public Sub RunSql(ByVal SQLstr As String, ByRef Reader As OleDbDataReader)
         Reader = NewCommand(SQLstr).ExecuteReader()
     End Sub
+
+    ''' <summary>Runs SQL whose values are ? parameters, given in order; gives the rows changed.</summary>
+    Public Function RunSql_Para(ByVal SQLstr As String, ByVal ParamArray Values() As Object) As Integer
+        Return NewCommand(SQLstr, Values).ExecuteNonQuery()
+    End Function
+
+    ''' <summary>Runs a select whose values are ? parameters, given in order.</summary>
+    Public Function RunSql_Para_Reader(ByVal SQLstr As String, ByVal ParamArray Values() As Object) As OleDbDataReader
+        Return NewCommand(SQLstr, Values).ExecuteReader()
+    End Function
 
     Public Sub BeginTransaction()
         Tran = Conn.BeginTransaction()

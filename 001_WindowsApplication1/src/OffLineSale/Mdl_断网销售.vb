@@ -4,7 +4,7 @@ Namespace OffLineSale
     ''' Selling while the database server can't be reached: the settings read by read_gsxx, the
     ''' current state and the test of the server link.
     ''' </summary>
-    Module Mdl_断网销售
+    Partial Module Mdl_断网销售
         Public Cur_OffLine_State_Flag As Boolean = False
         Public Cur_OfflineSale_UploadingOR_Downing_Flag As Boolean = False
         Public LOC_Int_OffLineSale_Use As Integer = 0, LOC_Int_OffLineSale_Must As Integer = 0

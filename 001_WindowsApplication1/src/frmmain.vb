@@ -1,0 +1,51 @@
+Option Compare Text
+''' <summary>
+''' The main window: a group for each area of the program, as its art names them, with a button
+''' for each of the program's forms that opens it.
+''' </summary>
+Public Class frmmain
+    Inherits System.Windows.Forms.Form
+    Private Groups As New Dictionary(Of String, FlowLayoutPanel)
+
+    Public Sub New()
+        Text = LOC_Str_gsmc & "  —  " & OC_Curr_Gh
+        ClientSize = New Size(960, 640)
+        StartPosition = FormStartPosition.CenterScreen
+        Dim Left_Side As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True}
+        Dim Right_Side As New FlowLayoutPanel With {.Dock = DockStyle.Right, .Width = 300, .AutoScroll = True}
+        Controls.Add(Left_Side)
+        Controls.Add(Right_Side)
+        Add_Group(Left_Side, "商品销售", My.Resources.主窗口左边_商品销售)
+        Add_Group(Left_Side, "采购进货", My.Resources.主窗口左边_采购进货)
+        Add_Group(Left_Side, "库存管理", My.Resources.主窗口左边_库存管理)
+        Add_Group(Left_Side, "常见业务", My.Resources.主窗口左边_常见业务)
+        Add_Group(Left_Side, "其它业务", My.Resources.主窗口左边_其它业务)
+        Add_Group(Left_Side, "系统工具", My.Resources.主窗口左边_系统工具)
+        Add_Group(Right_Side, "基础资料", My.Resources.主窗口右边_基础资料)
+        Add_Group(Right_Side, "报表", My.Resources.主窗口右边_报表)
+
+        Add_Entry("系统工具", "设置主数据库", Sub() Mdb_Db_Select(False, False, "access"))
+        Dim Btn_Exit As New Uc_Btn_Mid With {.Text = "退出", .Image = My.Resources.主窗口左边_退出, .Size = New Size(120, 40), .Name = "btnexit"}
+        AddHandler Btn_Exit.Click, Sub() Close()
+        Left_Side.Controls.Add(Btn_Exit)
+    End Sub
+
+    Private Sub Add_Group(ByVal Side As FlowLayoutPanel, ByVal Name As String, ByVal Art As Image)
+        Dim Box As New GroupBox With {.Text = Name, .Width = Side.Width - 30, .Height = 90, .BackgroundImage = Art, .BackgroundImageLayout = ImageLayout.None}
+        Dim Entries As New FlowLayoutPanel With {.Dock = DockStyle.Fill}
+        Box.Controls.Add(Entries)
+        Side.Controls.Add(Box)
+        Groups(Name) = Entries
+    End Sub
+
+    ''' <summary>Adds a button to a group; a report's button is UC_Btn_Down_report.</summary>
+    Public Sub Add_Entry(ByVal Group As String, ByVal Text As String, ByVal Open As Action)
+        Dim Btn As Button
+        If Group = "报表" Then Btn = New UC_Btn_Down_report Else Btn = New Uc_Btn_Mid
+        Btn.Text = Text
+        Btn.Name = "btn" & Text
+        Btn.AutoSize = True
+        AddHandler Btn.Click, Sub() Open()
+        Groups(Group).Controls.Add(Btn)
+    End Sub
+End Class

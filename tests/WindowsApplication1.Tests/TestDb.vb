@@ -1,0 +1,49 @@
+Option Compare Text
+Imports System.IO
+Imports WindowsApplication1.MyVal
+
+' The program keeps its databases and settings in modules: the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Makes the databases from the shipped schema scripts in a temporary folder and opens them the
+''' way the start does, so each test begins on fresh databases.
+''' </summary>
+Public Module TestDb
+    Public Function Make_Db(ByVal Name As String, ByVal Folder As String) As String
+        Dim DbFile As String = Path.Combine(Folder, Name & ".mdb")
+        Dim Info As New ProcessStartInfo("sqlite3", """" & DbFile & """") With {.RedirectStandardInput = True, .UseShellExecute = False}
+        Using Sqlite3 As Process = Process.Start(Info)
+            Sqlite3.StandardInput.Write(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Db", Name & ".sql")))
+            Sqlite3.StandardInput.Close()
+            Sqlite3.WaitForExit()
+        End Using
+        Return DbFile
+    End Function
+
+    ''' <summary>The start's steps up to the open main database, with 数据库路径 set to the folder.</summary>
+    Public Function Open_Dbs() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "wj_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Mdl_全局常量.Sys_Mdb_PathFilename = Make_Db("wjsys", Folder)
+        Make_Db("wjjxc", Folder)
+        CNmain.Close()
+        Assert.True(DbSys_open())
+        Assert.True(write_gsxx_simp_para("数据库路径", Folder))
+        read_gsxx()
+        Assert.True(DbMain_open())
+        Return Folder
+    End Function
+
+    ''' <summary>Reads one value with the program's own reader.</summary>
+    Public Function Scalar(ByVal Db As MyDB, ByVal SQLstr As String) As Object
+        Dim Reader As OleDb.OleDbDataReader = Nothing
+        Db.RunSql(SQLstr, Reader)
+        Try
+            If Not Reader.Read() Then Return Nothing
+            Return Reader(0)
+        Finally
+            Reader.Close()
+        End Try
+    End Function
+End Module
