@@ -387,16 +387,21 @@ Namespace Global.System.Data.OleDb
                     i = j
                 End If
             Loop
-            Return Top(sb.ToString())
+            Return Top(AutoIncrement(sb.ToString()))
+        End Function
+
+        ''' <summary>Jet's and SQL Server's counters become SQLite's integer primary key.</summary>
+        Private Function AutoIncrement(ByVal sql As String) As String
+            sql = Regex.Replace(sql, "\b(autoincrement|counter|identity)\s*(\(\s*\d+\s*,\s*\d+\s*\))?(\s+primary\s+key)?", "primary key autoincrement", RegexOptions.IgnoreCase)
+            sql = Regex.Replace(sql, "\b(int|integer|long)\s+primary key autoincrement", "integer primary key autoincrement", RegexOptions.IgnoreCase)
+            sql = Regex.Replace(sql, "\]\s+primary key autoincrement", "] integer primary key autoincrement")
+            Return sql
         End Function
 
         Private Function Words(ByVal part As String) As String
             part = Regex.Replace(part, "@@identity", "last_insert_rowid()", RegexOptions.IgnoreCase)
             part = Regex.Replace(part, "\bdelete\s+\*\s+from\b", "delete from", RegexOptions.IgnoreCase)
             part = Regex.Replace(part, "\bdistinctrow\b", "distinct", RegexOptions.IgnoreCase)
-            part = Regex.Replace(part, "\b(autoincrement|counter|identity)\s*(\(\s*\d+\s*,\s*\d+\s*\))?(\s+primary\s+key)?", "primary key autoincrement", RegexOptions.IgnoreCase)
-            part = Regex.Replace(part, "\b(int|integer|long)\s+primary key autoincrement", "integer primary key autoincrement", RegexOptions.IgnoreCase)
-            part = Regex.Replace(part, "(\]|\w)\s+primary key autoincrement", "$1 integer primary key autoincrement")
             part = Regex.Replace(part, "\b(\w+)\s*\(", Function(m As Match)
                                                           Dim n As String = Nothing
                                                           If Renamed.TryGetValue(m.Groups(1).Value, n) Then Return n & "("

@@ -130,10 +130,27 @@ Public Class Class_Col_Order
         Return Dgv.Columns.Cast(Of DataGridViewColumn).OrderBy(Function(C) C.DisplayIndex).ThenBy(Function(C) C.Index).ToList
     End Function
 
-    ''' <summary>按 Col_Names 的先后依次设定各列的显示序号 0,1,2...（Col_Names 为表格的全部列）。</summary>
+    ''' <summary>
+    ''' 按 Col_Names 的先后排列表格的列（Col_Names 为表格的全部列），依次设定显示序号 0,1,2...
+    ''' Mono 的表格把显示序号相同的列按列的原始顺序排，很多顺序设不出来；这时先把列本身
+    ''' 按要求的顺序移开再插回（绑定的数据不变），再设显示序号。
+    ''' </summary>
     Public Shared Sub Set_Col_Order(ByVal Dgv As DataGridView, ByVal Col_Names As List(Of String))
-        For I As Integer = 0 To Col_Names.Count - 1
-            Dgv.Columns(Col_Names(I)).DisplayIndex = I
+        Dim Cols As List(Of DataGridViewColumn) = Col_Names.Select(Function(N) Dgv.Columns(N)).ToList
+        For I As Integer = 0 To Cols.Count - 1
+            Cols(I).DisplayIndex = I
+        Next
+        If Get_Col_Order(Dgv).SequenceEqual(Cols) Then Exit Sub
+        Dgv.EndEdit()
+        For I As Integer = 0 To Cols.Count - 1
+            If Cols(I).Index <> I Then
+                If Dgv.CurrentCell IsNot Nothing AndAlso Dgv.CurrentCell.ColumnIndex = Cols(I).Index Then Dgv.CurrentCell = Nothing
+                Dgv.Columns.Remove(Cols(I))
+                Dgv.Columns.Insert(I, Cols(I))
+            End If
+        Next
+        For I As Integer = 0 To Cols.Count - 1
+            Cols(I).DisplayIndex = I
         Next
     End Sub
 

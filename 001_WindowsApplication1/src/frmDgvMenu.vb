@@ -62,9 +62,11 @@ Public Class frmDgvMenu
         Dim I As Integer = DGVcol.CurrentRow.Index
         Dim J As Integer = I + Step_Num
         If J < 0 OrElse J >= DGVcol.Rows.Count Then Exit Sub
-        Dim Row As DataGridViewRow = DGVcol.Rows(I)
-        DGVcol.Rows.RemoveAt(I)
-        DGVcol.Rows.Insert(J, Row)
+        For K As Integer = 0 To DGVcol.Columns.Count - 1
+            Dim V As Object = DGVcol.Rows(I).Cells(K).Value
+            DGVcol.Rows(I).Cells(K).Value = DGVcol.Rows(J).Cells(K).Value
+            DGVcol.Rows(J).Cells(K).Value = V
+        Next
         DGVcol.CurrentCell = DGVcol.Rows(J).Cells(col_text.Index)
     End Sub
 

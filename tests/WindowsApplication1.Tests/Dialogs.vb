@@ -24,7 +24,9 @@ Public Class Dialogs
     Private Sub Close_New(ByVal sender As Object, ByVal e As EventArgs)
         For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Before.Contains(F) OrElse Not F.Visible OrElse Not F.Modal Then Continue For
-            Seen.Add(F.Text & ": " & String.Join(" ", F.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+            ' Mono's message box paints its text itself and keeps it in a field.
+            Dim Message = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Seen.Add(F.Text & ": " & If(Message IsNot Nothing, Message.GetValue(F), String.Join(" ", F.Controls.Cast(Of Control).Select(Function(c) c.Text))))
             If Fill IsNot Nothing Then Fill(F)
             F.DialogResult = Answer
         Next

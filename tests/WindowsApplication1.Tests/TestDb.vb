@@ -37,8 +37,7 @@ Public Module TestDb
 
     ''' <summary>Reads one value with the program's own reader.</summary>
     Public Function Scalar(ByVal Db As MyDB, ByVal SQLstr As String) As Object
-        Dim Reader As OleDb.OleDbDataReader = Nothing
-        Db.RunSql(SQLstr, Reader)
+        Dim Reader = Db.RunSql_Para_Reader(SQLstr)
         Try
             If Not Reader.Read() Then Return Nothing
             Return Reader(0)

@@ -4,25 +4,34 @@ Imports System.Data.OleDb
 Namespace MyYgxx
     ''' <summary>
     ''' Employees and their rights. An employee is a row of 员工信息 (工号, 姓名, 密码, 门店名称,
-    ''' 可查看门店 as :店1:店2: or :所有门店:, 停用); each right he holds is a row of 员工权限
-    ''' (工号, 权限名称). The administrator is the employee given every right.
+    ''' 查看门店, 管理员, 停用); each right he holds is a row of 员工权限 (工号, 权限). An administrator
+    ''' (管理员 true) holds every right and is barred by none of the 禁… rights.
     ''' </summary>
     Module Mdl_相关函数_员工
-        ''' <summary>What 可查看门店 lists when an employee may view every store.</summary>
-        Public Const All_StoreName As String = "所有门店"
 
         ''' <summary>
-        ''' Whether employee Gh ("" = the signed-in OC_Curr_Gh) holds the right Qx_Name: he exists,
-        ''' is not stopped, and 员工权限 has the row (工号, 权限名称). With Prompt_Flag a refusal is
-        ''' shown to the user before False is returned.
+        ''' Whether employee Gh ("" = the signed-in OC_Curr_Gh) holds the right Qx_Name; a stopped or
+        ''' unknown employee holds none. With Prompt_Flag a refusal is shown to the user before
+        ''' False is returned.
         ''' </summary>
         Public Function OC_Check_Ygqx(ByVal Qx_Name As String, Optional ByVal Prompt_Flag As Boolean = False, Optional ByVal Gh As String = "") As Boolean
             If Gh = "" Then Gh = OC_Curr_Gh & ""
             Dim Ret As Boolean = False
             Dim Rs As OleDbDataReader = Nothing
             Try
-                Rs = CNmain.RunSql_Para_Reader("select yg.停用 from 员工信息 yg inner join 员工权限 qx on yg.工号=qx.工号 where yg.工号=? and qx.权限名称=?", Gh, Qx_Name & "")
-                Ret = Rs.Read AndAlso Not OC_DbFiledVal_Ret_BooleanVal(Rs("停用"))
+                Rs = CNmain.RunSql_Para_Reader("select 管理员,停用 from 员工信息 where 工号=?", Gh)
+                If Rs.Read Then
+                    If OC_DbFiledVal_Ret_BooleanVal(Rs("停用")) Then
+                        Ret = False
+                    ElseIf OC_DbFiledVal_Ret_BooleanVal(Rs("管理员")) Then
+                        ' A 禁… right forbids something; the administrator is forbidden nothing.
+                        Ret = Not Qx_Name.StartsWith("禁")
+                    Else
+                        Rs.Close()
+                        Rs = CNmain.RunSql_Para_Reader("select 工号 from 员工权限 where 工号=? and 权限=?", Gh, Qx_Name & "")
+                        Ret = Rs.Read
+                    End If
+                End If
             Catch ex As Exception
                 MsgBox("读取员工权限时出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
                 Return False
@@ -35,25 +44,24 @@ Namespace MyYgxx
             Return Ret
         End Function
 
-        ''' <summary>The store names of a 可查看门店 value such as :总店:分店1: (empty ones dropped).</summary>
-        Private Function Split_StoreName(ByVal Kckmd As String) As String()
-            Return Kckmd.Split(":"c).Select(Function(x) x.Trim).Where(Function(x) x <> "").ToArray
+        ''' <summary>The store names of a 查看门店 value (separated by , ; or ，).</summary>
+        Private Function Split_StoreName(ByVal Ckmd As String) As String()
+            Return Ckmd.Split({","c, ";"c, "，"c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(x) x.Trim).Where(Function(x) x <> "").ToArray
         End Function
 
         ''' <summary>
-        ''' The stores employee Gh may view: his own store plus those in 可查看门店. Nothing when
-        ''' that lists 所有门店 (every store); an empty array for an unknown employee.
+        ''' The stores employee Gh may view: his own store plus those listed in 查看门店. Nothing for
+        ''' an administrator, meaning every store; an empty array for an unknown employee.
         ''' </summary>
         Public Function Get_Yg_Look_StoreName(ByVal Gh As String) As String()
             Dim Rs As OleDbDataReader = Nothing
             Try
-                Rs = CNmain.RunSql_Para_Reader("select 门店名称,可查看门店 from 员工信息 where 工号=?", Gh & "")
+                Rs = CNmain.RunSql_Para_Reader("select 门店名称,查看门店,管理员 from 员工信息 where 工号=?", Gh & "")
                 If Not Rs.Read Then Return New String() {}
-                Dim Look() As String = Split_StoreName(OC_DbFiledVal_Ret_StrVal(Rs("可查看门店")))
-                If Look.Contains(All_StoreName) Then Return Nothing
+                If OC_DbFiledVal_Ret_BooleanVal(Rs("管理员")) Then Return Nothing
                 Dim Ret As New List(Of String)
                 Ret.Add(OC_DbFiledVal_Ret_StrVal(Rs("门店名称")))
-                For Each S As String In Look
+                For Each S As String In Split_StoreName(OC_DbFiledVal_Ret_StrVal(Rs("查看门店")))
                     If Not Ret.Contains(S) Then Ret.Add(S)
                 Next
                 Return Ret.ToArray
@@ -66,19 +74,20 @@ Namespace MyYgxx
         End Function
 
         ''' <summary>
-        ''' The 工号 of the employees who may view StoreName (it is their store, or their 可查看门店
-        ''' lists it or 所有门店), in 工号 order; stopped employees only with Stop_Flag. Nothing when
-        ''' there is none.
+        ''' The 工号 of the employees who may view StoreName (it is their store, it is in their
+        ''' 查看门店, or they are administrators), in 工号 order; stopped employees only with
+        ''' Stop_Flag. Nothing when there is none.
         ''' </summary>
         Public Function Get_all_StoreName_Look_yg_arr(ByVal StoreName As String, ByVal Stop_Flag As Boolean) As String()
             Dim Rs As OleDbDataReader = Nothing
             Dim Ret As New List(Of String)
             Try
-                Rs = CNmain.RunSql_Para_Reader("select 工号,门店名称,可查看门店,停用 from 员工信息 order by 工号")
+                Rs = CNmain.RunSql_Para_Reader("select 工号,门店名称,查看门店,管理员,停用 from 员工信息 order by 工号")
                 Do While Rs.Read
                     If Not Stop_Flag AndAlso OC_DbFiledVal_Ret_BooleanVal(Rs("停用")) Then Continue Do
-                    Dim Look() As String = Split_StoreName(OC_DbFiledVal_Ret_StrVal(Rs("可查看门店")))
-                    If OC_DbFiledVal_Ret_StrVal(Rs("门店名称")) = StoreName OrElse Look.Contains(All_StoreName) OrElse Look.Contains(StoreName) Then
+                    If OC_DbFiledVal_Ret_BooleanVal(Rs("管理员")) _
+                        OrElse OC_DbFiledVal_Ret_StrVal(Rs("门店名称")) = StoreName _
+                        OrElse Split_StoreName(OC_DbFiledVal_Ret_StrVal(Rs("查看门店"))).Contains(StoreName) Then
                         Ret.Add(OC_DbFiledVal_Ret_StrVal(Rs("工号")))
                     End If
                 Loop
