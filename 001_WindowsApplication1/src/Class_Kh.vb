@@ -496,6 +496,10 @@ Friend Module Mdl_Dwxx_Select
             AddHandler Dgv.CellDoubleClick, Sub(s, e)
                                                 If e.RowIndex >= 0 Then Frm.DialogResult = DialogResult.OK
                                             End Sub
+            AddHandler Frm.Shown, Sub(s, e)
+                                      ' The first row starts as the current one, so Enter or 确定 at once picks it.
+                                      If Dgv.CurrentCell Is Nothing AndAlso Dgv.Rows.Count > 0 AndAlso Dgv.Columns.Count > 0 Then Dgv.CurrentCell = Dgv.Rows(0).Cells(0)
+                                  End Sub
             AddHandler Frm.KeyDown, Sub(s, e)
                                         If e.KeyCode = Keys.Enter Then e.Handled = True : Frm.DialogResult = DialogResult.OK
                                     End Sub
