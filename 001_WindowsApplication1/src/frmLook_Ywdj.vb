@@ -80,7 +80,14 @@ Public Class frmLook_Ywdj
         Try
             Rs = CNmain.RunSql_Para_Reader(SqlStr, Values)
             Dim Dt As New DataTable
-            Dt.Load(Rs)
+            For i As Integer = 0 To Rs.FieldCount - 1
+                Dt.Columns.Add(Rs.GetName(i), GetType(Object))
+            Next
+            Do While Rs.Read
+                Dim V(Rs.FieldCount - 1) As Object
+                Rs.GetValues(V)
+                Dt.Rows.Add(V)
+            Loop
             Return Dt
         Finally
             If Not IsNothing(Rs) Then Rs.Close()
