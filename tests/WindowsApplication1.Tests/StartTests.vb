@@ -14,8 +14,6 @@ Public Class StartTests
         Assert.True(write_gsxx_simp_para("公司名称", "东方超市"))
         read_gsxx()
         Assert.Equal("东方超市", LOC_Str_gsmc)
-        Read_sysinfo()
-        System_Init_Val()
         Assert.Equal("零售单", YwDj_Type.Lsd)
     End Sub
 

@@ -21,7 +21,7 @@ Public Module TestDb
         Return DbFile
     End Function
 
-    ''' <summary>The start's steps up to the open main database, with 数据库路径 set to the folder.</summary>
+    ''' <summary>The start's steps up to the sign-in, with 数据库路径 set to the folder.</summary>
     Public Function Open_Dbs() As String
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "wj_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Folder)
@@ -32,6 +32,8 @@ Public Module TestDb
         Assert.True(write_gsxx_simp_para("数据库路径", Folder))
         read_gsxx()
         Assert.True(DbMain_open())
+        Read_sysinfo()
+        System_Init_Val()
         Return Folder
     End Function
 

@@ -1,0 +1,59 @@
+Option Compare Text
+Imports WindowsApplication1.MyProg.Mdl_公共子程序
+Imports WindowsApplication1.MyVal
+
+''' <summary>The shared helpers that every part calls.</summary>
+Public Class SharedCodeTests
+    <Fact>
+    Public Sub Value_readers_turn_DBNull_text_and_numbers_into_values()
+        Assert.Equal("", OC_DbFiledVal_Ret_StrVal(DBNull.Value))
+        Assert.Equal("12", OC_DbFiledVal_Ret_StrVal(12))
+        Assert.Equal(0D, OC_DbFiledVal_Ret_DecimalVal(DBNull.Value))
+        Assert.Equal(0D, OC_DbFiledVal_Ret_DecimalVal("abc"))
+        Assert.Equal(3.5D, OC_DbFiledVal_Ret_DecimalVal("3.5"))
+        Assert.Equal(4, OC_DbFiledVal_Ret_IntegetVal(4.0R))
+        Assert.Equal(7L, OC_DbFiledVal_Ret_LongVal(7D))
+        Assert.False(OC_DbFiledVal_Ret_BooleanVal(DBNull.Value))
+        Assert.True(OC_DbFiledVal_Ret_BooleanVal(1L))
+        Assert.Equal(OC_Min_Date, OC_DbFiledVal_Ret_DateVal(DBNull.Value))
+        Assert.Equal(OC_Min_Date, OC_DbFiledVal_Ret_DateVal("不是日期"))
+        Assert.Equal(#3/1/2026#, OC_DbFiledVal_Ret_DateVal("2026-03-01"))
+        Assert.Equal("一行" & vbCrLf & "两行\", OC_Str_Rules_BZ_to_char(OC_Str_Rules_BZ_to_zy("一行" & vbCrLf & "两行\")))
+    End Sub
+
+    <Fact>
+    Public Sub Two_documents_of_one_type_get_consecutive_numbers()
+        Open_Dbs()
+        Dim Shown As String = MyDJBH.Mdl_单据编号.GetORSet_New_Djbh(YwDj_Type.Lsd, False, False)
+        Dim First As String = MyDJBH.Mdl_单据编号.GetORSet_New_Djbh(YwDj_Type.Lsd, True, False)
+        Dim Second As String = MyDJBH.Mdl_单据编号.GetORSet_New_Djbh(YwDj_Type.Lsd, True, False)
+        ' Showing the next number does not use it up.
+        Assert.Equal(Shown, First)
+        Assert.StartsWith(Now.ToString("yyyyMMdd"), First)
+        Assert.Equal(CLng(First.Substring(8)) + 1, CLng(Second.Substring(8)))
+        ' Another type has its own counter.
+        Assert.Equal(First, MyDJBH.Mdl_单据编号.GetORSet_New_Djbh(YwDj_Type.Pf_zsd, True, False))
+    End Sub
+
+    <Fact>
+    Public Sub Grid_is_filled_from_a_reader_with_numbers_and_a_sum_row()
+        Open_Dbs()
+        Using F As New Form, Dgv As New DataGridView
+            F.Controls.Add(Dgv)
+            F.Show()
+            Dim Grid As New Class_SQLRD_DT_DGV
+            Grid.T_SQLreader = CNmain.RunSql_Para_Reader("select '毛巾' as 商品名称, 2.5 as 金额 union all select '牙刷', 4")
+            Grid.T_Dt = New DataTable
+            Grid.T_Dgv = Dgv
+            Grid.T_Add_NO = True
+            Grid.T_Sumcol_Text = "商品名称"
+            Grid.T_Sumcol_hjcols = New String() {"金额"}
+            Assert.True(Grid.OC_Sqlrd_To_Dgv())
+            Assert.Equal(3, Dgv.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            Assert.Equal("序号", Dgv.Columns(0).Name)
+            Assert.Equal(2, CInt(Dgv.Rows(1).Cells("序号").Value))
+            Assert.Equal("合计", Dgv.Rows(2).Cells("商品名称").Value)
+            Assert.Equal(6.5D, CDec(Dgv.Rows(2).Cells("金额").Value))
+        End Using
+    End Sub
+End Class
