@@ -398,11 +398,4 @@ Partial Public Class Class_SP
             If Not IsNothing(vReader) Then vReader.Close()
         End Try
     End Function
-
-    Private Shared Function Sql_Esc(ByVal Value As String) As String
-        ' Single quotes are doubled so a value cannot end the quoted literal. Nothing is returned
-        ' as is.
-        If Value Is Nothing Then Return Value
-        Return Value.Replace("'", "''")
-    End Function
 End Class

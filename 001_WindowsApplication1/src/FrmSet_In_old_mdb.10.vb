@@ -6,14 +6,6 @@ Imports WindowsApplication1.MyDJ
 Partial Public Class FrmSet_In_old_mdb
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Formats through Decimal with the invariant culture so the SQL literal always uses a dot as
-    ''' decimal separator. A non-numeric value makes CDec throw.
-    ''' </summary>
-    Private Function ToSqlNumber(ByVal v As Object) As String
-        Return CDec(v).ToString(System.Globalization.CultureInfo.InvariantCulture)
-    End Function
-
     Private Function IN_PFyddMXB(ByVal olddb As MyDB) As Boolean
         Dim t As New Class_SP
         Dim cksp As Class_Kh = New Class_Kh

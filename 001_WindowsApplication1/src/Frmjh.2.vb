@@ -479,9 +479,6 @@ Partial Public Class Frmjh
         End If
     End Sub
 
-    Private Sub Frmjh_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-
-    End Sub
 
 
 

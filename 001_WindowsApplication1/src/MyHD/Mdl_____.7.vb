@@ -479,17 +479,6 @@ Partial Module Mdl_零售活动
     End Structure
 
 #Region "kb 不要用啦"
-    Public Structure _oem_bh_sl_dj_sk
-        Dim spbh As String
-        Dim sl As Decimal
-        Dim dj As Decimal
-        Dim zk As Decimal
-    End Structure
-    Public Structure _ome_ret_kbxs_stru
-        Dim mc As String
-        Dim ret_bh_num As Integer
-        Dim ret_bh_sl_dj_zk() As _oem_bh_sl_dj_sk
-    End Structure
 #End Region
 
 #Region "促销赠促品"
