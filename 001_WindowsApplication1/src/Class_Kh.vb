@@ -503,8 +503,15 @@ Friend Module Mdl_Dwxx_Select
             AddHandler Frm.KeyDown, Sub(s, e)
                                         If e.KeyCode = Keys.Enter Then e.Handled = True : Frm.DialogResult = DialogResult.OK
                                     End Sub
-            If Frm.ShowDialog() <> DialogResult.OK OrElse Dgv.CurrentRow Is Nothing Then Return ""
-            Return OC_DbFiledVal_Ret_StrVal(Dgv.CurrentRow.Cells(RetCol).Value)
+            ' The value is taken while the form closes; a closed grid no longer has a current row.
+            Dim Picked As String = ""
+            AddHandler Frm.FormClosing, Sub(s, e)
+                                            If Frm.DialogResult = DialogResult.OK AndAlso Dgv.CurrentRow IsNot Nothing Then
+                                                Picked = OC_DbFiledVal_Ret_StrVal(Dgv.CurrentRow.Cells(RetCol).Value)
+                                            End If
+                                        End Sub
+            If Frm.ShowDialog() <> DialogResult.OK Then Return ""
+            Return Picked
         End Using
     End Function
 End Module

@@ -20,29 +20,27 @@ Partial Class frmChart_Disp
     '注意: 以下过程是 Windows 窗体设计器所必需的
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Chart1 = New System.Windows.Forms.DataVisualization.Charting.Chart()
-        CType(Me.Chart1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.PicChart = New System.Windows.Forms.PictureBox()
         Me.SuspendLayout()
         '
-        'Chart1
+        'PicChart
         '
-        Me.Chart1.ChartAreas.Add(New System.Windows.Forms.DataVisualization.Charting.ChartArea("ChartArea1"))
-        Me.Chart1.Legends.Add(New System.Windows.Forms.DataVisualization.Charting.Legend("Legend1"))
-        Me.Chart1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Chart1.Name = "Chart1"
-        Me.Chart1.TabIndex = 0
+        Me.PicChart.BackColor = System.Drawing.Color.White
+        Me.PicChart.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PicChart.Name = "PicChart"
+        Me.PicChart.TabIndex = 0
+        Me.PicChart.TabStop = False
         '
         'frmChart_Disp
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(900, 560)
-        Me.Controls.Add(Me.Chart1)
+        Me.Controls.Add(Me.PicChart)
         Me.Name = "frmChart_Disp"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "图表"
-        CType(Me.Chart1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
     End Sub
-    Friend WithEvents Chart1 As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents PicChart As System.Windows.Forms.PictureBox
 End Class

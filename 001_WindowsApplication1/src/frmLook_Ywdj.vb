@@ -27,14 +27,14 @@ Public Class frmLook_Ywdj
                 Return False
             End If
             ' A one-table document shows its first line's document fields as the header.
-            Dim Head As DataTable = IIf(Zb_Dt IsNot Nothing AndAlso Zb_Dt.Rows.Count > 0, Zb_Dt, Mx_Dt)
+            Dim Head As DataTable = If(Zb_Dt IsNot Nothing AndAlso Zb_Dt.Rows.Count > 0, Zb_Dt, Mx_Dt)
             Dim Head_Dt As New DataTable
             Head_Dt.Columns.Add("项目", GetType(String))
             Head_Dt.Columns.Add("内容", GetType(String))
             For Each C As DataColumn In Head.Columns
                 If C.ColumnName = "id" Then Continue For
                 Dim V As Object = Head.Rows(0)(C)
-                Head_Dt.Rows.Add(C.ColumnName, IIf(TypeOf V Is Date, CDate(V).ToString(OC_format_DateTime), OC_DbFiledVal_Ret_StrVal(V)))
+                Head_Dt.Rows.Add(C.ColumnName, If(TypeOf V Is Date, CDate(V).ToString(OC_format_DateTime), OC_DbFiledVal_Ret_StrVal(V)))
             Next
             DGVzb.DataSource = Head_Dt
             DGVmx.DataSource = Mx_Dt

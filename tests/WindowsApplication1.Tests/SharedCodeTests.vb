@@ -57,3 +57,37 @@ Public Class SharedCodeTests
         End Using
     End Sub
 End Class
+
+''' <summary>Employees' rights, and another employee's authorisation through frmenter.</summary>
+Public Class RightsTests
+    <Fact>
+    Public Sub Employee_has_only_the_rights_given_and_the_administrator_all()
+        Open_Dbs()
+        CNmain.RunSql("insert into 员工信息 (工号,姓名,密码,门店名称,管理员,停用) values ('0002','收银员','123','总店',0,0)")
+        CNmain.RunSql("insert into 员工权限 (工号,权限) values ('0002','零售退货')")
+        CNmain.RunSql("insert into 员工信息 (工号,姓名,密码,管理员,停用) values ('0003','离职','',1,1)")
+        Assert.True(MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx("零售退货", False, "0002"))
+        Assert.False(MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx("零售_取消交易", False, "0002"))
+        Assert.True(MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx("零售_取消交易", False, "0001"))
+        Assert.False(MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx("零售退货", False, "0003"))
+        ' The signed-in employee is asked when no 工号 is given, and a refusal is shown.
+        OC_Curr_Gh = "0002"
+        Using Answers As New Dialogs
+            Assert.False(MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx("零售_取消交易", True))
+            Assert.Contains(Answers.Seen, Function(m) m.Contains("零售_取消交易"))
+        End Using
+        ' Another employee who holds one of the rights allows it.
+        Dim Enter As New frmenter("零售_取消交易|零售退货")
+        Enter.Show()
+        Enter.Cmbgh.Text = "0002"
+        Enter.TxtPass.Text = "123"
+        Enter.btnok.PerformClick()
+        Assert.Equal(DialogResult.OK, Enter.DialogResult)
+    End Sub
+
+    <Fact>
+    Public Sub Text_rules_trim_and_keep_quotes_out_of_SQL()
+        Assert.Equal("A" & ChrW(&H2019) & "s " & ChrW(&H201D) & "B" & ChrW(&H201D), MyProg.Mdl_公共子程序.OC_Str_Rules("  A's" & vbCrLf & " ""B""" & vbTab & " "))
+        Assert.Equal("", MyProg.Mdl_公共子程序.OC_Str_Rules(Nothing))
+    End Sub
+End Class
