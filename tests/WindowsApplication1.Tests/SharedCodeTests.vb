@@ -91,3 +91,23 @@ Public Class RightsTests
         Assert.Equal("", MyProg.Mdl_公共子程序.OC_Str_Rules(Nothing))
     End Sub
 End Class
+
+''' <summary>Excel files written and read back through NPOI, as the data import and grid export use them.</summary>
+Public Class ExcelTests
+    <Theory>
+    <InlineData(".xls")>
+    <InlineData(".xlsx")>
+    Public Sub Table_goes_to_Excel_and_back(ByVal Ext As String)
+        Dim Dt As New DataTable
+        Dt.Columns.Add("商品编号")
+        Dt.Columns.Add("数量", GetType(Decimal))
+        Dt.Rows.Add("A01", 3.5D)
+        Dt.Rows.Add("A02", 12D)
+        Dim File As String = IO.Path.Combine(IO.Path.GetTempPath(), "wj_" & Guid.NewGuid.ToString("N") & Ext)
+        Assert.Equal(File, ExcelProc.Mdl_npoi.ReadDataTableToExcel(Dt, File, "商品"))
+        Dim Back As DataTable = ExcelProc.Mdl_npoi.ReadExcelToDatatable(File)
+        Assert.Equal(2, Back.Rows.Count)
+        Assert.Equal("A02", Back.Rows(1)("商品编号"))
+        Assert.Equal(3.5D, CDec(Back.Rows(0)("数量")))
+    End Sub
+End Class
