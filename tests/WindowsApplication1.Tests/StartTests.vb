@@ -27,6 +27,26 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub Main_database_not_found_asks_for_its_folder_and_opens_it_there()
+        Dim Folder As String = Open_Dbs()
+        Assert.True(write_gsxx_simp_para("数据库路径", Path.Combine(Folder, "missing")))
+        read_gsxx()
+        Using Answers As New Dialogs
+            Answers.Fill = Sub(F)
+                               Dim Db_Select = TryCast(F, frmset_db_select_Mdb)
+                               If Db_Select Is Nothing Then Return
+                               Db_Select.TxtDbPath.Text = Folder
+                               Db_Select.btnok.PerformClick()
+                           End Sub
+            Assert.True(DbMain_open())
+            Assert.Contains(Answers.Seen, Function(s) s.Contains("主数据库连接失败"))
+        End Using
+        Assert.Equal(ConnectionState.Open, CNmain.State)
+        ' The folder chosen is kept in the settings.
+        Assert.Equal(Folder, Read_gsxx_simp_para("数据库路径"))
+    End Sub
+
+    <Fact>
     Public Sub Employee_signs_in_with_his_password_and_the_main_window_opens()
         Open_Dbs()
         Using Answers As New Dialogs
