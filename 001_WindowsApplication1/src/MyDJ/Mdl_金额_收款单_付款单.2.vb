@@ -307,6 +307,38 @@ Namespace MyDJ
                 Return ""
             End Try
         End Function
+
+        ''' <summary>
+        ''' Deletes the 付款单 written for a document (with its lines and 出入金记录), giving the
+        ''' supplier's totals back: the reverse of Fkd_Add and the supplier's Gys_Je_Chg.
+        ''' </summary>
+        Public Function Fkd_Del(ByVal DjType As String, ByVal DjType_djbh As String) As Boolean
+            Dim Rd As OleDb.OleDbDataReader = Nothing
+            Try
+                Dim Fkd As New List(Of Object())
+                Rd = CNmain.RunSql_Para_Reader("select 单据编号,单位类型,单位类型_单位编号,单据金额,付款金额,从预付款中扣除,去零金额 from 付款单 where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
+                While Rd.Read
+                    Fkd.Add(New Object() {Rd("单据编号"), Rd("单位类型"), Rd("单位类型_单位编号"), Rd("单据金额"), Rd("付款金额"), Rd("从预付款中扣除"), Rd("去零金额")})
+                End While
+                Rd.Close()
+                Dim Gys As New Class_GYS
+                For Each R As Object() In Fkd
+                    If OC_DbFiledVal_Ret_StrVal(R(1)) = YwDj_DwType.Gys Then
+                        If Not Gys.Gys_Je_Chg(OC_DbFiledVal_Ret_StrVal(R(2)), -OC_DbFiledVal_Ret_DecimalVal(R(3)), -OC_DbFiledVal_Ret_DecimalVal(R(4)),
+                                              -OC_DbFiledVal_Ret_DecimalVal(R(5)), -OC_DbFiledVal_Ret_DecimalVal(R(6))) Then Return False
+                    End If
+                    CNmain.RunSql_Para("delete from 付款单明细 where 单据编号=?", OC_DbFiledVal_Ret_StrVal(R(0)))
+                Next
+                CNmain.RunSql_Para("delete from 付款单 where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
+                CNmain.RunSql_Para("delete from 出入金记录 where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
+                Return True
+            Catch ex As Exception
+                MessageBox.Show("删除付款单失败！单号:" & DjType_djbh & vbCrLf & ex.Message)
+                Return False
+            Finally
+                If Rd IsNot Nothing Then Rd.Close()
+            End Try
+        End Function
 #End Region
 
 #Region "费用支出 / 其它收入"
