@@ -153,12 +153,6 @@ Namespace Global.System.Data.OleDb
             Return New OleDbDataReader(Build().ExecuteReader())
         End Function
 
-        Public Function ExecuteScalar() As Object
-            Using cmd As SqliteCommand = Build()
-                Return cmd.ExecuteScalar()
-            End Using
-        End Function
-
         Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
@@ -300,22 +294,8 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
+    ''' <summary>Only created by the code, never filled.</summary>
     Public Class OleDbDataAdapter
-        Public Property SelectCommand As OleDbCommand
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal sql As String, ByVal conn As OleDbConnection)
-            SelectCommand = New OleDbCommand(sql, conn)
-        End Sub
-
-        Public Function Fill(ByVal table As DataTable) As Integer
-            Using rd As OleDbDataReader = SelectCommand.ExecuteReader()
-                table.Load(rd)
-            End Using
-            Return table.Rows.Count
-        End Function
     End Class
 
     ''' <summary>Turns the Jet SQL that the program sends into SQLite's.</summary>

@@ -84,7 +84,7 @@ Public Class Class_GYS
                 Lxr(i) = If(i <= Gysxx.Lxr.GetUpperBound(0), Nz(Gysxx.Lxr(i).Xm), "")
             Next
             With Gysxx
-                CNmain.RunSql_Para("insert into 供应商信息 (" & Col_List & ") values (" & Class_Kh.Marks(Col_List) & ")",
+                CNmain.RunSql_Para_Insert("供应商信息", Col_List,
                     Nz(.gysbh), Nz(.gysmc), Nz(.Lb), Lxr(0), Lxr(1), Lxr(2), Nz(.Dh), Nz(.Sj), Nz(.Cz), Nz(.Email), Nz(.Http), Nz(.qq), Nz(.Yb), Nz(.Dz),
                     Nz(.Khh0), Nz(.Khh1), Nz(.Khh2), Nz(.Khh3), Nz(.Zh0), Nz(.Zh1), Nz(.Zh2), Nz(.Zh3), Nz(.Sh), .Lsh, Nz(.Bz),
                     Nz(.Jsfs), Nz(.Fhfs), Nz(.Jyfw), Nz(.Xydj), .Zje, .Zfk, .Zyuf, .Zql, .Fkqx, .Stop_Flag)
@@ -116,7 +116,7 @@ Public Class Class_GYS
     ''' <summary>True when a supplier has this code.</summary>
     Public Function Check_Exist_Gysbh(ByVal Gysbh As String) As Boolean
         Try
-            Return Not IsNothing(Class_Kh.Read_Scalar("select 供应商编号 from 供应商信息 where 供应商编号=?", Nz(Gysbh)))
+            Return Not IsNothing(CNmain.RunSql_Para_Scalar("select 供应商编号 from 供应商信息 where 供应商编号=?", Nz(Gysbh)))
         Catch ex As Exception
             MsgBox("检查供应商编号出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return False
@@ -126,7 +126,7 @@ Public Class Class_GYS
     ''' <summary>True when a supplier has this name.</summary>
     Public Function Check_Exist_Gysmc(ByVal Gysmc As String) As Boolean
         Try
-            Return Not IsNothing(Class_Kh.Read_Scalar("select 供应商编号 from 供应商信息 where 供应商=?", Nz(Gysmc)))
+            Return Not IsNothing(CNmain.RunSql_Para_Scalar("select 供应商编号 from 供应商信息 where 供应商=?", Nz(Gysmc)))
         Catch ex As Exception
             MsgBox("检查供应商名称出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return False
@@ -240,7 +240,7 @@ Public Class Class_GYS
     ''' </summary>
     Public Function Select_Bh() As String
         Try
-            Dim Dt As DataTable = Class_Kh.Load_Dt("select 供应商编号,供应商,类别,电话,手机,总金额-总付款-总预付-总去零 as 应付账款 from 供应商信息 where 停用 is null or 停用=? order by 供应商编号", False)
+            Dim Dt As DataTable = CNmain.RunSql_Para_Table("select 供应商编号,供应商,类别,电话,手机,总金额-总付款-总预付-总去零 as 应付账款 from 供应商信息 where 停用 is null or 停用=? order by 供应商编号", False)
             Return Mdl_Dwxx_Select.Select_Dt_Row("选择供应商", Dt, "供应商编号")
         Catch ex As Exception
             MsgBox("读取供应商列表出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
@@ -251,7 +251,7 @@ Public Class Class_GYS
     ''' <summary>A one-value select as text, "" when there is no row; a message on error.</summary>
     Private Function Read_Val(ByVal SqlStr As String, ByVal Val As String) As String
         Try
-            Return OC_DbFiledVal_Ret_StrVal(Class_Kh.Read_Scalar(SqlStr, Nz(Val)))
+            Return OC_DbFiledVal_Ret_StrVal(CNmain.RunSql_Para_Scalar(SqlStr, Nz(Val)))
         Catch ex As Exception
             MsgBox("读取供应商信息出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return ""

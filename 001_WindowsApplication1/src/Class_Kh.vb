@@ -89,7 +89,7 @@ Public Class Class_Kh
                 Lxr(i) = If(i <= Khxx.Lxr.GetUpperBound(0), Nz(Khxx.Lxr(i).Xm), "")
             Next
             With Khxx
-                CNmain.RunSql_Para("insert into 客户信息 (" & Col_List & ") values (" & Marks(Col_List) & ")",
+                CNmain.RunSql_Para_Insert("客户信息", Col_List,
                     Nz(.Khbh), Nz(.Khmc), Nz(.Lb), Lxr(0), Lxr(1), Lxr(2), Nz(.Dh), Nz(.Sj), Nz(.Cz), Nz(.Email), Nz(.Http), Nz(.qq), Nz(.Yb), Nz(.Dz),
                     Nz(.Khh0), Nz(.Khh1), Nz(.Khh2), Nz(.Khh3), Nz(.Zh0), Nz(.Zh1), Nz(.Zh2), Nz(.Zh3), Nz(.Sh), .Lsh, Nz(.Bz),
                     Nz(.Jsfs), Nz(.Fhfs), Nz(.Jyfw), Nz(.Xydj), .Zje, .Zsk, .ZyUs, .Zql, .Qkqx, .Qksx,
@@ -174,9 +174,9 @@ Public Class Class_Kh
     Public Function KH_Read_Val(ByVal Khbh As String, ByVal Khmc As String, ByVal Field_Name As String) As String
         Try
             If Khbh <> "" Then
-                Return OC_DbFiledVal_Ret_StrVal(Read_Scalar("select [" & Field_Name & "] from 客户信息 where 客户编号=?", Khbh))
+                Return OC_DbFiledVal_Ret_StrVal(CNmain.RunSql_Para_Scalar("select [" & Field_Name & "] from 客户信息 where 客户编号=?", Khbh))
             Else
-                Return OC_DbFiledVal_Ret_StrVal(Read_Scalar("select [" & Field_Name & "] from 客户信息 where 客户=?", Nz(Khmc)))
+                Return OC_DbFiledVal_Ret_StrVal(CNmain.RunSql_Para_Scalar("select [" & Field_Name & "] from 客户信息 where 客户=?", Nz(Khmc)))
             End If
         Catch ex As Exception
             MsgBox("读取客户信息出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
@@ -203,7 +203,7 @@ Public Class Class_Kh
     ''' <summary>True when a customer has this code.</summary>
     Public Function Check_Exist_Khbh(ByVal Khbh As String) As Boolean
         Try
-            Return Not IsNothing(Read_Scalar("select 客户编号 from 客户信息 where 客户编号=?", Nz(Khbh)))
+            Return Not IsNothing(CNmain.RunSql_Para_Scalar("select 客户编号 from 客户信息 where 客户编号=?", Nz(Khbh)))
         Catch ex As Exception
             MsgBox("检查客户编号出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return False
@@ -213,7 +213,7 @@ Public Class Class_Kh
     ''' <summary>True when a customer has this name.</summary>
     Public Function Check_Exist_Khmc(ByVal Khmc As String) As Boolean
         Try
-            Return Not IsNothing(Read_Scalar("select 客户编号 from 客户信息 where 客户=?", Nz(Khmc)))
+            Return Not IsNothing(CNmain.RunSql_Para_Scalar("select 客户编号 from 客户信息 where 客户=?", Nz(Khmc)))
         Catch ex As Exception
             MsgBox("检查客户名称出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return False
@@ -241,7 +241,7 @@ Public Class Class_Kh
     Public Function Get_kh_yszk(ByVal Khbh As String) As Decimal
         If Khbh = "" Then Return 0
         Try
-            Return OC_DbFiledVal_Ret_DecimalVal(Read_Scalar("select 总金额-总收款-总预收-总去零 from 客户信息 where 客户编号=?", Khbh))
+            Return OC_DbFiledVal_Ret_DecimalVal(CNmain.RunSql_Para_Scalar("select 总金额-总收款-总预收-总去零 from 客户信息 where 客户编号=?", Khbh))
         Catch ex As Exception
             MsgBox("读取客户应收款出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return 0
@@ -361,7 +361,7 @@ Public Class Class_Kh
     ''' </summary>
     Public Function Select_Bh() As String
         Try
-            Dim Dt As DataTable = Load_Dt("select 客户编号,客户,类别,电话,手机,总金额-总收款-总预收-总去零 as 应收账款 from 客户信息 where 停用 is null or 停用=? order by 客户编号", False)
+            Dim Dt As DataTable = CNmain.RunSql_Para_Table("select 客户编号,客户,类别,电话,手机,总金额-总收款-总预收-总去零 as 应收账款 from 客户信息 where 停用 is null or 停用=? order by 客户编号", False)
             Return Mdl_Dwxx_Select.Select_Dt_Row("选择客户", Dt, "客户编号")
         Catch ex As Exception
             MsgBox("读取客户列表出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
@@ -415,36 +415,6 @@ Public Class Class_Kh
             MessageBox.Show(s, "查看客户")
         End With
         Return True
-    End Function
-
-    ''' <summary>The first column of the first row of a ? parameter select, Nothing when there is no row.</summary>
-    Friend Shared Function Read_Scalar(ByVal SqlStr As String, ByVal ParamArray Values() As Object) As Object
-        Dim Dr As OleDbDataReader = Nothing
-        Try
-            Dr = CNmain.RunSql_Para_Reader(SqlStr, Values)
-            If Not Dr.Read Then Return Nothing
-            Return Dr(0)
-        Finally
-            If Not IsNothing(Dr) Then Dr.Close()
-        End Try
-    End Function
-
-    ''' <summary>Loads a ? parameter select into a DataTable.</summary>
-    Friend Shared Function Load_Dt(ByVal SqlStr As String, ByVal ParamArray Values() As Object) As DataTable
-        Dim Dt As New DataTable
-        Dim Dr As OleDbDataReader = Nothing
-        Try
-            Dr = CNmain.RunSql_Para_Reader(SqlStr, Values)
-            Dt.Load(Dr)
-        Finally
-            If Not IsNothing(Dr) Then Dr.Close()
-        End Try
-        Return Dt
-    End Function
-
-    ''' <summary>"?,?,?" with one mark per column of a comma list.</summary>
-    Friend Shared Function Marks(ByVal Cols As String) As String
-        Return String.Join(",", Enumerable.Repeat("?", Cols.Split(","c).Length))
     End Function
 
     ''' <summary>Nothing as "", so a text parameter is never NULL.</summary>

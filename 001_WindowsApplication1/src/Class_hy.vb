@@ -143,7 +143,7 @@ Public Class Class_hy
     Public Function HY_Add(ByVal Czsm As String) As Boolean
         Try
             With Hyxx
-                CNmain.RunSql_Para("insert into 会员信息 (" & Col_List & ") values (" & Class_Kh.Marks(Col_List) & ")",
+                CNmain.RunSql_Para_Insert("会员信息", Col_List,
                     Nz(.Hykh), Nz(.Xm), .Zk, Nz(.Zjh), Nz(.Sr_Disp), Nz(.Dh), Nz(.Sj), Nz(.Dz), Nz(.Email), Nz(.Qq), Nz(.Lb), Nz(.Pass),
                     .Stop_Flag, .Noyh_Flag, .Knye, .JE_LsWfQk, .JE_Allow_TzXf_Sx, Nz(.Bz), .Creat_Rq, .Xfcs_AlreadyUse, .NewSale_Rq,
                     .SaleTotalJe, .MaxJe, .FdspFdJe, .FdspSaleJe, .Jfds, .Ljjf, .Xfcs_Flag, .Xfcs, .Xfsj_Flag, .Xfsj_Start, .Xfsj_End,
@@ -228,7 +228,7 @@ Public Class Class_hy
     Public Function is_Exist_hykh(ByVal Hykh As String) As Boolean
         If Hykh = "" Then Return False
         Try
-            Return Not IsNothing(Class_Kh.Read_Scalar("select 会员卡号 from 会员信息 where 会员卡号=?", Hykh))
+            Return Not IsNothing(CNmain.RunSql_Para_Scalar("select 会员卡号 from 会员信息 where 会员卡号=?", Hykh))
         Catch ex As Exception
             MsgBox("检查会员卡号出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return False
@@ -310,10 +310,10 @@ Public Class Class_hy
             Dim Like_Val As String = "%" & Nz(Hykh) & "%"
             Dim Dt As DataTable
             If Find_Mode = "综合查询" Then
-                Dt = Class_Kh.Load_Dt("select 会员卡号,姓名,手机,联系电话,会员类别,卡内余额,积分点数 from 会员信息 where 会员卡号 like ? or 姓名 like ? or 手机 like ? or 联系电话 like ? order by 会员卡号",
+                Dt = CNmain.RunSql_Para_Table("select 会员卡号,姓名,手机,联系电话,会员类别,卡内余额,积分点数 from 会员信息 where 会员卡号 like ? or 姓名 like ? or 手机 like ? or 联系电话 like ? order by 会员卡号",
                                       Like_Val, Like_Val, Like_Val, Like_Val)
             Else
-                Dt = Class_Kh.Load_Dt("select 会员卡号,姓名,手机,联系电话,会员类别,卡内余额,积分点数 from 会员信息 where 会员卡号 like ? order by 会员卡号", Like_Val)
+                Dt = CNmain.RunSql_Para_Table("select 会员卡号,姓名,手机,联系电话,会员类别,卡内余额,积分点数 from 会员信息 where 会员卡号 like ? order by 会员卡号", Like_Val)
             End If
             If Dt.Rows.Count = 1 Then Return OC_DbFiledVal_Ret_StrVal(Dt.Rows(0)("会员卡号"))
             Dim Sel As String = Mdl_Dwxx_Select.Select_Dt_Row("选择会员", Dt, "会员卡号")
@@ -341,7 +341,7 @@ Public Class Class_hy
     Public Function Is_Xgsp_Flag(ByVal Hykh As String) As Boolean
         If Hykh = "" Then Return False
         Try
-            Return Not IsNothing(Class_Kh.Read_Scalar("select top 1 商品编号 from 会员限购商品 where 会员卡号=?", Hykh))
+            Return Not IsNothing(CNmain.RunSql_Para_Scalar("select top 1 商品编号 from 会员限购商品 where 会员卡号=?", Hykh))
         Catch ex As Exception
             MsgBox("读取会员限购商品出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return False
@@ -351,7 +351,7 @@ Public Class Class_hy
     ''' <summary>True when the product is one the member may buy (listed for him in 会员限购商品).</summary>
     Public Function Check_Xgsp_spbh(ByVal Hykh As String, ByVal Spbh As String) As Boolean
         Try
-            Return Not IsNothing(Class_Kh.Read_Scalar("select 商品编号 from 会员限购商品 where 会员卡号=? and 商品编号=?", Nz(Hykh), Nz(Spbh)))
+            Return Not IsNothing(CNmain.RunSql_Para_Scalar("select 商品编号 from 会员限购商品 where 会员卡号=? and 商品编号=?", Nz(Hykh), Nz(Spbh)))
         Catch ex As Exception
             MsgBox("读取会员限购商品出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return False
@@ -429,16 +429,16 @@ Public Class Class_hy
                 Case "会员折扣"
                     Ret_Zk = Hyxx.Zk
                 Case "会员类别折扣"
-                    Dim v As Object = Class_Kh.Read_Scalar("select 折扣 from 会员类别 where 类别名称=?", Nz(Hyxx.Lb))
+                    Dim v As Object = CNmain.RunSql_Para_Scalar("select 折扣 from 会员类别 where 类别名称=?", Nz(Hyxx.Lb))
                     If IsNothing(v) Then Return False
                     Ret_Zk = OC_DbFiledVal_Ret_DecimalVal(v)
                 Case "商品会员类别折扣"
-                    Dim v As Object = Class_Kh.Read_Scalar("select 折扣 from sp会员折扣 where 商品编号=? and 会员类别=?", Nz(Spbh), Nz(Hyxx.Lb))
+                    Dim v As Object = CNmain.RunSql_Para_Scalar("select 折扣 from sp会员折扣 where 商品编号=? and 会员类别=?", Nz(Spbh), Nz(Hyxx.Lb))
                     If IsNothing(v) OrElse OC_DbFiledVal_Ret_DecimalVal(v) = 0 Then Return False
                     Ret_Zk = OC_DbFiledVal_Ret_DecimalVal(v)
                 Case "商品会员类别定价"
                     ' 折扣 holds the category's unit price here.
-                    Dim v As Object = Class_Kh.Read_Scalar("select 折扣 from sp会员折扣 where 商品编号=? and 会员类别=?", Nz(Spbh), Nz(Hyxx.Lb))
+                    Dim v As Object = CNmain.RunSql_Para_Scalar("select 折扣 from sp会员折扣 where 商品编号=? and 会员类别=?", Nz(Spbh), Nz(Hyxx.Lb))
                     If IsNothing(v) OrElse OC_DbFiledVal_Ret_DecimalVal(v) = 0 Then Return False
                     Ret_Dj = OC_DbFiledVal_Ret_DecimalVal(v)
                 Case "商品打折"
@@ -512,9 +512,9 @@ Public Class Class_hy
     ''' </summary>
     Public Function Get_jfbl_spbh(ByVal Spbh As String) As Decimal
         Try
-            Dim Lb As String = OC_DbFiledVal_Ret_StrVal(Class_Kh.Read_Scalar("select 类别 from 新商品信息 where 商品编号=?", Nz(Spbh)))
+            Dim Lb As String = OC_DbFiledVal_Ret_StrVal(CNmain.RunSql_Para_Scalar("select 类别 from 新商品信息 where 商品编号=?", Nz(Spbh)))
             If Lb = "" Then Return 0
-            Return OC_DbFiledVal_Ret_DecimalVal(Class_Kh.Read_Scalar("select 积分比率 from 类别积分设置表 where 项目=? and 类别编号=?", "商品", Lb))
+            Return OC_DbFiledVal_Ret_DecimalVal(CNmain.RunSql_Para_Scalar("select 积分比率 from 类别积分设置表 where 项目=? and 类别编号=?", "商品", Lb))
         Catch ex As Exception
             MsgBox("读取 类别积分设置表 出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return 0
@@ -529,7 +529,7 @@ Public Class Class_hy
         Try
             Dim Lb As String = OC_DbFiledVal_Ret_StrVal(Read_Hy_Val(Hykh, "会员类别"))
             If Lb = "" Then Return 0
-            Return OC_DbFiledVal_Ret_DecimalVal(Class_Kh.Read_Scalar("select 积分比率 from 类别积分设置表 where 项目=? and 类别编号=?", "会员", Lb))
+            Return OC_DbFiledVal_Ret_DecimalVal(CNmain.RunSql_Para_Scalar("select 积分比率 from 类别积分设置表 where 项目=? and 类别编号=?", "会员", Lb))
         Catch ex As Exception
             MsgBox("读取 类别积分设置表 出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return 0
@@ -747,7 +747,7 @@ Public Class Class_hy
     Private Function Read_Hy_Val(ByVal Hykh As String, ByVal Col As String) As Object
         If Hykh = "" Then Return Nothing
         Try
-            Return Class_Kh.Read_Scalar("select [" & Col & "] from 会员信息 where 会员卡号=?", Hykh)
+            Return CNmain.RunSql_Para_Scalar("select [" & Col & "] from 会员信息 where 会员卡号=?", Hykh)
         Catch ex As Exception
             MsgBox("读取会员信息出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return Nothing

@@ -1,5 +1,4 @@
 Option Compare Text
-Imports System.Data.OleDb
 ''' <summary>
 ''' The start: the system database and its settings, the main database and its shared settings,
 ''' the schema upgrade, an employee's sign-in, then the main window.
@@ -22,13 +21,7 @@ Module Mdl_启动
     Public Function Sign_In(ByVal Enter As frmenter) As Boolean
         If Enter.ShowDialog() <> DialogResult.OK Then Return False
         OC_Curr_Gh = Enter.Cmbgh.Text
-        Dim Rs As OleDbDataReader = Nothing
-        Try
-            Rs = CNmain.RunSql_Para_Reader("select 管理员 from 员工信息 where 工号=?", OC_Curr_Gh)
-            Admin_Flag = Rs.Read AndAlso OC_DbFiledVal_Ret_BooleanVal(Rs("管理员"))
-        Finally
-            If Not IsNothing(Rs) Then Rs.Close()
-        End Try
+        Admin_Flag = OC_DbFiledVal_Ret_BooleanVal(CNmain.RunSql_Para_Scalar("select 管理员 from 员工信息 where 工号=?", OC_Curr_Gh))
         Return True
     End Function
 End Module

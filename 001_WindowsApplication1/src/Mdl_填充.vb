@@ -63,10 +63,10 @@ Module Mdl_填充
                 SysVal_Store_name = Read_Str_List("select 名称 from 门店信息 order by 编号", "名称")
             End If
             If Kind = "" Or Kind = "客户" Then
-                SysVal_Khinfo = Read_BhMc_List("select 客户编号 as bh,客户 as mc from 客户信息 order by 客户编号")
+                SysVal_Khinfo = New Class_Kh().Get_Khxx_To_structBhMc()
             End If
             If Kind = "" Or Kind = "供应商" Then
-                SysVal_Gysinfo = Read_BhMc_List("select 供应商编号 as bh,供应商 as mc from 供应商信息 order by 供应商编号")
+                SysVal_Gysinfo = New Class_GYS().Get_gysxx_To_structBhMc()
             End If
         Catch ex As Exception
             MsgBox("读取系统基础数据时出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
@@ -87,21 +87,6 @@ Module Mdl_填充
         Return Ret.ToArray
     End Function
 
-    Private Function Read_BhMc_List(ByVal SqlStr As String) As StructBhMc()
-        Dim Ret As New List(Of StructBhMc)
-        Dim Rs As OleDbDataReader = CNmain.RunSql_Para_Reader(SqlStr)
-        Try
-            Do While Rs.Read
-                Dim x As StructBhMc
-                x.Bh = OC_DbFiledVal_Ret_StrVal(Rs("bh"))
-                x.Mc = OC_DbFiledVal_Ret_StrVal(Rs("mc"))
-                Ret.Add(x)
-            Loop
-        Finally
-            Rs.Close()
-        End Try
-        Return Ret.ToArray
-    End Function
     ''' <summary>The items of one list kept in 类别 (项目 = Xm), in 顺序 order.</summary>
     Public Function Read_Lb_List(ByVal Xm As String) As String()
         Return Read_Str_List("select 类别 from 类别 where 项目=? order by 顺序", "类别", Xm)

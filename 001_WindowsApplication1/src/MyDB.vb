@@ -69,6 +69,29 @@ Public Class MyDB
         Return NewCommand(SQLstr, Values).ExecuteReader()
     End Function
 
+    ''' <summary>The first column of the first row of a ? parameter select, Nothing when there is no row.</summary>
+    Public Function RunSql_Para_Scalar(ByVal SQLstr As String, ByVal ParamArray Values() As Object) As Object
+        Using Reader As OleDbDataReader = RunSql_Para_Reader(SQLstr, Values)
+            If Not Reader.Read() Then Return Nothing
+            Return Reader(0)
+        End Using
+    End Function
+
+    ''' <summary>Loads a ? parameter select into a DataTable.</summary>
+    Public Function RunSql_Para_Table(ByVal SQLstr As String, ByVal ParamArray Values() As Object) As DataTable
+        Dim Dt As New DataTable
+        Using Reader As OleDbDataReader = RunSql_Para_Reader(SQLstr, Values)
+            Dt.Load(Reader)
+        End Using
+        Return Dt
+    End Function
+
+    ''' <summary>Inserts one row: Cols is the comma list of columns, Values their values in that order.</summary>
+    Public Function RunSql_Para_Insert(ByVal Table As String, ByVal Cols As String, ByVal ParamArray Values() As Object) As Integer
+        Dim Marks As String = String.Join(",", Enumerable.Repeat("?", Cols.Split(","c).Length))
+        Return RunSql_Para("insert into [" & Table & "] (" & Cols & ") values (" & Marks & ")", Values)
+    End Function
+
     Public Sub BeginTransaction()
         Tran = Conn.BeginTransaction()
     End Sub

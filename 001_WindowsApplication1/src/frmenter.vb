@@ -24,15 +24,8 @@ Public Class frmenter
     End Sub
 
     Private Sub btnok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnok.Click
-        Dim Rs As OleDbDataReader = Nothing
-        Dim Pass_OK As Boolean
-        Try
-            Rs = CNmain.RunSql_Para_Reader("select 密码 from 员工信息 where 工号=? and 停用=?", Cmbgh.Text, False)
-            Pass_OK = Rs.Read AndAlso OC_DbFiledVal_Ret_StrVal(Rs("密码")) = TxtPass.Text
-        Finally
-            If Not IsNothing(Rs) Then Rs.Close()
-        End Try
-        If Not Pass_OK Then
+        Dim Pass As Object = CNmain.RunSql_Para_Scalar("select 密码 from 员工信息 where 工号=? and 停用=?", Cmbgh.Text, False)
+        If Pass Is Nothing OrElse OC_DbFiledVal_Ret_StrVal(Pass) <> TxtPass.Text Then
             MessageBox.Show("工号或密码不正确！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             TxtPass.Focus()
             Exit Sub

@@ -52,6 +52,6 @@ Public Class PartnerTests
         Assert.True(Hy.Jf_Add_Dec("H001", -20, Now, Class_hy.Jf_Add_Dec_Ywlx.UseJf, "", True))
         Assert.Equal(30D, Hy.HY_Read_jf_kyuse("H001"))
         ' Only earned points count towards the accumulated total that the upgrade recomputes.
-        Assert.Equal(50D, CDec(Scalar(CNmain, "select sum(积分变化) from 会员积分表 where 会员卡号='H001' and 积分变化>0")))
+        Assert.Equal(50D, CDec(CNmain.RunSql_Para_Scalar("select sum(积分变化) from 会员积分表 where 会员卡号='H001' and 积分变化>0")))
     End Sub
 End Class

@@ -36,15 +36,4 @@ Public Module TestDb
         System_Init_Val()
         Return Folder
     End Function
-
-    ''' <summary>Reads one value with the program's own reader.</summary>
-    Public Function Scalar(ByVal Db As MyDB, ByVal SQLstr As String) As Object
-        Dim Reader = Db.RunSql_Para_Reader(SQLstr)
-        Try
-            If Not Reader.Read() Then Return Nothing
-            Return Reader(0)
-        Finally
-            Reader.Close()
-        End Try
-    End Function
 End Module

@@ -20,12 +20,6 @@ Namespace MyDJ
             Return CDate(Val).ToString(OC_format_DateTime)
         End Function
 
-        ''' <summary>Inserts one row; Cols is the comma list of columns, Vals their values in that order.</summary>
-        Private Sub Insert_Row(ByVal Table As String, ByVal Cols As String, ByVal ParamArray Vals() As Object)
-            Dim Marks As String = String.Join(",", Enumerable.Repeat("?", Cols.Split(","c).Length))
-            CNmain.RunSql_Para("insert into [" & Table & "] (" & Cols & ") values (" & Marks & ")", Vals)
-        End Sub
-
         ''' <summary>
         ''' Rounds an amount to the decimals of the price format LOA_Str_dj_xsd ("0.00" by default),
         ''' half away from zero: 12.50 × 3 × 0.9 = 33.75, 10 × 0.333 = 3.33.
@@ -39,7 +33,7 @@ Namespace MyDJ
         Public Function LSD_ADD_ZB(ByVal ZB As _DJStruct_Lsd_ZB) As Boolean
             Try
                 With ZB
-                    Insert_Row("零售总表", "单据编号,日期,仓库,退货,会员卡号,结算方式,业务员,工号,门店名称,机器编号," &
+                    CNmain.RunSql_Para_Insert("零售总表", "单据编号,日期,仓库,退货,会员卡号,结算方式,业务员,工号,门店名称,机器编号," &
                                "合计零售价金额,合计金额,合计优惠金额,合计数量,合计商品种类,合计成本金额,合计返点金额,合计代销金额,合计返点商品合计金额," &
                                "合计毛利金额,合计毛利率,客户给付,找零金额,找零方式,找零卡号,单据备注,活动类型,活动名称,会员欠款,打印,打印时间",
                                Txt(.djbh), .rq, Txt(.ck), Txt(.Th), Txt(.hykh), Txt(.jsfs), Txt(.ywy), Txt(.gh), Txt(.StoreName), Txt(.Jqbh),
@@ -57,7 +51,7 @@ Namespace MyDJ
         Public Function LSD_ADD_MX(ByVal MX As _DJStruct_Lsd_MX) As Boolean
             Try
                 With MX
-                    Insert_Row("零售明细表", "单据编号,商品编号,数量,单价,折扣,折后单价,金额,活动名称,活动类型,成本单价,成本金额,序列号," &
+                    CNmain.RunSql_Para_Insert("零售明细表", "单据编号,商品编号,数量,单价,折扣,折后单价,金额,活动名称,活动类型,成本单价,成本金额,序列号," &
                                "商品返点率,商品返点金额,代销点数,代销金额,毛利金额,毛利率,零售价,零售价金额,优惠金额,已退货数",
                                Txt(.djbh), Txt(.spbh), .sl, .dj, .zk, .zkdj, .je, Txt(.Hdname), Txt(.Hdtype), .cbdj, .cbje, Txt(.Xlh),
                                .fdl, .fdje, .Dxds, .Dxje, .mlje, .mll, .lsj, .lsjje, .yhje, .Already_Thsl)
@@ -75,7 +69,7 @@ Namespace MyDJ
         Public Function PFD_ADD_ZB(ByVal ZB As _DJStruct_Pfd_ZB, ByVal Save_Type As String) As Boolean
             Try
                 With ZB
-                    Insert_Row(IIf(Save_Type = YwDj_Type.Pf_ydd, "批发待审核单总表", "批发总表"),
+                    CNmain.RunSql_Para_Insert(IIf(Save_Type = YwDj_Type.Pf_ydd, "批发待审核单总表", "批发总表"),
                                "单据编号,日期,业务类型,客户编号,客户流水号,当日流水号,仓库,单据备注,工号,业务员,合计数量,合计金额,去零,已收款,应收款,收款期限," &
                                "合计成本金额,合计返点金额,合计代销金额,合计毛利金额,合计毛利率,结算方式,退货,作废,价格类型,门店名称,机器编号,打印,打印时间,提货进度",
                                Txt(.djbh), .rq, Txt(.Dj_Type), Txt(.khbh), .khlsh, .drlsh, Txt(.ck), Txt(.djbz), Txt(.gh), Txt(.ywy), .hjsl, .hjje, .hjql, .hjysje, .hjyszk, .skqx_date,
@@ -95,7 +89,7 @@ Namespace MyDJ
         Public Function PFD_ADD_MXB(ByVal MX As _DJStruct_Pfd_MX, ByVal Save_Type As String, ByVal Dj_Type As String) As Boolean
             Try
                 With MX
-                    Insert_Row(IIf(Save_Type = YwDj_Type.Pf_ydd, "批发待审核单明细表", "批发明细表"),
+                    CNmain.RunSql_Para_Insert(IIf(Save_Type = YwDj_Type.Pf_ydd, "批发待审核单明细表", "批发明细表"),
                                "单据编号,商品编号,数量,单价,折扣,折后单价,金额,备注,序列号,成本单价,成本金额,返点率,返点金额,代销点数,代销金额,毛利金额,毛利率,提货数量,提货日期",
                                Txt(.djbh), Txt(.spbh), .sl, .dj, .zk, .zkdj, .je, Txt(.bz), Txt(.Xlh), .cbdj, .cbje, .fdl, .fdje, .Dxds, .Dxje, .mlje, .mll, .thsl, Txt(.thrq))
                 End With
@@ -110,7 +104,7 @@ Namespace MyDJ
         Public Function JHD_ADD_ZB(ByVal ZB As _DJStruct_Jhd_ZB, ByVal Save_Type As String) As Boolean
             Try
                 With ZB
-                    Insert_Row(IIf(Save_Type = YwDj_Type.Jh_ydd, "进货待审核单总表", "进货总表"),
+                    CNmain.RunSql_Para_Insert(IIf(Save_Type = YwDj_Type.Jh_ydd, "进货待审核单总表", "进货总表"),
                                "单据编号,日期,业务类型,供应商编号,供应商流水号,当日流水号,仓库,单据备注,工号,合计数量,合计金额,去零,已付款,应付款,付款期限," &
                                "结算方式,退货,作废,价格类型,门店名称,机器编号,打印,打印时间",
                                Txt(.djbh), .rq, Txt(.Dj_Type), Txt(.gysbh), .gyslsh, .drlsh, Txt(.ck), Txt(.djbz), Txt(.gh), .hjsl, .hjje, .hjql, .hjyfje, .hjyfzk, .fkqx_date,
@@ -130,7 +124,7 @@ Namespace MyDJ
         Public Function JHD_ADD_MXB(ByVal MX As _DJStruct_Jhd_MX, ByVal Save_Type As String, ByVal Dj_Type As String) As Boolean
             Try
                 With MX
-                    Insert_Row(IIf(Save_Type = YwDj_Type.Jh_ydd, "进货待审核单明细表", "进货明细表"),
+                    CNmain.RunSql_Para_Insert(IIf(Save_Type = YwDj_Type.Jh_ydd, "进货待审核单明细表", "进货明细表"),
                                "单据编号,商品编号,数量,单价,折扣,折后单价,金额,货架号,备注,序列号,生产日期,到期日期,保质期,保质期单位",
                                Txt(.djbh), Txt(.spbh), .sl, .dj, .zk, .zkdj, .je, Txt(.hjh), Txt(.bz), Txt(.Xlh), Txt(.scrq), Txt(.Dqrq), .Bzq, Txt(.Bzqdw))
                 End With
@@ -147,7 +141,7 @@ Namespace MyDJ
         Public Function Crjjr_Add(ByVal Rec As _DJStruct_Crjjr) As Boolean
             Try
                 With Rec
-                    Insert_Row("出入金记录", "单据类型,单据类型_单据编号,日期,工号,业务员,会员卡号,结算方式,金额,备注,经手人,门店名称,机器编号",
+                    CNmain.RunSql_Para_Insert("出入金记录", "单据类型,单据类型_单据编号,日期,工号,业务员,会员卡号,结算方式,金额,备注,经手人,门店名称,机器编号",
                                Txt(.DjType), Txt(.DjType_djbh), .Rq, Txt(.gh), Txt(.Ywy), Txt(.Hykh), Txt(.Jsfs), .je, Txt(.Bz), Txt(.Jsr), Txt(.StoreName), Txt(.Jqbh))
                 End With
                 Return True
@@ -163,7 +157,7 @@ Namespace MyDJ
         Public Function SKD_ADD_ZB(ByVal ZB As _DJStruct_Skd_ZB) As Boolean
             Try
                 With ZB
-                    Insert_Row("收款单", "单据编号,日期,单据类型,单据类型_单据编号,单位类型,单位类型_单位编号,单据金额,收款金额,去零金额,从预收款中扣除," &
+                    CNmain.RunSql_Para_Insert("收款单", "单据编号,日期,单据类型,单据类型_单据编号,单位类型,单位类型_单位编号,单据金额,收款金额,去零金额,从预收款中扣除," &
                                "结算方式,经手人,备注,门店名称,机器编号,作废,操作说明",
                                Txt(.djbh), .Rq, Txt(.DjType), Txt(.DjType_djbh), Txt(.DwType), Txt(.DwType_Dwbh), .DjJe, .Skje, .Qlje, .Dec_YSkje,
                                Txt(.Jsfs), Txt(.Jsr), Txt(.Bz), Txt(.StoreName), Txt(.Jqbh), Txt(.ZF_state), Txt(.cz_bz))
@@ -179,7 +173,7 @@ Namespace MyDJ
         Public Function SKD_ADD_MX(ByVal MX As _DJStruct_Skd_mx) As Boolean
             Try
                 With MX
-                    Insert_Row("收款单明细", "单据编号,序号,日期,收款期限,总金额,原欠款金额,本次收款,本次去零,余下欠款,业务类型,业务类型_单据编号",
+                    CNmain.RunSql_Para_Insert("收款单明细", "单据编号,序号,日期,收款期限,总金额,原欠款金额,本次收款,本次去零,余下欠款,业务类型,业务类型_单据编号",
                                Txt(.djbh), .Xh, .Rq, Date_Txt(.Skqx), .Zje, .Sou_Qkje, .Bcskje, .BcQlje, .New_Qkje, Txt(.Ywlx), Txt(.Ywlx_djbh))
                 End With
                 Return True
@@ -223,27 +217,36 @@ Namespace MyDJ
         ''' (negated), so the receivable is as before they were saved.
         ''' </summary>
         Public Function Skd_Del(ByVal DjType As String, ByVal DjType_djbh As String) As Boolean
+            Return Sfkd_Del("收款单", "收款金额", "从预收款中扣除", YwDj_DwType.Kh, AddressOf New Class_Kh().Kh_Je_Chg, DjType, DjType_djbh)
+        End Function
+
+        ''' <summary>
+        ''' Deletes the receipt (收款单) or payment slip (付款单) written for a document, with its
+        ''' lines and 出入金记录, giving the customer's or supplier's totals back through Je_Chg.
+        ''' </summary>
+        Private Function Sfkd_Del(ByVal Table As String, ByVal Je_Col As String, ByVal Yje_Col As String, ByVal DwType As String,
+                                  ByVal Je_Chg As Func(Of String, Decimal, Decimal, Decimal, Decimal, Boolean),
+                                  ByVal DjType As String, ByVal DjType_djbh As String) As Boolean
             Dim Rd As OleDb.OleDbDataReader = Nothing
             Try
-                Dim Skd As New List(Of Object())
-                Rd = CNmain.RunSql_Para_Reader("select 单据编号,单位类型,单位类型_单位编号,单据金额,收款金额,从预收款中扣除,去零金额 from 收款单 where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
+                Dim Rows As New List(Of Object())
+                Rd = CNmain.RunSql_Para_Reader("select 单据编号,单位类型,单位类型_单位编号,单据金额," & Je_Col & "," & Yje_Col & ",去零金额 from " & Table & " where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
                 While Rd.Read
-                    Skd.Add(New Object() {Rd("单据编号"), Rd("单位类型"), Rd("单位类型_单位编号"), Rd("单据金额"), Rd("收款金额"), Rd("从预收款中扣除"), Rd("去零金额")})
+                    Rows.Add(New Object() {Rd("单据编号"), Rd("单位类型"), Rd("单位类型_单位编号"), Rd("单据金额"), Rd(Je_Col), Rd(Yje_Col), Rd("去零金额")})
                 End While
                 Rd.Close()
-                Dim Kh As New Class_Kh
-                For Each R As Object() In Skd
-                    If OC_DbFiledVal_Ret_StrVal(R(1)) = YwDj_DwType.Kh Then
-                        If Not Kh.Kh_Je_Chg(OC_DbFiledVal_Ret_StrVal(R(2)), -OC_DbFiledVal_Ret_DecimalVal(R(3)), -OC_DbFiledVal_Ret_DecimalVal(R(4)),
-                                            -OC_DbFiledVal_Ret_DecimalVal(R(5)), -OC_DbFiledVal_Ret_DecimalVal(R(6))) Then Return False
+                For Each R As Object() In Rows
+                    If OC_DbFiledVal_Ret_StrVal(R(1)) = DwType Then
+                        If Not Je_Chg(OC_DbFiledVal_Ret_StrVal(R(2)), -OC_DbFiledVal_Ret_DecimalVal(R(3)), -OC_DbFiledVal_Ret_DecimalVal(R(4)),
+                                      -OC_DbFiledVal_Ret_DecimalVal(R(5)), -OC_DbFiledVal_Ret_DecimalVal(R(6))) Then Return False
                     End If
-                    CNmain.RunSql_Para("delete from 收款单明细 where 单据编号=?", OC_DbFiledVal_Ret_StrVal(R(0)))
+                    CNmain.RunSql_Para("delete from " & Table & "明细 where 单据编号=?", OC_DbFiledVal_Ret_StrVal(R(0)))
                 Next
-                CNmain.RunSql_Para("delete from 收款单 where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
+                CNmain.RunSql_Para("delete from " & Table & " where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
                 CNmain.RunSql_Para("delete from 出入金记录 where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
                 Return True
             Catch ex As Exception
-                MessageBox.Show("删除收款单失败！单号:" & DjType_djbh & vbCrLf & ex.Message)
+                MessageBox.Show("删除" & Table & "失败！单号:" & DjType_djbh & vbCrLf & ex.Message)
                 Return False
             Finally
                 If Rd IsNot Nothing Then Rd.Close()
@@ -256,7 +259,7 @@ Namespace MyDJ
         Public Function FKD_ADD_ZB(ByVal ZB As _DJStruct_Fkd_ZB) As Boolean
             Try
                 With ZB
-                    Insert_Row("付款单", "单据编号,日期,单据类型,单据类型_单据编号,单位类型,单位类型_单位编号,单据金额,付款金额,去零金额,从预付款中扣除," &
+                    CNmain.RunSql_Para_Insert("付款单", "单据编号,日期,单据类型,单据类型_单据编号,单位类型,单位类型_单位编号,单据金额,付款金额,去零金额,从预付款中扣除," &
                                "结算方式,经手人,备注,门店名称,机器编号,作废,操作说明",
                                Txt(.djbh), .Rq, Txt(.DjType), Txt(.DjType_djbh), Txt(.DwType), Txt(.DwType_Dwbh), .DjJe, .Fkje, .Qlje, .Dec_YFkje,
                                Txt(.Jsfs), Txt(.Jsr), Txt(.Bz), Txt(.StoreName), Txt(.Jqbh), Txt(.ZF_state), Txt(.cz_bz))
@@ -272,7 +275,7 @@ Namespace MyDJ
         Public Function FKD_ADD_MX(ByVal MX As _DJStruct_Fkd_mx) As Boolean
             Try
                 With MX
-                    Insert_Row("付款单明细", "单据编号,序号,日期,付款期限,总金额,原欠款金额,本次付款,本次去零,余下欠款,业务类型,业务类型_单据编号",
+                    CNmain.RunSql_Para_Insert("付款单明细", "单据编号,序号,日期,付款期限,总金额,原欠款金额,本次付款,本次去零,余下欠款,业务类型,业务类型_单据编号",
                                Txt(.djbh), .Xh, .Rq, Date_Txt(.Fkqx), .Zje, .Sou_Qkje, .BcFkje, .BcQlje, .New_Qkje, Txt(.Ywlx), Txt(.Ywlx_djbh))
                 End With
                 Return True
@@ -308,36 +311,9 @@ Namespace MyDJ
             End Try
         End Function
 
-        ''' <summary>
-        ''' Deletes the 付款单 written for a document (with its lines and 出入金记录), giving the
-        ''' supplier's totals back: the reverse of Fkd_Add and the supplier's Gys_Je_Chg.
-        ''' </summary>
+        ''' <summary>Deletes the 付款单 written for a document: the supplier's side of Skd_Del.</summary>
         Public Function Fkd_Del(ByVal DjType As String, ByVal DjType_djbh As String) As Boolean
-            Dim Rd As OleDb.OleDbDataReader = Nothing
-            Try
-                Dim Fkd As New List(Of Object())
-                Rd = CNmain.RunSql_Para_Reader("select 单据编号,单位类型,单位类型_单位编号,单据金额,付款金额,从预付款中扣除,去零金额 from 付款单 where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
-                While Rd.Read
-                    Fkd.Add(New Object() {Rd("单据编号"), Rd("单位类型"), Rd("单位类型_单位编号"), Rd("单据金额"), Rd("付款金额"), Rd("从预付款中扣除"), Rd("去零金额")})
-                End While
-                Rd.Close()
-                Dim Gys As New Class_GYS
-                For Each R As Object() In Fkd
-                    If OC_DbFiledVal_Ret_StrVal(R(1)) = YwDj_DwType.Gys Then
-                        If Not Gys.Gys_Je_Chg(OC_DbFiledVal_Ret_StrVal(R(2)), -OC_DbFiledVal_Ret_DecimalVal(R(3)), -OC_DbFiledVal_Ret_DecimalVal(R(4)),
-                                              -OC_DbFiledVal_Ret_DecimalVal(R(5)), -OC_DbFiledVal_Ret_DecimalVal(R(6))) Then Return False
-                    End If
-                    CNmain.RunSql_Para("delete from 付款单明细 where 单据编号=?", OC_DbFiledVal_Ret_StrVal(R(0)))
-                Next
-                CNmain.RunSql_Para("delete from 付款单 where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
-                CNmain.RunSql_Para("delete from 出入金记录 where 单据类型=? and 单据类型_单据编号=?", DjType, DjType_djbh)
-                Return True
-            Catch ex As Exception
-                MessageBox.Show("删除付款单失败！单号:" & DjType_djbh & vbCrLf & ex.Message)
-                Return False
-            Finally
-                If Rd IsNot Nothing Then Rd.Close()
-            End Try
+            Return Sfkd_Del("付款单", "付款金额", "从预付款中扣除", YwDj_DwType.Gys, AddressOf New Class_GYS().Gys_Je_Chg, DjType, DjType_djbh)
         End Function
 #End Region
 
@@ -349,7 +325,7 @@ Namespace MyDJ
         Public Function FYZCD_Add(ByVal Rows() As _DJStruct_FYZCD, ByVal Crjjr_Flag As Boolean) As Boolean
             Try
                 For Each R As _DJStruct_FYZCD In Rows
-                    Insert_Row("费用支出", "单据编号,日期,制单人,经手人,门店名称,机器编号,合计金额,金额,结算方式,发票单号,单据备注,费用类别,摘要",
+                    CNmain.RunSql_Para_Insert("费用支出", "单据编号,日期,制单人,经手人,门店名称,机器编号,合计金额,金额,结算方式,发票单号,单据备注,费用类别,摘要",
                                Txt(R.djbh), R.rq, Txt(R.zdr), Txt(R.jsr), Txt(R.StoreName), Txt(R.Jqbh), R.hjje, R.je, Txt(R.jsfs), Txt(R.fpdh), Txt(R.djbz), Txt(R.zclb), Txt(R.bz))
                     If Crjjr_Flag And R.je <> 0 Then
                         If Not Crjjr_Add(New _DJStruct_Crjjr With {.DjType = YwDj_Type.Fyzc, .DjType_djbh = R.djbh, .Rq = R.rq, .gh = R.zdr, .Ywy = "", .Hykh = "",
@@ -370,7 +346,7 @@ Namespace MyDJ
         Public Function QTSLD_Add(ByVal Rows() As _DJStruct_QTSLd, ByVal Crjjr_Flag As Boolean) As Boolean
             Try
                 For Each R As _DJStruct_QTSLd In Rows
-                    Insert_Row("其它收入", "单据编号,日期,制单人,经手人,门店名称,机器编号,合计金额,金额,结算方式,发票单号,单据备注,收入类别,摘要",
+                    CNmain.RunSql_Para_Insert("其它收入", "单据编号,日期,制单人,经手人,门店名称,机器编号,合计金额,金额,结算方式,发票单号,单据备注,收入类别,摘要",
                                Txt(R.djbh), R.rq, Txt(R.zdr), Txt(R.jsr), Txt(R.StoreName), Txt(R.Jqbh), R.hjje, R.je, Txt(R.jsfs), Txt(R.fpdh), Txt(R.djbz), Txt(R.sllb), Txt(R.bz))
                     If Crjjr_Flag And R.je <> 0 Then
                         If Not Crjjr_Add(New _DJStruct_Crjjr With {.DjType = YwDj_Type.Qtsr, .DjType_djbh = R.djbh, .Rq = R.rq, .gh = R.zdr, .Ywy = "", .Hykh = "",
@@ -389,7 +365,7 @@ Namespace MyDJ
         Public Function CXD_ADD_ZB(ByVal ZB As _DJStruct_CXD_ZB) As Boolean
             Try
                 With ZB
-                    Insert_Row("商品促销单总表", "单据编号,日期,起始时间,终止时间,商品种类,合计数量,合计金额,单据备注,工号,促销门店,有效,合计已销售数量,门店名称,机器编号,只限会员参加",
+                    CNmain.RunSql_Para_Insert("商品促销单总表", "单据编号,日期,起始时间,终止时间,商品种类,合计数量,合计金额,单据备注,工号,促销门店,有效,合计已销售数量,门店名称,机器编号,只限会员参加",
                                Txt(.djbh), .rq, .Rq_Start, .Rq_End, .spzl, .hjsl, .hjje, Txt(.djbz), Txt(.gh), Txt(.Cx_StoreName), .djzt_Flag, .Hj_Already_Sale_SL, Txt(.StoreName), Txt(.Jqbh), .Only_Hy_Flag)
                 End With
                 Return True
@@ -402,7 +378,7 @@ Namespace MyDJ
         Public Function CXD_ADD_MX(ByVal MX As _DJStruct_CXD_MX) As Boolean
             Try
                 With MX
-                    Insert_Row("商品促销单明细表", "单据编号,商品编号,数量,单价,折扣,折后单价,金额,备注,已销售数量",
+                    CNmain.RunSql_Para_Insert("商品促销单明细表", "单据编号,商品编号,数量,单价,折扣,折后单价,金额,备注,已销售数量",
                                Txt(.djbh), Txt(.spbh), .sl, .dj, .zk, .zkdj, .je, Txt(.bz), .Already_Sale_Num)
                 End With
                 Return True
@@ -415,7 +391,7 @@ Namespace MyDJ
         ''' <summary>Marks product Spbh as counted (盘点过) in warehouse Ck.</summary>
         Public Function SP_Pdflag_ADD(ByVal Spbh As String, ByVal Ck As String) As Boolean
             Try
-                Insert_Row("盘点过商品清单", "商品编号,仓库", Txt(Spbh), Txt(Ck))
+                CNmain.RunSql_Para_Insert("盘点过商品清单", "商品编号,仓库", Txt(Spbh), Txt(Ck))
                 Return True
             Catch ex As Exception
                 MessageBox.Show("保存盘点过商品清单失败！商品编号:" & Spbh & vbCrLf & ex.Message)
