@@ -287,7 +287,13 @@ Namespace Global.System.Data.OleDb
             Return CStr(GetValue(ordinal))
         End Function
         Public Overrides Function GetSchemaTable() As DataTable
-            Return R.GetSchemaTable()
+            ' As Jet's reader without KeyInfo: no key or unique columns, so DataTable.Load sets no key
+            ' and the code may drop its id column.
+            Dim T As DataTable = R.GetSchemaTable()
+            For Each Row As DataRow In T.Rows
+                Row("IsKey") = False : Row("IsUnique") = False
+            Next
+            Return T
         End Function
         Public Overrides Function GetEnumerator() As IEnumerator
             Return New DbEnumerator(Me)

@@ -235,17 +235,16 @@ Public Class Class_GYS
     End Sub
 
     ''' <summary>
-    ''' Lets the user pick a supplier from a list (code, name, phones, debt) and returns its code;
-    ''' "" when cancelled.
+    ''' Lets the user pick a supplier in the supplier search (frmgys_Find, single choice) and
+    ''' returns its code; "" when cancelled.
     ''' </summary>
     Public Function Select_Bh() As String
-        Try
-            Dim Dt As DataTable = CNmain.RunSql_Para_Table("select 供应商编号,供应商,类别,电话,手机,总金额-总付款-总预付-总去零 as 应付账款 from 供应商信息 where 停用 is null or 停用=? order by 供应商编号", False)
-            Return Mdl_Dwxx_Select.Select_Dt_Row("选择供应商", Dt, "供应商编号")
-        Catch ex As Exception
-            MsgBox("读取供应商列表出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
-            Return ""
-        End Try
+        Dim Frm As New frmgys_Find
+        Dim Bh As String = ""
+        Frm.Set_Window_Work_State("单选")
+        If Frm.ShowDialog() = DialogResult.OK Then Bh = Get_Gys_BH(Frm.Select_gysmc_2(0))
+        Frm.Dispose()
+        Return Bh
     End Function
 
     ''' <summary>A one-value select as text, "" when there is no row; a message on error.</summary>

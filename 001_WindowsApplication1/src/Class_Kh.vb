@@ -356,64 +356,39 @@ Public Class Class_Kh
     End Sub
 
     ''' <summary>
-    ''' Lets the user pick a customer from a list (code, name, phones, debt) and returns its code;
-    ''' "" when cancelled.
+    ''' Lets the user pick a customer in the customer search (frmkh_Find, single choice) and
+    ''' returns its code; "" when cancelled.
     ''' </summary>
     Public Function Select_Bh() As String
-        Try
-            Dim Dt As DataTable = CNmain.RunSql_Para_Table("select 客户编号,客户,类别,电话,手机,总金额-总收款-总预收-总去零 as 应收账款 from 客户信息 where 停用 is null or 停用=? order by 客户编号", False)
-            Return Mdl_Dwxx_Select.Select_Dt_Row("选择客户", Dt, "客户编号")
-        Catch ex As Exception
-            MsgBox("读取客户列表出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
-            Return ""
-        End Try
+        Dim Frm As New frmkh_Find
+        Dim Bh As String = ""
+        Frm.Set_Window_Work_State("单选")
+        If Frm.ShowDialog() = DialogResult.OK Then Bh = Get_kh_BH(Frm.Select_khmc_2(0))
+        Frm.Dispose()
+        Return Bh
     End Function
 
     ''' <summary>
-    ''' Adds a customer. The customer form (frmkh) is not part of this program yet, so this asks
-    ''' for the code and the name in two input boxes; the rest of the record takes KH_Init's
-    ''' defaults. On success SysVal_Khinfo is reloaded and True returned; False when cancelled or
-    ''' when the code or name is already used.
+    ''' Adds a customer in the customer form (frmkh). On success SysVal_Khinfo is reloaded and
+    ''' True returned; False when cancelled.
     ''' </summary>
     Public Function OPEN_window_KH_Add() As Boolean
-        Dim Bh As String = Trim(InputBox("请输入新客户的编号:", "新增客户"))
-        If Bh = "" Then Return False
-        If Check_Exist_Khbh(Bh) Then
-            MessageBox.Show("客户编号:" & Bh & " 已经存在！")
-            Return False
-        End If
-        Dim Mc As String = Trim(InputBox("请输入新客户的名称:", "新增客户", Bh))
-        If Mc = "" Then Return False
-        If Check_Exist_Khmc(Mc) Then
-            MessageBox.Show("客户名称:" & Mc & " 已经存在！")
-            Return False
-        End If
-        KH_Init(Khxx)
-        Khxx.Khbh = Bh
-        Khxx.Khmc = Mc
-        If Not KH_Add("新增客户") Then Return False
-        SysVal_Khinfo = Get_Khxx_To_structBhMc()
-        Return True
+        Dim Frm As New frmkh("")
+        Dim Ok As Boolean = (Frm.ShowDialog() = DialogResult.OK)
+        Frm.Dispose()
+        If Ok Then SysVal_Khinfo = Get_Khxx_To_structBhMc()
+        Return Ok
     End Function
 
-    ''' <summary>
-    ''' Shows one customer. The customer form (frmkh) is not part of this program yet, so the
-    ''' record is shown as text in a message box. False when there is no such customer.
-    ''' </summary>
+    ''' <summary>Shows one customer in the customer form (frmkh). False when there is no such customer.</summary>
     Public Function OPEN_window_KH_Look(ByVal Khbh As String) As Boolean
-        If Khbh = "" OrElse Not KH_Read(Khbh, "") Then
+        If Khbh = "" OrElse Not Check_Exist_Khbh(Khbh) Then
             MessageBox.Show("请选择一个已存在的客户！")
             Return False
         End If
-        With Khxx
-            Dim s As String = "客户编号: " & .Khbh & vbCrLf & "客户名称: " & .Khmc & vbCrLf & "类别: " & .Lb & vbCrLf &
-                "联系人: " & .Lxr(0).Xm & vbCrLf & "电话: " & .Dh & vbCrLf & "手机: " & .Sj & vbCrLf & "传真: " & .Cz & vbCrLf &
-                "地址: " & .Dz & vbCrLf & "税号: " & .Sh & vbCrLf & "信用等级: " & .Xydj & vbCrLf &
-                "总金额: " & .Zje.ToString(LOA_Str_dj_xsd) & vbCrLf & "总收款: " & .Zsk.ToString(LOA_Str_dj_xsd) & vbCrLf &
-                "应收账款: " & .Zyis.ToString(LOA_Str_dj_xsd) & vbCrLf & "欠款上限: " & .Qksx.ToString(LOA_Str_dj_xsd) & vbCrLf &
-                "单价取值: " & .Dj_Val_type & vbCrLf & "停用: " & IIf(.Stop_Flag, "是", "否") & vbCrLf & "备注: " & .Bz
-            MessageBox.Show(s, "查看客户")
-        End With
+        Dim Frm As New frmkh(Khbh)
+        Frm.ShowDialog()
+        Frm.Dispose()
         Return True
     End Function
 
@@ -424,7 +399,7 @@ Public Class Class_Kh
     End Function
 End Class
 
-''' <summary>The plain pick-a-row list used by Select_Bh of customers and suppliers and by Class_hy.Get_Simp_Hykh.</summary>
+''' <summary>The plain pick-a-row list used by Class_GYS.Select_Bh and by Class_hy.Get_Simp_Hykh.</summary>
 Friend Module Mdl_Dwxx_Select
     ''' <summary>
     ''' Shows the rows of Dt in a read-only grid; Enter, a double-click or 确定 picks the current

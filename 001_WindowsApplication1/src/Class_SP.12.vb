@@ -495,6 +495,25 @@ Partial Public Class Class_SP
     End Function
 
 
+    ''' <summary>
+    ''' Writes one line of a 盘点单 (with the document's header and totals) into the table named
+    ''' by Ywdj_Type (盘点单 or 盘点待审核单). Stock and the ledger are left to the caller.
+    ''' </summary>
+    Friend Function PDD_ADD(ByVal Rec As Mdl_金额_收款单_付款单._DJStruct_PDD, ByVal Ywdj_Type As String) As Boolean
+        Try
+            With Rec
+                CNmain.RunSql_Para_Insert(Ywdj_Type, "单据编号,日期,仓库,盘点方式,合计数量,合计金额,合计盘点前数量,合计盘点前金额,合计盈亏数量,合计盈亏金额," &
+                                          "商品编号,成本单价,数量,金额,盘点前数量,盘点前金额,盈亏数量,盈亏金额,备注,单据备注,工号,门店名称,机器编号,作废",
+                                          .djbh & "", .Rq, .Ck & "", .PD_MODE & "", .Hjsl, .Hjje, .HjPdqsl, .HjPdqje, .HjYksl, .HjYkje,
+                                          .Spbh & "", .Cbdj, .sl, .je, .Pdqsl, .Pdqje, .Yksl, .Ykje, .bz & "", .DjBz & "", .Gh & "", .StoreName & "", .Jqbh & "", .Djzt & "")
+            End With
+            Return True
+        Catch ex As Exception
+            MsgBox("保存盘点单失败！单号:" & Rec.djbh & " 商品编号:" & Rec.Spbh & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+            Return False
+        End Try
+    End Function
+
     Public Function SP_KCSL_Chg(ByVal Spbh As String, ByVal CK As String, ByVal NewSL As Decimal) As Boolean
 
         Try

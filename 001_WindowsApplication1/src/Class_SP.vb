@@ -69,7 +69,7 @@ Partial Public Class Class_SP
             Dim frmDoc_splib As New frmDoc_splib(edit_flag)
 
             If frmDoc_splib Is Nothing OrElse frmDoc_splib.IsDisposed Then
-                Return 0
+                Return ""
             End If
 
             ' If the form cannot display the returned rows, this is treated the same as the
@@ -87,7 +87,7 @@ Partial Public Class Class_SP
 
         Catch ex As Exception
             MessageBox.Show("从书库获取信息失败-Check_Lib_Add!" & vbCrLf & ex.Message)
-            Return 0
+            Return ""
         End Try
 
     End Function

@@ -12,7 +12,7 @@ Partial Public Class FrmDoc_Tool_Chg
         Return Convert.ToString(val).Replace("'", "''")
     End Function
 
-    Private Sub btnchgfdjg_flag_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchgfdjg_flag_Click(sender As System.Object, e As System.EventArgs) Handles btnchgfdjg_flag.Click
         ' Only existing branch rows change. Nothing is inserted for products the branch lacks.
         If cmbfdjg_sou.Text = "" Then
             MessageBox.Show("请先选择一个更改的分店名称")
@@ -33,7 +33,7 @@ Partial Public Class FrmDoc_Tool_Chg
             MessageBox.Show("更改失败！" & vbCrLf & ex.Message)
         End Try
     End Sub
-    Private Sub btnchgfdjg_jgAndZk_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchgfdjg_jgAndZk_Click(sender As System.Object, e As System.EventArgs) Handles btnchgfdjg_jgAndZk.Click
         If cmbfdjg_sou.Text = "" Then
             MessageBox.Show("请先选择一个更改的分店名称")
             cmbfdjg_sou.Focus()
@@ -111,7 +111,7 @@ Partial Public Class FrmDoc_Tool_Chg
 
 
     End Sub
-    Private Sub btnhjhchg_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnhjhchg_Click(sender As System.Object, e As System.EventArgs) Handles btnhjh_chg.Click
         Dim ii As Integer
         Dim astr As String
         Try
@@ -135,7 +135,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnhjh_copy_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnhjh_copy_Click(sender As System.Object, e As System.EventArgs) Handles btnhjh_copy.Click
         Dim astr As String = ""
         Dim BH As String = ""
 
@@ -180,11 +180,11 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnclose_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnclose_Click(sender As System.Object, e As System.EventArgs) Handles btnclose.Click
         Me.Close()
 
     End Sub
-    Private Sub btnchgqtsx1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchgqtsx1_Click(sender As System.Object, e As System.EventArgs) Handles btnchgqtsx1.Click
 
         Dim ii As Integer
 
@@ -198,7 +198,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnchggys_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchggys_Click(sender As System.Object, e As System.EventArgs) Handles btnchggys.Click
 
         Dim ii As Integer
 
@@ -218,7 +218,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnchgcd_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchgcd_Click(sender As System.Object, e As System.EventArgs) Handles btnchgcd.Click
 
         Dim ii As Integer
 
@@ -232,7 +232,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnchgpp_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchgpp_Click(sender As System.Object, e As System.EventArgs) Handles btnchgpp.Click
 
         Dim ii As Integer
 
@@ -246,7 +246,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnchg_kcsx_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchg_kcsx_Click(sender As System.Object, e As System.EventArgs) Handles btnchg_kcsx.Click
 
         Dim ii As Integer, dec_val As Decimal
 
@@ -268,7 +268,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnchg_kcxx_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchg_kcxx_Click(sender As System.Object, e As System.EventArgs) Handles btnchg_kcxx.Click
 
         Dim ii As Integer, dec_val As Decimal
 
@@ -290,7 +290,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnchg_zt_cz_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchg_zt_cz_Click(sender As System.Object, e As System.EventArgs) Handles btnchg_zt_cz.Click
 
         Dim ii As Integer
 
@@ -304,7 +304,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnfdjg_lszk_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnfdjg_lszk_Click(sender As System.Object, e As System.EventArgs) Handles btnfdjg_lszk.Click
         Dim ii As Integer
         ' Entry is checked before the loop, so CDec below only sees text this check accepted.
         If MyProg.Mdl_公共子程序.Check_TextBox_To_ZK(txtfdjg_lszk) = False Then
@@ -324,7 +324,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
 
     End Sub
-    Private Sub btnfdjg_hyj_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnfdjg_hyj_Click(sender As System.Object, e As System.EventArgs) Handles btnfdjg_hyj.Click
 
         Dim ii As Integer
 

@@ -75,7 +75,7 @@ Partial Public Class FrmSet_In_old_mdb
                     If IsDBNull(drold("卡密码")) Then
                         .Hyxx.Pass = ""
                     Else
-                        .Hyxx.Pass = EDcode(drold("卡密码"))
+                        .Hyxx.Pass = Frmset_in_old_jxcsoft_mdb.EDcode(drold("卡密码"))
                     End If
 
                     .Hyxx.Stop_Flag = IIf(OC_DbFiledVal_Ret_DecimalVal(drold("停用")) = 1, True, False)

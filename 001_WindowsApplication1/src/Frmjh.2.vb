@@ -4,7 +4,7 @@ Partial Public Class Frmjh
 
     Private YwDjTable As New Class_Ywdj_Table
 
-    Private TempSave_Djbh_Rq As String = ""
+    Private TempSave_Djbh_Rq As String = Now.ToString("yyyyMMddHHmmssfff") '临时单据中本窗口记录的生成日期
 
     Private WithEvents CmbHjh As New ComboBox
     Private WithEvents CmbBzqDw As New ComboBox

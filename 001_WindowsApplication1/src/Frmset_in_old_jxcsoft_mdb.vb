@@ -1503,7 +1503,7 @@ Public Class Frmset_In_old_jxcsoft_mdb
 
     End Sub
 
-    Private Function EDcode(ByVal CharString As String) As String
+    Friend Shared Function EDcode(ByVal CharString As String) As String
         Dim Cs_1 As Integer
         Dim Hold As String
         Dim W_Char As Long

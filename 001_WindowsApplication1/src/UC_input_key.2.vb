@@ -459,7 +459,7 @@ Partial Public Class UC_input_key
     End Sub
 
 
-    Private Sub my_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub my_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         Clear_val()
         ' Mode 2 (dates only for products with a nonzero shelf life) starts with the date panel
         ' hidden, although Set_Windows_state shows it for every nonzero mode; the height is then
@@ -528,7 +528,7 @@ Partial Public Class UC_input_key
         Me.TxtSpbh.Focus()
     End Sub
 
-    Private Sub TxtSpbh_GotFocus(sender As Object, e As System.EventArgs)
+    Private Sub TxtSpbh_GotFocus(sender As Object, e As System.EventArgs) Handles TxtSpbh.GotFocus
         ' sender is used late-bound, so any control wired to this handler must expose BackColor or
         ' a runtime error follows.
         sender.BackColor = Color.AliceBlue

@@ -50,12 +50,12 @@ Partial Public Class UC_input_key
         End If
     End Sub
 
-    Private Sub TxtSpbh_LostFocus(sender As Object, e As System.EventArgs)
+    Private Sub TxtSpbh_LostFocus(sender As Object, e As System.EventArgs) Handles TxtSpbh.LostFocus
         sender.BackColor = Color.White
         Disp_spxx(TxtSpbh.Text)
     End Sub
 
-    Private Sub TxtSpbh_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TxtSpbh_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TxtSpbh.KeyDown
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
             If TxtSpbh.Text = "" Then
                 ' An empty code confirmed by Enter or Down hands over a single empty entry with
@@ -321,7 +321,7 @@ Partial Public Class UC_input_key
         ' Every field is kept, so nothing is left to type.
         Btnok_Click(Btnok, evn)
     End Sub
-    Private Sub Txtsl_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Txtsl_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Txtsl.KeyDown
         Dim Th_sl As Decimal
         Dim sl As Decimal
 
@@ -392,13 +392,13 @@ Partial Public Class UC_input_key
 
     End Sub
 
-    Private Sub my_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub my_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' e can be Nothing, so it is checked before KeyCode.
         If Not IsNothing(e) AndAlso e.KeyCode = Keys.F3 Then
             Call _btnselect()
         End If
     End Sub
-    Private Sub BtnSelect_spbh_Click(sender As Object, e As System.EventArgs)
+    Private Sub BtnSelect_spbh_Click(sender As Object, e As System.EventArgs) Handles BtnSelect_spbh.Click
         Call _btnselect()
     End Sub
     Public Sub _btnselect()

@@ -112,7 +112,7 @@ Partial Public Class UC_input_key
 
 #End Region
 
-    Private Sub Btnok_Click(sender As Object, e As EventArgs)
+    Private Sub Btnok_Click(sender As Object, e As EventArgs) Handles Btnok.Click, Button1.Click
         '录入完毕，将录入的信息返回给父窗体 Ret_Input_Val
 
         If Get_Input_Val() <> True Then
@@ -355,11 +355,11 @@ Partial Public Class UC_input_key
 
     End Sub
 
-    Private Sub btnSet_sp_find_Click(sender As Object, e As EventArgs)
+    Private Sub btnSet_sp_find_Click(sender As Object, e As EventArgs) Handles btnSet_sp_find.Click, Button2.Click
         ContextMenuStrip1.Show(MousePosition.X, MousePosition.Y)
     End Sub
 
-    Private Sub 商品录入时的筛选设置ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 商品录入时的筛选设置ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 商品录入时的筛选设置ToolStripMenuItem.Click
         Dim frmset_sp_find As FrmSet_sp_find
 
         frmset_sp_find = New FrmSet_sp_find
@@ -374,7 +374,7 @@ Partial Public Class UC_input_key
         TxtSpbh.Focus()
     End Sub
 
-    Private Sub txtdj_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtdj_KeyDown(sender As Object, e As KeyEventArgs) Handles txtdj.KeyDown
         ' Enter or Down moves to the next visible field whose "default" box is unchecked; fields
         ' with the box checked are skipped.
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
@@ -423,7 +423,7 @@ Partial Public Class UC_input_key
         End If
     End Sub
 
-    Private Sub txtzk_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtzk_KeyDown(sender As Object, e As KeyEventArgs) Handles txtzk.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If PanRq.Visible Then
                 If ChkDefault_bzq.Checked = False Then
@@ -463,7 +463,7 @@ Partial Public Class UC_input_key
 
     End Sub
 
-    Private Sub Txtbzq_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub Txtbzq_KeyDown(sender As Object, e As KeyEventArgs) Handles Txtbzq.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             CmbBzq_dw.Focus()
         ElseIf e.KeyCode = Keys.Up Then
@@ -481,7 +481,7 @@ Partial Public Class UC_input_key
     ''' <summary>
     ''' Only Enter navigates here, because Up and Down change the combo box selection.
     ''' </summary>
-    Private Sub CmbBzq_dw_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub CmbBzq_dw_KeyDown(sender As Object, e As KeyEventArgs) Handles CmbBzq_dw.KeyDown
         If e.KeyCode = Keys.Enter Then
             If ChkDefault_scrq.Checked = False Then
                 DTPscrq.Focus()
@@ -504,7 +504,7 @@ Partial Public Class UC_input_key
     ''' Only Enter navigates, because the date picker uses the arrow keys to change the date; this
     ''' path never auto-confirms.
     ''' </summary>
-    Private Sub DTPscrq_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub DTPscrq_KeyDown(sender As Object, e As KeyEventArgs) Handles DTPscrq.KeyDown
         If e.KeyCode = Keys.Enter Then
             If ChkDefault_dqrq.Checked = False Then
                 DTPdqrq.Focus()
@@ -520,7 +520,7 @@ Partial Public Class UC_input_key
         End If
     End Sub
 
-    Private Sub DTPdqrq_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub DTPdqrq_KeyDown(sender As Object, e As KeyEventArgs) Handles DTPdqrq.KeyDown
         If e.KeyCode = Keys.Enter Then
             If Panhjh.Visible And ChkDefault_hjh.Checked = False Then
                 cmbhjh.Focus()
@@ -534,7 +534,7 @@ Partial Public Class UC_input_key
         End If
     End Sub
 
-    Private Sub cmbhjh_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub cmbhjh_KeyDown(sender As Object, e As KeyEventArgs) Handles cmbhjh.KeyDown
         If e.KeyCode = Keys.Enter Then
             If Panbz.Visible And ChkDefault_bz.Checked = False Then
                 txtbz.Focus()
@@ -558,7 +558,7 @@ Partial Public Class UC_input_key
         End If
     End Sub
 
-    Private Sub txtbz_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtbz_KeyDown(sender As Object, e As KeyEventArgs) Handles txtbz.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If PanXLH.Visible Then
                 TxtXLH.Focus()
@@ -580,7 +580,7 @@ Partial Public Class UC_input_key
         End If
     End Sub
 
-    Private Sub txtxlh_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtxlh_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtXLH.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Btnok.Focus()
         ElseIf e.KeyCode = Keys.Up Then
@@ -605,7 +605,7 @@ Partial Public Class UC_input_key
     ''' Shared handler for all pricing menu items. The remembered-price item toggles on its own;
     ''' every other item is exclusive and clears the rest first.
     ''' </summary>
-    Private Sub 零售价ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 零售价ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 零售价ToolStripMenuItem.Click, 批发价1ToolStripMenuItem.Click, 批发价2ToolStripMenuItem.Click, 批发价3ToolStripMenuItem.Click, 进货价ToolStripMenuItem.Click, 最后进货价ToolStripMenuItem.Click, 会员价ToolStripMenuItem.Click, 促销价ToolStripMenuItem.Click, 按客户信息中设定的定价方式ToolStripMenuItem.Click, 优先使用记忆的上次进货单价ToolStripMenuItem.Click
         Dim LocalMenuItem As ToolStripMenuItem
 
         LocalMenuItem = sender

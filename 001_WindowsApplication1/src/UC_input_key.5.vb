@@ -14,7 +14,7 @@ Partial Public Class UC_input_key
     ''' Shared by both discount items: clears both checks, then checks the sender. The choice is
     ''' stored per document group, and other document types only toggle the panel.
     ''' </summary>
-    Private Sub 折扣ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 折扣ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 折扣要求录入ToolStripMenuItem.Click, 折扣不录入ToolStripMenuItem.Click
         Dim loc_menu As ToolStripMenuItem
 
         MenuZk_Cancel_Select()
@@ -50,7 +50,7 @@ Partial Public Class UC_input_key
         折扣不录入ToolStripMenuItem.Checked = False
     End Sub
 
-    Private Sub 货架号ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 货架号ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 货架号要求录入ToolStripMenuItem.Click, 货架号不录入ToolStripMenuItem.Click
         Dim loc_menu As ToolStripMenuItem
 
         Menuhjh_Cancel_Select()
@@ -74,7 +74,7 @@ Partial Public Class UC_input_key
         货架号要求录入ToolStripMenuItem.Checked = False
         货架号不录入ToolStripMenuItem.Checked = False
     End Sub
-    Private Sub 退货数量超过可退数ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 退货数量超过可退数ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 退货数量超过可退数提醒ToolStripMenuItem.Click, 退货数量超过可退数不提醒ToolStripMenuItem.Click
         Dim loc_menu As ToolStripMenuItem
 
         MenuTHSL_Cancel_Select()
@@ -97,7 +97,7 @@ Partial Public Class UC_input_key
         退货数量超过可退数不提醒ToolStripMenuItem.Checked = False
     End Sub
 
-    Private Sub 商品备注ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 商品备注ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 商品备注要求录入ToolStripMenuItem.Click, 商品备注不录入ToolStripMenuItem.Click
         Dim loc_menu As ToolStripMenuItem
 
         Menu_bz_Select()
@@ -131,7 +131,7 @@ Partial Public Class UC_input_key
         商品备注不录入ToolStripMenuItem.Checked = False
     End Sub
 
-    Private Sub 序列号ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub 序列号ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 序列号要求录入ToolStripMenuItem.Click, 序列号不录入ToolStripMenuItem.Click
         Dim loc_menu As ToolStripMenuItem
 
         Menu_XLH_Select()
@@ -163,7 +163,7 @@ Partial Public Class UC_input_key
     ''' <summary>
     ''' Only moves the check mark and resizes. This choice is not written to the system table here.
     ''' </summary>
-    Private Sub 相同商品的处理ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub 相同商品的处理ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 进行提示并选择处理方式ToolStripMenuItem.Click, 新增一行ToolStripMenuItem.Click, 数量累加在相同商品上ToolStripMenuItem.Click, 用新录入的数量覆盖相同商品的数量ToolStripMenuItem.Click, 跳过相同的商品不添加商品ToolStripMenuItem.Click
         Dim loc_menu As ToolStripMenuItem
 
         Menu_SampSp_Select()
@@ -200,7 +200,7 @@ Partial Public Class UC_input_key
         跳过相同的商品不添加商品ToolStripMenuItem.Checked = False
     End Sub
 
-    Private Sub 日期ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 日期ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 日期所有商品都录入ToolStripMenuItem.Click, 日期只有商品的保质期不为0的才显示录入ToolStripMenuItem.Click, 日期不录入ToolStripMenuItem.Click
         Dim loc_menu As ToolStripMenuItem
 
         Menurq_Cancel_Select()
@@ -289,7 +289,7 @@ Partial Public Class UC_input_key
     ''' Non-numeric text shows a message and keeps focus in the box. Fractional text is rounded to a
     ''' whole number and written back.
     ''' </summary>
-    Private Sub Txtbzq_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Txtbzq_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtbzq.Validated
         Dim loc_txt As System.Windows.Forms.TextBox
         Dim loc_bzq As Integer
 
@@ -405,7 +405,7 @@ Partial Public Class UC_input_key
     ''' Normalizes the text to a whole number, or "0" when unparsable, before recomputing expiry
     ''' through the property setter.
     ''' </summary>
-    Private Sub Txtbzq_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Txtbzq_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtbzq.LostFocus
         Try
             Txtbzq.Text = CInt(Txtbzq.Text)
         Catch ex As Exception
@@ -419,7 +419,7 @@ Partial Public Class UC_input_key
     ''' Leaving the unit box recomputes expiry too, since switching between days and months changes
     ''' the result.
     ''' </summary>
-    Private Sub cmbbzq_dw_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbbzq_dw_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbBzq_dw.LostFocus
         Try
             Txtbzq.Text = CInt(Txtbzq.Text)
         Catch ex As Exception
@@ -433,10 +433,10 @@ Partial Public Class UC_input_key
     ''' Editing the production date moves expiry and editing expiry moves production. The shelf life
     ''' never changes here.
     ''' </summary>
-    Private Sub dtpscrq_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dtpscrq_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DTPscrq.LostFocus
         Spdqrq_from_Scrq = DTPscrq.Value
     End Sub
-    Private Sub dtpdqrq_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub dtpdqrq_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DTPdqrq.LostFocus
         Spscrq_from_Dqrq = DTPdqrq.Value
     End Sub
 
@@ -480,13 +480,13 @@ Partial Public Class UC_input_key
     End Sub
 
 #Region "响应列头的右击菜单事件"
-    Private Sub 添加新商品档案ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 添加新商品档案ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 添加新商品档案ToolStripMenuItem.Click
         SP.OPEN_window_SP_Add(False, "", False)
     End Sub
 #End Region
 
 #Region "从文本中导入数据"
-    Private Sub 从txt文件导入ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 从txt文件导入ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 从txt文件导入ToolStripMenuItem.Click
         Read_txt_In(DjType, "")
     End Sub
     ''' <summary>
@@ -508,7 +508,7 @@ Partial Public Class UC_input_key
 #End Region
 
 #Region "从Excel文件导入"
-    Private Sub 从Excel文件导入ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 从Excel文件导入ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 从Excel文件导入ToolStripMenuItem.Click
         If MyInData.Mdl_导入数据.InData_From_Xlsfile(DjType) = False Then
             Exit Sub
         End If
@@ -521,7 +521,7 @@ Partial Public Class UC_input_key
 #End Region
 
 #Region "按条件筛选导入商品"
-    Private Sub 按条件筛选导入商品ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 按条件筛选导入商品ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 按条件筛选导入商品ToolStripMenuItem.Click
         ' CkName is passed so the filter can work against the current warehouse.
         If MyInData.Mdl_导入数据.InData_From_SelectDoc(DjType, CkName) = False Then
             Exit Sub
@@ -535,7 +535,7 @@ Partial Public Class UC_input_key
 #End Region
 
 #Region "从进批发单导入数据"
-    Private Sub 从进货单导入ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 从进货单导入ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 从进货单导入ToolStripMenuItem.Click
         If MyInData.Mdl_导入数据.InData_From_Djbh(Mdl_全局变量.YwDj_Type.Jh_zsd) = False Then
             Exit Sub
         End If
@@ -547,7 +547,7 @@ Partial Public Class UC_input_key
         End_in_OnMouseClick()
     End Sub
 
-    Private Sub 从批发单导入ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 从批发单导入ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 从批发单导入ToolStripMenuItem.Click
         If MyInData.Mdl_导入数据.InData_From_Djbh(Mdl_全局变量.YwDj_Type.Pf_zsd) = False Then
             Exit Sub
         End If

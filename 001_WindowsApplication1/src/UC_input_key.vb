@@ -183,5 +183,5 @@ Partial Public Class UC_input_key
     Private Dgv_Name As String
 
     Private CkName As String
-    Private SP As Class_SP
+    Private SP As New Class_SP
 End Class

@@ -5,4 +5,9 @@ Public Class Uc_Kczc_Splb
         RaiseEvent Return_Spbh()
         Return lbspbh.Text
     End Function
+
+    ' The label fills the tile, so a click on it is the tile's click.
+    Private Sub lbspbh_Click(sender As Object, e As EventArgs) Handles lbspbh.Click
+        OnClick(e)
+    End Sub
 End Class

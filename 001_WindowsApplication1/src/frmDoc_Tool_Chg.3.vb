@@ -3,7 +3,7 @@ Option Compare Text
 Partial Public Class FrmDoc_Tool_Chg
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnfdjg_lsj_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnfdjg_lsj_Click(sender As System.Object, e As System.EventArgs) Handles btnfdjg_lsj.Click
         If Not IsNumeric(Me.txtfdjg_lsj.Text) Then
             MessageBox.Show("零售价录入有误,请录入数值!")
             Exit Sub
@@ -23,7 +23,7 @@ Partial Public Class FrmDoc_Tool_Chg
         End Try
     End Sub
 
-    Private Sub btnchgzk2_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchgzk2_Click(sender As System.Object, e As System.EventArgs) Handles btnchgzk2.Click
         If cmbnewzk.Text = "" Or cmbsouzk.Text = "" Then
             MessageBox.Show("请先选择更改的折扣项目！")
             Exit Sub
@@ -55,12 +55,12 @@ Partial Public Class FrmDoc_Tool_Chg
 
     End Sub
 
-    Private Sub btnselecthjh_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnselecthjh_Click(sender As System.Object, e As System.EventArgs) Handles btnselecthjh.Click
         Dim strsql As String = MyProg.Mdl_公共子程序.Select_info("货架楼层")
         ' An empty result leaves the current shelf text as it was.
         If strsql <> "" Then Me.cmbhjh.Text = strsql
     End Sub
-    Private Sub btnchgdw_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchgdw_Click(sender As System.Object, e As System.EventArgs) Handles btnchgdw.Click
         Try
             Dim j As Integer
             For j = 0 To DGV.Rows.Count - 1
@@ -73,7 +73,7 @@ Partial Public Class FrmDoc_Tool_Chg
     End Sub
 
 
-    Private Sub btnchgcpbh_cpqd_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchgcpbh_cpqd_Click(sender As System.Object, e As System.EventArgs) Handles btnchgcpbh_cpqd.Click
         If txtsoubh.Text = "" Then MessageBox.Show("请先录入产品编号中包含的符合！") : txtsoubh.Focus() : Exit Sub
         Dim strfind As String, frm As frmDoc_Find
         strfind = ""
@@ -92,7 +92,7 @@ Partial Public Class FrmDoc_Tool_Chg
         frm.WindowState = FormWindowState.Normal
         frm.ShowDialog()
     End Sub
-    Private Sub btnchgcpbh_ok_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnchgcpbh_ok_Click(sender As System.Object, e As System.EventArgs) Handles btnchgcpbh_ok.Click
         If txtsoubh.Text = "" Then MessageBox.Show("请先录入原品名中包含的文字！") : txtsoubh.Focus() : Exit Sub
         Try
             Cursor = Cursors.WaitCursor

@@ -24,10 +24,25 @@ Public Class frmmain
         Add_Group(Right_Side, "基础资料", My.Resources.主窗口右边_基础资料)
         Add_Group(Right_Side, "报表", My.Resources.主窗口右边_报表)
 
+        Add_Entry("商品销售", "批发销售", Sub() Creat_New_Windows_pf_xs(""))
+        Add_Entry("商品销售", "批发退货", Sub() Creat_New_Windows_pf_th(""))
+        Add_Entry("采购进货", "采购进货", Sub() Creat_New_Windows_Cg_jh(""))
+        Add_Entry("采购进货", "采购退货", Sub() Creat_New_Windows_Cg_th(""))
+        Add_Entry("库存管理", "库存转仓", Sub() Call New frmkczc_admin().Show())
+        Add_Entry("基础资料", "商品档案", Sub() Call New Class_SP().OPEN_window_SP_Add(False, "", False))
+        Add_Entry("基础资料", "商品查询", Sub() Call New frmDoc_Find().Show())
+        Add_Entry("基础资料", "批量更改", Sub() Call New frmDOC_Tool("批量更改").Show())
+        Add_Entry("基础资料", "打印标价签", Sub() Call New frmDOC_Tool("打印标价签").Show())
+        Add_Entry("系统工具", "系统设置", Sub() Call New frmset().Show())
+        Add_Entry("系统工具", "导入旧版数据", Sub() Call New FrmSet_In_old_mdb().ShowDialog())
+        Add_Entry("系统工具", "从销售管理系统导入", Sub() Call New Frmset_in_old_jxcsoft_mdb().ShowDialog())
         Add_Entry("系统工具", "设置主数据库", Sub() Mdb_Db_Select(False, False, "access"))
         Dim Btn_Exit As New Uc_Btn_Mid With {.Text = "退出", .Image = My.Resources.主窗口左边_退出, .Size = New Size(120, 40), .Name = "btnexit"}
         AddHandler Btn_Exit.Click, Sub() Close()
         Left_Side.Controls.Add(Btn_Exit)
+        ' Mdb_Bak.Auto_Bak backs up every LOC_Int_Bak_auto_time minutes while the program is open.
+        Dim Bak_Timer As New Timer With {.Interval = 60000, .Enabled = True}
+        AddHandler Bak_Timer.Tick, Sub() Mdb_Bak.Auto_Bak()
     End Sub
 
     Private Sub Add_Group(ByVal Side As FlowLayoutPanel, ByVal Name As String, ByVal Art As Image)

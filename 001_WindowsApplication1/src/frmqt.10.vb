@@ -264,7 +264,7 @@ Partial Public Class frmqt
     ''' stored in any other form are never dispatched from here, including Ctrl combinations.
     ''' e.Handled is never set.
     ''' </summary>
-    Private Sub me_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub me_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Modifiers are ignored for function keys. Alt+F4 or Ctrl+F2 are dispatched as "F4" and
         ' "F2".
         Select Case e.KeyCode

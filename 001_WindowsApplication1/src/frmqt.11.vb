@@ -13,7 +13,7 @@ Partial Public Class frmqt
 
 #Region "快捷键实现操作"
     '添加快捷键响应事件
-    Private Sub frmqt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub frmqt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' ModifierKeys must equal Alt alone; Alt together with Shift or Ctrl does not enter this
         ' branch.
         If Control.ModifierKeys = Keys.Alt Then
@@ -363,7 +363,7 @@ Partial Public Class frmqt
             End If
         Next
     End Sub
-    Private Sub BtnIn_Sp_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnIn_Sp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnIn_Sp.Click, MnuIn_SP.Click
         ' MousePosition is in screen coordinates, so a menu opened by a shortcut appears wherever
         ' the pointer is, not next to the button.
         ContextMenuStrip_In_Sp.Show(Control.MousePosition.X, Control.MousePosition.Y)

@@ -8,7 +8,7 @@ Partial Public Class frmqt
     Inherits System.Windows.Forms.Form
 
 #Region " 积分换购_会员积分使用 "
-    Private Sub BtnUseHyJf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUseHyJf.Click
+    Private Sub BtnUseHyJf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUseHyJf.Click, MnuUseHyJf.Click
 
         Try
 
@@ -58,7 +58,7 @@ Partial Public Class frmqt
     End Sub
 
 #End Region
-    Private Sub BtnHy_Lsqk_Js_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnHy_Lsqk_Js.Click
+    Private Sub BtnHy_Lsqk_Js_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnHy_Lsqk_Js.Click, MnuHy_Lsqk_Js.Click
         Dim Frm As New Frmqt_Hy_Lsqk_Js(Me.lbhykh.Text)
         Frm.ShowDialog()
         txtbhtm.Focus()
@@ -104,7 +104,7 @@ Partial Public Class frmqt
 
     End Sub
 #Region "查退货"
-    Private Sub BtnTh_SOu_Djbh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTh_SOu_Djbh.Click
+    Private Sub BtnTh_SOu_Djbh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTh_SOu_Djbh.Click, MNUTh_SOu_Djbh.Click
         Dim Frm As New frmselect_djbh
         Frm.Set_DjType = YwDj_Type.Lsd
         If Frm.ShowDialog = DialogResult.OK Then
@@ -161,7 +161,7 @@ Partial Public Class frmqt
 #End Region
 
 #Region "赠送商品"
-    Private Sub BtnZsSp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnZsSp.Click
+    Private Sub BtnZsSp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnZsSp.Click, MnuZsSp.Click
         ZsSp_Row()
         txtbhtm.Focus()
     End Sub
@@ -294,15 +294,15 @@ Partial Public Class frmqt
     End Sub
 #End Region
 
-    Private Sub FlowLayoutPanel_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FlowLayoutPanel_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FlowLayoutPanel_Btn.Click
         TxtBhTm_SetFocus()
     End Sub
 
-    Private Sub txthjje_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txthjje_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txthjje.GotFocus
         TxtBhTm_SetFocus()
     End Sub
 
-    Private Sub txtsl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtsl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtsl.KeyDown
         Select Case e.KeyCode
             Case Keys.Up, Keys.Return
                 txtbhtm.Focus()
@@ -343,7 +343,7 @@ Partial Public Class frmqt
         End Set
     End Property
 #Region " 更改会员密码 "
-    Private Sub BtnHy_Chg_pass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnHy_Chg_pass.Click
+    Private Sub BtnHy_Chg_pass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnHy_Chg_pass.Click, MnuHy_Chg_Pass.Click
         If OC_Check_Ygqx("更改会员密码", True, "") = False Then
 
         Else
@@ -360,7 +360,7 @@ Partial Public Class frmqt
 #End Region
 
 #Region " 会员充值 "
-    Private Sub BtnHy_CZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnHy_CZ.Click
+    Private Sub BtnHy_CZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnHy_CZ.Click, MnuHy_CZ.Click
         If OC_Check_Ygqx("会员充值", True, "") = False Then
 
         Else

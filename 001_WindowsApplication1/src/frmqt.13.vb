@@ -19,7 +19,7 @@ Partial Public Class frmqt
     ''' Each reading closes the port, so a later weighing only arrives if the port is opened again.
     ''' A reading of zero or below sets the quantity to 1.
     ''' </summary>
-    Private Sub SerialPort_Dahua_DataReceived(sender As System.Object, e As System.IO.Ports.SerialDataReceivedEventArgs)
+    Private Sub SerialPort_Dahua_DataReceived(sender As System.Object, e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort_Dahua.DataReceived
 
 
         If LOC_Int_TaiChen_DaHua_JJC_Use = 0 Then Exit Sub
@@ -28,11 +28,8 @@ Partial Public Class frmqt
             Case "大华acs系列".ToUpper
                 Dim j As Decimal
                 j = Receive_data(SerialPort_Dahua)
-                If j > 0 Then
-                    txtsl.Text = j.ToString
-                Else
-                    txtsl.Text = "1"
-                End If
+                ' This runs on the port's thread: the quantity box is set on the window's thread.
+                Me.Invoke(Sub() txtsl.Text = IIf(j > 0, j.ToString, "1"))
                 Serial_Close(SerialPort_Dahua)
 
         End Select
@@ -408,7 +405,7 @@ LABEL_END:
         End Try
 
     End Sub
-    Private Sub DOC_Click(ByVal sender As Object)
+    Private Sub DOC_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim ctl As New Control
         ctl = sender
 
@@ -441,7 +438,7 @@ LABEL_END:
     ''' the pinyin code or the goods code; otherwise the match must be exact. Empty text falls back
     ''' to the category listing.
     ''' </summary>
-    Private Sub txtcpbh_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtcpbh_TextChanged(sender As Object, e As EventArgs) Handles txtcpbh.TextChanged
         Dim sqlstr As String = ""
         Try
             If txtcpbh.Text <> "" Then
@@ -458,7 +455,7 @@ LABEL_END:
     End Sub
 
 
-    Private Sub btnmaxlb_left_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnmaxlb_left_Click(sender As System.Object, e As System.EventArgs) Handles btnmaxlb_left.Click
         Dim lef As Integer = 0
         ' The AutoScrollPosition getter returns negated offsets and the setter takes positive
         ' ones, so -X is the current offset. At offset 300 with MoveLen 100, the new position is
@@ -473,7 +470,7 @@ LABEL_END:
 
     End Sub
 
-    Private Sub btnmaxlb_right_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnmaxlb_right_Click(sender As System.Object, e As System.EventArgs) Handles btnmaxlb_right.Click
         Dim lef As Integer = 0
         ' The step is added to the current offset: offset 200 with MoveLen 100 gives 300. At the
         ' maximum, the large value is clamped by WinForms to the scroll range.
@@ -488,7 +485,7 @@ LABEL_END:
 
     End Sub
 
-    Private Sub btnminlb_left_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnminlb_left_Click(sender As System.Object, e As System.EventArgs) Handles btnminlb_left.Click
         Dim lef As Integer = 0
         If Not (FlowLayoutDocSPLBmin.AutoScrollPosition.X > 0) Then
             FlowLayoutDocSPLBmin.AutoScrollPosition = New Point(FlowLayoutDocSPLBmin.AutoScrollPosition.X * -1 - MoveLen, 0)
@@ -498,7 +495,7 @@ LABEL_END:
 
     End Sub
 
-    Private Sub btnminlb_right_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnminlb_right_Click(sender As System.Object, e As System.EventArgs) Handles btnminlb_right.Click
         Dim lef As Integer = 0
         If (FlowLayoutDocSPLBmin.HorizontalScroll.Value < FlowLayoutDocSPLBmin.HorizontalScroll.Maximum) Then
             lef += MoveLen
@@ -509,7 +506,7 @@ LABEL_END:
 
     End Sub
 
-    Private Sub btndoc_up_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btndoc_up_Click(sender As System.Object, e As System.EventArgs) Handles btndoc_up.Click
         Try
             ' The same negated-offset rule applies vertically: offset 500 with MoveLen 100 scrolls
             ' up to 400.
@@ -525,7 +522,7 @@ LABEL_END:
         End Try
     End Sub
 
-    Private Sub btndoc_down_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btndoc_down_Click(sender As System.Object, e As System.EventArgs) Handles btndoc_down.Click
 
         Try
             FlowLayoutDoc.AutoScrollPosition = New Point(0, FlowLayoutDoc.AutoScrollPosition.Y * -1 + MoveLen)
@@ -534,7 +531,7 @@ LABEL_END:
 
         End Try
     End Sub
-    Private Sub chkTouchScreen_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub chkTouchScreen_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkTouchScreen.CheckedChanged
         ' Changes made while the form is hidden are ignored. Each time the panel is shown,
         ' categories and goods are reloaded from the database.
         If Me.Visible = False Then
@@ -551,7 +548,7 @@ LABEL_END:
     ''' <summary>
     ''' After a resize the tiles reflow, and the view goes back to the top.
     ''' </summary>
-    Private Sub frmqt_Resize(sender As System.Object, e As System.EventArgs)
+    Private Sub frmqt_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
         FlowLayoutDoc.Refresh()
 
         FlowLayoutDoc.AutoScrollPosition = New Point(0, 0)
@@ -561,7 +558,7 @@ LABEL_END:
     ''' The timer stops itself once the second display is gone. In both dynamic modes, every tick
     ''' switches the picture rotation timer back on in case it has stopped.
     ''' </summary>
-    Private Sub Timerqt2_disp_GG_Tick(sender As System.Object, e As System.EventArgs)
+    Private Sub Timerqt2_disp_GG_Tick(sender As System.Object, e As System.EventArgs) Handles Timerqt2_disp_GG.Tick
         If Fscreen2 Is Nothing Then
             Timerqt2_disp_GG.Enabled = False
             Exit Sub

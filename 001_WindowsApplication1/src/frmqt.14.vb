@@ -38,11 +38,11 @@ Partial Public Class frmqt
 
     End Sub
 
-    Private Sub Btnaddsp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Btnaddsp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btnaddsp.Click, MnuAddsp.Click
         SP.OPEN_window_SP_Add(False, "", False)
     End Sub
 
-    Private Sub BtnFindSp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnFindSp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFindSp.Click
         Dim frm As frmqt_TouchScreen_findSp
         ' Any search window already open is closed first, so only one stays on screen.
         Dim frmOpen As Object = Check_WinForm_Open("frmqt_TouchScreen_findSp")
@@ -81,7 +81,7 @@ Partial Public Class frmqt
 
     End Sub
 
-    Private Sub btnyd_input_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnyd_input_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnyd_input.Click, Mnuyd_input.Click
         ' With reservations switched off the panel is only hidden and cleared.
         If LOA_Int_Qtls_YD = 0 Then
             Call YD_Close()
@@ -93,7 +93,7 @@ Partial Public Class frmqt
         dtpydsj.Value = Now
     End Sub
 
-    Private Sub btnyd_find_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnyd_find_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnyd_find.Click, Mnuyd_find.Click, btnyd_find2.Click
         If LOA_Int_Qtls_YD = 0 Then Exit Sub
         Dim frm As New frmqt_yd
         frm.ShowDialog()
@@ -124,13 +124,13 @@ Partial Public Class frmqt
         End Try
     End Function
 
-    Private Sub DGV_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DGV_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DGV.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Call Mdl_公共子程序.proc_dgv_mouse_right(sender, e, MousePosition, "")
         End If
     End Sub
 
-    Private Sub btnwmsp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnwmsp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnwmsp.Click
         Dim wmsp_spbh As String
         wmsp_spbh = select_wmsp()
         If wmsp_spbh = "" Then Exit Sub

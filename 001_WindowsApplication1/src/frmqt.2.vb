@@ -87,7 +87,7 @@ norm_Enter:
         If MyProg.Mdl_公共子程序.Select_TMC(txtbhtm.Text, OC_Curr_StoreName, "零售价",
                                            Bhtm_Spbh, Bht_Dj, Bht_kcsl, Bht_Zk, Bht_Sl) = True Then  '如果选择到条码的商品
             Ret_Input_Val(0).Spbh = Bhtm_Spbh
-            Call Get_Ls_DjANDZk(Ret_Input_Val(0).Spbh, IIf(Bht_kcsl = Con_NotVal, 1, Ret_Input_Val(0).Sl), Ret_Input_Val(0).Dj, Ret_Input_Val(0).Zk, Loc_Int_QTLS_chgdj)
+            Call Get_Ls_DjANDZk(Ret_Input_Val(0).Spbh, IIf(Bht_kcsl = Con_NotVal, 1, Bht_kcsl), Ret_Input_Val(0).Dj, Ret_Input_Val(0).Zk, Loc_Int_QTLS_chgdj)
             Ret_Input_Val(0).Sl = Bht_kcsl
             ' Con_NotVal marks a value the barcode did not carry. Only carried values replace the
             ' looked-up ones.

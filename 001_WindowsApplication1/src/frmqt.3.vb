@@ -133,7 +133,7 @@ Partial Public Class frmqt
                 DGV.CurrentCell = DGV.Rows(DGV.Rows.Count - 1).Cells(0)
             End If
             If PlaySound_Flag = True Then PlaySound_Fn(2)
-            If wsc_Flag = False Then Check_HD(Me)
+            If wsc_Flag = False Then Check_HD(Me, "")
             JE_Row_Chg(5, Nothing, 0, 0)
             If LOA_Int_Qtls_Sysrec_ALL = 1 Then
                 Sysrec_Add(Now, Mdl_全局变量.OC_Curr_Gh, "前台零售-录入商品-商品编号:" & DGV.Rows(DGV.Rows.Count - 1).Cells("商品编号").Value.ToString & ",数量:" & DGV.Rows(DGV.Rows.Count - 1).Cells("数量").Value.ToString & ",单价:" & DGV.Rows(DGV.Rows.Count - 1).Cells("单价").Value.ToString & ",折扣:" & DGV.Rows(DGV.Rows.Count - 1).Cells("折扣").Value.ToString & ",金额:" & DGV.Rows(DGV.Rows.Count - 1).Cells("金额").Value.ToString)
@@ -207,11 +207,11 @@ Partial Public Class frmqt
 
     End Sub
 
-    Private Sub optth_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub optth_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles optth.Click
         Chg_Sale_Mode(True)
     End Sub
 
-    Private Sub optxs_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub optxs_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles optxs.Click
         Chg_Sale_Mode(False)
     End Sub
 
@@ -490,7 +490,7 @@ Line_Exit:
 
     End Sub
 
-    Private Sub btnqxjy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnqxjy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnqxjy.Click, mnuqxjy.Click
         ' Without the cancel permission the frmenter dialog must return OK, otherwise nothing is
         ' cleared.
         If OC_Check_Ygqx("零售_取消交易", False) = False Then
@@ -516,7 +516,7 @@ Line_Exit:
 
         txtbhtm.Focus()
     End Sub
-    Private Sub BtnJs_cash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnJs_cash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnJs_Cash.Click
         Try
             ' Disabled while settling so a second click cannot start another settlement. Finally
             ' re-enables it even after an error, which is swallowed.
@@ -529,7 +529,7 @@ Line_Exit:
         End Try
     End Sub
 
-    Private Sub MnuJs_Cash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MnuJs_Cash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuJs_Cash.Click
         Try
             ' Same guard as the button, and exceptions are swallowed as well.
             MnuJs_Cash.Enabled = False

@@ -337,7 +337,7 @@ Partial Public Class frmqt
     Public Sub zzsy_input_hykh(ByVal hykh As String)
         proc_btn_input_hykh(hykh)
     End Sub
-    Private Sub btnhyk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnhyk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnhyk.Click, MnuHyk.Click
 
         Try
             Dim oldhy As String
@@ -530,7 +530,7 @@ Partial Public Class frmqt
         End Try
     End Function
 
-    Private Sub btndel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btndel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndel.Click, mnudel.Click
         Call Del_Row(False)
         ' Focus goes back to the barcode box so scanning can continue.
         Me.txtbhtm.Focus()

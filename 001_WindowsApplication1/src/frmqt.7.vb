@@ -102,7 +102,7 @@ CDec(dr.Cells("最低零售价").Value))
 
     End Function
 
-    Private Sub btnjyzk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnjyzk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnjyzk.Click, mnujyzk.Click
         Chg_JYZK()
     End Sub
 
@@ -185,7 +185,7 @@ CDec(dr.Cells("最低零售价").Value))
 
     End Function
 
-    Private Sub btnjygq_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnjygq_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnjygq.Click, MnuJygq.Click
         Try
             ' An empty grid is refused here, so the saved record always holds at least one row,
             ' and resuming relies on that when it reads up to GetUpperBound.
@@ -208,6 +208,7 @@ CDec(dr.Cells("最低零售价").Value))
             Dim frm2 As New frmqt_jygq
             frm2.lbhjje.Text = txthjje.Text
             frm2.lbhjsl.Text = txthjsl.Text
+            If frm2.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
             Dim R As New _JYGQ_REC
             ReDim R.Add_Row_Field(DGV.Rows.Count - 1)
             For i As Integer = 0 To DGV.Rows.Count - 1
@@ -259,7 +260,7 @@ CDec(dr.Cells("最低零售价").Value))
 
     End Sub
 
-    Private Sub btnjytc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnjytc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnjytc.Click, Mnujytc.Click
         Try
             '判断当前grid中是否有数据
             If DGV.Rows.Count > 0 Then
@@ -315,7 +316,7 @@ CDec(dr.Cells("最低零售价").Value))
 
     End Sub
 
-    Private Sub BtnRe_Prn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnRe_Prn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRe_Prn.Click, MnuRe_Prn.Click
         Try
             If OC_Check_Ygqx("零售_重复打印小票", False, "") = False Then
                 Dim frm1 As New frmenter("零售_重复打印小票")

@@ -10,12 +10,12 @@ Imports WindowsApplication1.MyInData
 Partial Public Class frmqt
     Inherits System.Windows.Forms.Form
     '锁屏    
-    Private Sub btnlock_screen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnlock_screen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLock_Screen.Click, MnuLock_Screen.Click
         Dim FrmLock As New frmqt_LockScreen
         FrmLock.ShowDialog()
         txtbhtm.Focus()
     End Sub
-    Private Sub btncj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btncj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCj.Click, MnuCj.Click
         Dim crjcz As New frmqt_crj(YwDj_Type.Cj, True)
         If crjcz Is Nothing OrElse crjcz.IsDisposed Then
             Exit Sub
@@ -23,7 +23,7 @@ Partial Public Class frmqt
         crjcz.ShowDialog()
         txtbhtm.Focus()
     End Sub
-    Private Sub btnrj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnrj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRj.Click, MnuRj.Click
         Dim crjcz As New frmqt_crj(YwDj_Type.Rj, True)
         If crjcz Is Nothing OrElse crjcz.IsDisposed Then
             Exit Sub
@@ -32,11 +32,11 @@ Partial Public Class frmqt
         txtbhtm.Focus()
     End Sub
 
-    Private Sub btnother_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnother_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnother.Click
         ContextMenuStrip1.Show(MousePosition.X, MousePosition.Y)
         txtbhtm.Focus()
     End Sub
-    Private Sub btndoc_find_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btndoc_find_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndoc_find.Click, MnuDoc_Find.Click
         Dim DocFindDlg As New frmDoc_Find
         Dim Row As Integer
         DocFindDlg.Set_Window_Work_State("多选")
@@ -53,7 +53,7 @@ Partial Public Class frmqt
         DocFindDlg.Dispose()
         txtbhtm.Focus()
     End Sub
-    Private Sub btnchgSL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnchgSL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnchgSL.Click, MnuChgSL.Click
         Chg_SL()
         txtbhtm.Focus()
     End Sub
@@ -144,27 +144,27 @@ Partial Public Class frmqt
             txtbhtm.Focus()
         End Try
     End Function
-    Private Sub btncomputer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btncomputer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnComputer.Click, MnuComputer.Click
         Shell("calc.exe", AppWinStyle.MinimizedFocus)
     End Sub
 
-    Private Sub BtnChg_Gh_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnChg_Gh_Click(sender As System.Object, e As System.EventArgs) Handles BtnChg_Gh.Click, MnuChg_GH.Click
         Chg_Yg(True)
     End Sub
 
-    Private Sub BtnCrjjr_Find_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnCrjjr_Find_Click(sender As System.Object, e As System.EventArgs) Handles BtnCrjjr_Find.Click, MnuCrjjr_Find.Click
         Dim crjjr_find_dlg = New frmqt_crj_find
         crjjr_find_dlg.Show()
     End Sub
 
-    Private Sub BtnLsjr_FInd_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnLsjr_FInd_Click(sender As System.Object, e As System.EventArgs) Handles BtnLsjr_Find.Click, MnuLsjr_Find.Click
         Dim Dlg = New frmqt_find
         If Dlg Is Nothing OrElse Dlg.IsDisposed Then
             Exit Sub
         End If
         Dlg.Show()
     End Sub
-    Private Sub BtnSet_Table_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSet_Table_Click(sender As System.Object, e As System.EventArgs) Handles BtnSet_Table.Click, MnuSet_Table.Click
         Dim bhtm_dlg As frmDgvMenu
         bhtm_dlg = New frmDgvMenu(Me, DGV, "", DGVCOL_name, Get_DGVCOL_DispFlag)
         bhtm_dlg.Left = MousePosition.X
@@ -173,7 +173,7 @@ Partial Public Class frmqt
         bhtm_dlg.Dispose()
         txtbhtm.Focus()
     End Sub
-    Private Sub BtnSet_Wjsb_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSet_Wjsb_Click(sender As System.Object, e As System.EventArgs) Handles BtnSet_Wjsb.Click, MnuSet_Wjsb.Click
         Dim Frm = New frmset()
         If Frm Is Nothing OrElse Frm.IsDisposed Then
             Exit Sub
@@ -181,7 +181,7 @@ Partial Public Class frmqt
         Frm.Show()
         Frm.Set_CurFrm(Frm.btnwjsb)
     End Sub
-    Private Sub BtnSet_Para_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSet_Para_Click(sender As System.Object, e As System.EventArgs) Handles BtnSet_Para.Click, MnuSet_Para.Click
         Dim Frm = New frmset()
         If Frm Is Nothing OrElse Frm.IsDisposed Then
             Exit Sub
@@ -190,11 +190,11 @@ Partial Public Class frmqt
         Frm.Set_CurFrm(Frm.btnls)
     End Sub
 
-    Private Sub BtnAddHy_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnAddHy_Click(sender As System.Object, e As System.EventArgs) Handles BtnAddHy.Click, MnuAddHy.Click
         Call hy.OPEN_window_HY_Add()
     End Sub
 
-    Private Sub 从txt文件导入ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub 从txt文件导入ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 从txt文件导入ToolStripMenuItem.Click, 从txt文件导入ToolStripMenuItem2.Click
         If Not Check_Input_conditon() Then Exit Sub
         Call Read_txt_In(YwDj_Type.Lsd, "")
         '输入栏清空
@@ -208,7 +208,7 @@ Partial Public Class frmqt
             Mult_Sp_RetInputVal(IN_spbh, IN_SL, IN_DJ, IN_ZK, IN_Sou_Text)
         End If
     End Sub
-    Private Sub 从excel文件导入ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub 从excel文件导入ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 从Excel文件导入ToolStripMenuItem.Click, 从Excel文件导入ToolStripMenuItem2.Click
         If Not Check_Input_conditon() Then Exit Sub
         Call Read_excel_In(YwDj_Type.Lsd, "")
         '输入栏清空
@@ -256,7 +256,7 @@ Partial Public Class frmqt
     End Sub
 
 
-    Private Sub btnopencash_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnopencash_Click(sender As System.Object, e As System.EventArgs) Handles btnOpenCash.Click, MnuOpenCash.Click
         ' When LOC_Int_QTLS_kx_pass is 0, staff with the "开钱箱" permission skip the prompt.
         ' Otherwise the prompt is always shown.
         If LOC_Int_QTLS_kx_pass = 0 Then
@@ -282,13 +282,13 @@ Partial Public Class frmqt
         txtbhtm.Focus()
     End Sub
 
-    Private Sub cmbck_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbck_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles cmbck.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtbhtm.Focus()
         End If
     End Sub
 
-    Private Sub cmbck_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub cmbck_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbck.SelectedIndexChanged
         '同步当前仓库中  此时商品的库存
         If DGV.Rows.Count <= 0 Then
             Exit Sub
@@ -320,19 +320,19 @@ Partial Public Class frmqt
         End If
     End Sub
 
-    Private Sub cmbywy_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbywy_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles cmbywy.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtbhtm.Focus()
         End If
     End Sub
 
-    Private Sub cmbdjbz_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbdjbz_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles cmbdjbz.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtbhtm.Focus()
         End If
     End Sub
 
-    Private Sub BtnJbbb_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnJbbb_Click(sender As System.Object, e As System.EventArgs) Handles BtnJbbb.Click, MnuJbbb.Click
         Dim frm As New frmreport_jbbb(True)
         If frm Is Nothing OrElse frm.IsDisposed Then
             Exit Sub
@@ -341,11 +341,11 @@ Partial Public Class frmqt
 
     End Sub
 
-    Private Sub btnexit_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnexit_Click(sender As System.Object, e As System.EventArgs) Handles btnexit.Click, MnuExit.Click
         Me.Close()
     End Sub
 
-    Private Sub BtnSelectHD_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSelectHD_Click(sender As System.Object, e As System.EventArgs) Handles BtnSelectHD.Click, MnuSelectHd.Click
         If Not Check_Input_conditon() Then Exit Sub
 
         Dim frm As New frmqt_hd
@@ -353,7 +353,7 @@ Partial Public Class frmqt
         txtbhtm.Focus()
     End Sub
 
-    Private Sub lbhy_info_click(sender As System.Object, e As System.EventArgs)
+    Private Sub lbhy_info_click(sender As System.Object, e As System.EventArgs) Handles lbhy_info.Click
         ' Nothing opens without a member card number.
         If lbhykh.Text = "" Then Exit Sub
         Call hy.OPEN_window_HY_LOOK(lbhykh.Text)

@@ -8,24 +8,24 @@ Partial Public Class frmset_hy
     ''' <summary>
     ''' The points panel is shown only while this option is checked.
     ''' </summary>
-    Private Sub chkjffb_hd_flag_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkjffb_hd_flag_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkjffb_hd_flag.CheckedChanged
         panjffb.Visible = chkjffb_hd_flag.Checked
     End Sub
 
     ''' <summary>
     ''' Each button opens its own modal dialog, and its result is not read here.
     ''' </summary>
-    Private Sub btnjf_hs_hylb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnjf_hs_hylb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnjf_hs_hylb.Click
         Dim af As New frmset_hy_jfhs_hylb
         af.ShowDialog()
     End Sub
 
-    Private Sub btnjf_hs_splb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnjf_hs_splb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnjf_hs_splb.Click
         Dim af As New frmset_hy_jfhs_splb
         af.ShowDialog()
     End Sub
 
-    Private Sub Btnhelp_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Btnhelp_Click(sender As System.Object, e As System.EventArgs) Handles Btnhelp.Click
         Call MyProg.Mdl_公共子程序.Show_Help("会员管理")
 
     End Sub
@@ -35,13 +35,13 @@ Partial Public Class frmset_hy
     ''' it fires the other handler, which does nothing when unchecked, so the two handlers never
     ''' loop.
     ''' </summary>
-    Private Sub chkUp_hylb_use_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkUp_hylb_use_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkUp_hylb_use.CheckedChanged
         If chkUp_hylb_use.Checked Then
             chkUp_hylb_ljjf_use.Checked = False
         End If
     End Sub
 
-    Private Sub chkUp_hylb_ljjf_use_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkUp_hylb_ljjf_use_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkUp_hylb_ljjf_use.CheckedChanged
         If chkUp_hylb_ljjf_use.Checked Then
             chkUp_hylb_use.Checked = False
         End If

@@ -222,6 +222,10 @@ Public Class frmset_wmsp
     ''' Only codes and labels are cleared. The check boxes and percentages keep their values, and
     ''' nothing is written until Save.
     ''' </summary>
+    Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
+        Close()
+    End Sub
+
     Private Sub btncls_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncls.Click
         txtspbh1.Text = "" : lbspinfo1.Text = ""
         txtspbh2.Text = "" : lbspinfo2.Text = ""

@@ -125,6 +125,14 @@ CREATE TABLE [新商品图片] (
     [图片] BLOB
 );
 
+-- scanned pictures of a business document (UC_ywdj_pic_list, ywdj_pic.ywdj_save)
+CREATE TABLE [单据图片] (
+    [单据类型] TEXT COLLATE NOCASE,
+    [单据编号] TEXT COLLATE NOCASE,
+    [序号] INT DEFAULT 0,
+    [图片] BLOB
+);
+
 CREATE TABLE [类别] (
     [顺序] INT DEFAULT 0,
     [类别] TEXT COLLATE NOCASE,
@@ -302,9 +310,33 @@ CREATE TABLE [转仓待审核单] (
 );
 
 -- 盘点单 .. 调拨待审核单 (8 tables): the code names only 商品编号 (Class_SP.9 renumbering); 单据编号 added as the line key
+-- 盘点单: one row per line with the document's header and totals (Class_SP.PDD_ADD, _DJStruct_PDD)
 CREATE TABLE [盘点单] (
+    [id] INTEGER PRIMARY KEY AUTOINCREMENT,
     [单据编号] TEXT COLLATE NOCASE,
-    [商品编号] TEXT COLLATE NOCASE
+    [日期] DATETIME,
+    [仓库] TEXT COLLATE NOCASE,
+    [盘点方式] TEXT COLLATE NOCASE,
+    [合计数量] NUMERIC DEFAULT 0,
+    [合计金额] NUMERIC DEFAULT 0,
+    [合计盘点前数量] NUMERIC DEFAULT 0,
+    [合计盘点前金额] NUMERIC DEFAULT 0,
+    [合计盈亏数量] NUMERIC DEFAULT 0,
+    [合计盈亏金额] NUMERIC DEFAULT 0,
+    [商品编号] TEXT COLLATE NOCASE,
+    [成本单价] NUMERIC DEFAULT 0,
+    [数量] NUMERIC DEFAULT 0,
+    [金额] NUMERIC DEFAULT 0,
+    [盘点前数量] NUMERIC DEFAULT 0,
+    [盘点前金额] NUMERIC DEFAULT 0,
+    [盈亏数量] NUMERIC DEFAULT 0,
+    [盈亏金额] NUMERIC DEFAULT 0,
+    [备注] TEXT COLLATE NOCASE,
+    [单据备注] TEXT COLLATE NOCASE,
+    [工号] TEXT COLLATE NOCASE,
+    [门店名称] TEXT COLLATE NOCASE,
+    [机器编号] TEXT COLLATE NOCASE,
+    [作废] TEXT COLLATE NOCASE
 );
 
 CREATE TABLE [盘点待审核单] (
@@ -982,6 +1014,45 @@ CREATE TABLE [赠品清单] (
     [数量] NUMERIC DEFAULT 0,
     [单价] NUMERIC DEFAULT 0,
     [金额] NUMERIC DEFAULT 0
+);
+
+CREATE TABLE [代金券] (
+    [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [券号码] TEXT COLLATE NOCASE,
+    [金额] NUMERIC DEFAULT 0,
+    [余额] NUMERIC DEFAULT 0,
+    [使用方式] TEXT COLLATE NOCASE,
+    [状态] TEXT COLLATE NOCASE,
+    [有效期起始] DATETIME,
+    [有效期结束] DATETIME,
+    [仅限会员使用] BIT DEFAULT 0,
+    [最低消费金额] NUMERIC DEFAULT 0,
+    [最近使用日期] DATETIME,
+    [添加日期] DATETIME,
+    [添加工号] TEXT COLLATE NOCASE,
+    [来源] TEXT COLLATE NOCASE,
+    [来源单据编号] TEXT COLLATE NOCASE
+);
+
+CREATE TABLE [代金券使用记录] (
+    [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [券号码] TEXT COLLATE NOCASE,
+    [单据编号] TEXT COLLATE NOCASE,
+    [日期] DATETIME,
+    [金额] NUMERIC DEFAULT 0,
+    [会员卡号] TEXT COLLATE NOCASE
+);
+
+CREATE TABLE [代金券赠送] (
+    [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [活动类型] TEXT COLLATE NOCASE,
+    [消费金额] NUMERIC DEFAULT 0,
+    [金额] NUMERIC DEFAULT 0,
+    [天数] INT DEFAULT 0,
+    [使用方式] TEXT COLLATE NOCASE,
+    [最低消费金额] NUMERIC DEFAULT 0,
+    [仅限会员使用] BIT DEFAULT 0,
+    [停用] BIT DEFAULT 0
 );
 
 CREATE TABLE [会员信息] (

@@ -79,5 +79,30 @@ Namespace MyDevice
             End Try
         End Sub
 
+        ''' <summary>
+        ''' Opens the cash drawer: Kxzl is its command as byte values (e.g. "27,112,0,60,255", ESC p),
+        ''' written to port Kxdk (a serial port such as com1, or a device such as lpt1 or /dev/usb/lp0).
+        ''' With no drawer attached nothing happens.
+        ''' </summary>
+        Public Sub Qx_Open(ByVal Kxzl As String, ByVal Kxdk As String)
+            Try
+                Dim Data() As Byte = Kxzl.Split({","c, " "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) CByte(Val(s))).ToArray
+                If Data.Length = 0 Then Exit Sub
+                If Kxdk.ToUpper.StartsWith("COM") Then
+                    Using Port As New SerialPort(Kxdk, 9600, Parity.None, 8, StopBits.One)
+                        Port.WriteTimeout = 500
+                        Port.Open()
+                        Port.Write(Data, 0, Data.Length)
+                    End Using
+                Else
+                    Using Dev As New IO.FileStream(Kxdk, IO.FileMode.Open, IO.FileAccess.Write)
+                        Dev.Write(Data, 0, Data.Length)
+                    End Using
+                End If
+            Catch ex As Exception
+                ' No drawer on that port: the sale goes on.
+            End Try
+        End Sub
+
     End Module
 End Namespace

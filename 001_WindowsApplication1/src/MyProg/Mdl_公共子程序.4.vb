@@ -384,7 +384,7 @@ Namespace MyProg
         ''' Fills the product search panel (UC_find_windows_sp): its category box (CmbLb) with the
         ''' product categories and its supplier picker (Uc_Gys1) with the suppliers.
         ''' </summary>
-        Public Sub Fill_Uc_Find_windows_Sp(ByVal Uc As Object)
+        Public Sub Fill_Uc_Find_windows_Sp(ByVal Uc As UC_find_windows_sp)
             Fill_Splb(Uc.CmbLb)
             Uc.Uc_Gys1.Fill_Val(True, Nothing)
         End Sub

@@ -76,14 +76,14 @@ Namespace MyProg
         End Function
 
         ''' <summary>The scale's PLU number: the digits of the product code (its row number when it has none).</summary>
-        Private Function Plu_No(ByVal R As DataGridViewRow) As String
+        Friend Function Plu_No(ByVal R As DataGridViewRow) As String
             Dim D As String = New String(Cell_Str(R, "商品编号").Where(Function(c) Char.IsDigit(c)).ToArray)
             If D = "" Then Return (R.Index + 1).ToString
             Return D
         End Function
 
         ''' <summary>0 when the product is sold by weight (unit kg, 公斤, 千克, 斤, g, 克), else 1.</summary>
-        Private Function Jjfs(ByVal R As DataGridViewRow) As String
+        Friend Function Jjfs(ByVal R As DataGridViewRow) As String
             Select Case Cell_Str(R, "单位").ToLower
                 Case "kg", "公斤", "千克", "斤", "g", "克"
                     Return "0"

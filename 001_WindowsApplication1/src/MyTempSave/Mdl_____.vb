@@ -162,5 +162,24 @@ Module Mdl_临时文件
         End Try
     End Function
 
+    ''' <summary>
+    ''' Reads back the rows kept for the last other window of type Ywlx (receipt or return as
+    ''' TH_Flag says) that closed without saving them, in row order, and removes them from
+    ''' 临时单据 (the window that takes them keeps its own copy). Nothing when there are none.
+    ''' </summary>
+    Function Read_Other(ByVal Djbh_RQ As String, ByVal Ywlx As String, ByVal TH_Flag As Boolean) As DataTable
+        If LOC_Int_pfjh_tempfile = 0 Then Return Nothing
+        Try
+            Dim Last As Object = CNsys.RunSql_Para_Scalar("select max(生成日期) from 临时单据 where 业务类型=? and 退货=? and 生成日期<>?", Ywlx, TH_Flag, Djbh_RQ)
+            If IsNothing(Last) OrElse IsDBNull(Last) Then Return Nothing
+            Dim Dt As DataTable = CNsys.RunSql_Para_Table("select * from 临时单据 where 生成日期=? order by 序号", Last)
+            CNsys.RunSql_Para("delete from 临时单据 where 生成日期=?", Last)
+            Return Dt
+        Catch ex As Exception
+            MessageBox.Show("临时记录读取失败" & vbCrLf & ex.Message)
+            Return Nothing
+        End Try
+    End Function
+
 End Module
 End Namespace

@@ -1,6 +1,10 @@
 Option Compare Text
 
 Namespace oceanlib
+    Module Mdl_oceanlib
+        ' The kind of program the library lookup names: "cs", the desktop program, as add_bk sends.
+        Public check_softtype As String = "cs"
+    End Module
     Public Class Class_oceanlib
         Dim Dt As DataTable = New DataTable
         ''' <summary>

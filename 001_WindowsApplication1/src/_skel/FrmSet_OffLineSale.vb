@@ -1,0 +1,3 @@
+Public Class FrmSet_OffLineSale
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmSet_SoftUpdate
+    Inherits Form
+End Class

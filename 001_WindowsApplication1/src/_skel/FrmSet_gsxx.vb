@@ -1,0 +1,3 @@
+Public Class FrmSet_gsxx
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class Uc_Select_StoreName
+    Inherits UserControl
+End Class

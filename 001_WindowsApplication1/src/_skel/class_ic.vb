@@ -1,0 +1,2 @@
+Public Class class_ic
+End Class

@@ -1,0 +1,3 @@
+Public Class frmabout
+    Inherits Form
+End Class

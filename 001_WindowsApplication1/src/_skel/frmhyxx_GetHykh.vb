@@ -1,0 +1,3 @@
+Public Class frmhyxx_GetHykh
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmhyxx_Input_New_Pass
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmhyxx_hycz
+    Inherits Form
+End Class

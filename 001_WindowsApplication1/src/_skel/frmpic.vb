@@ -1,0 +1,3 @@
+Public Class frmpic
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmqt2
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmqt_TouchScreen_findSp
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmqt_crj
+    Inherits Form
+End Class

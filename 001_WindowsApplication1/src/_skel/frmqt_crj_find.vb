@@ -1,0 +1,3 @@
+Public Class frmqt_crj_find
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmqt_find
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmqt_hd
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmqt_hd_select_hdsj
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmreport_jbbb
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmreport_sysrec
+    Inherits Form
+End Class

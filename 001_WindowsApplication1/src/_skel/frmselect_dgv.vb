@@ -1,0 +1,3 @@
+Public Class frmselect_dgv
+    Inherits Form
+End Class

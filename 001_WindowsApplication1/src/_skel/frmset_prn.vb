@@ -1,0 +1,3 @@
+Public Class frmset_prn
+    Inherits Form
+End Class

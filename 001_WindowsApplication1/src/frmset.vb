@@ -1,0 +1,45 @@
+''' <summary>
+''' The settings window: a button for each settings form on the left; Set_CurFrm shows the form of
+''' the button it is given on the right.
+''' </summary>
+Public Class frmset
+    Inherits System.Windows.Forms.Form
+    Friend WithEvents btnls As New Button With {.Text = "零售参数设置"}
+    ''' <summary>The device settings; hidden until a device settings form is in the program.</summary>
+    Friend WithEvents btnwjsb As New Button With {.Text = "外接设备", .Visible = False}
+    Friend WithEvents btnhy As New Button With {.Text = "会员设置"}
+    Friend WithEvents btnwmsp As New Button With {.Text = "无码商品"}
+    Private ReadOnly Pan_Frm As New Panel With {.Dock = DockStyle.Fill}
+    Private ReadOnly Frm_Of As New Dictionary(Of Button, Func(Of Form))
+    Private Cur_Frm As Form
+
+    Public Sub New()
+        Text = "系统设置"
+        ClientSize = New Size(1000, 680)
+        StartPosition = FormStartPosition.CenterScreen
+        Dim Pan_Btn As New FlowLayoutPanel With {.Dock = DockStyle.Left, .Width = 130, .FlowDirection = FlowDirection.TopDown}
+        Controls.Add(Pan_Frm)
+        Controls.Add(Pan_Btn)
+        Frm_Of(btnls) = Function() New frmset_LS
+        Frm_Of(btnhy) = Function() New frmset_hy
+        Frm_Of(btnwmsp) = Function() New frmset_wmsp
+        For Each Btn As Button In {btnls, btnwjsb, btnhy, btnwmsp}
+            Btn.Size = New Size(120, 36)
+            Pan_Btn.Controls.Add(Btn)
+            AddHandler Btn.Click, Sub(sender, e) Set_CurFrm(CType(sender, Button))
+        Next
+    End Sub
+
+    ''' <summary>Shows the settings form of the button inside this window, closing the one shown before.</summary>
+    Public Sub Set_CurFrm(ByVal Btn As Button)
+        If Not Frm_Of.ContainsKey(Btn) Then Exit Sub
+        If Cur_Frm IsNot Nothing Then Cur_Frm.Close()
+        Cur_Frm = Frm_Of(Btn)()
+        Cur_Frm.TopLevel = False
+        Cur_Frm.FormBorderStyle = FormBorderStyle.None
+        Cur_Frm.Dock = DockStyle.Fill
+        Pan_Frm.Controls.Add(Cur_Frm)
+        Cur_Frm.Show()
+        Text = "系统设置 - " & Btn.Text
+    End Sub
+End Class

@@ -1,0 +1,146 @@
+Option Compare Text
+
+''' <summary>
+''' The front-desk POS (frmqt): products entered by code and barcode in its code box, a sale and a
+''' return settled in cash, a sale cancelled, and the rules the jobs rest on (an unknown barcode,
+''' rights the employee lacks).
+''' </summary>
+Public Class PosTests
+    Private Shared Sub Add_Sp(ByVal Bh As String, ByVal Txm As String, ByVal Mc As String, ByVal Lsj As Decimal, ByVal Stock As Decimal)
+        CNmain.RunSql_Para_Insert("新商品信息", "商品编号,条形码,商品名称,单位,零售价,零售折扣,成本单价,数量,删除,停用", Bh, Txm, Mc, "个", Lsj, 1D, 5D, Stock, False, False)
+        CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", Bh, "主仓库", Stock)
+    End Sub
+
+    Private Shared Function Scalar(ByVal Sql As String) As Decimal
+        Return CDec(CNmain.RunSql_Para_Scalar(Sql))
+    End Function
+
+    ''' <summary>A fresh database with two products, signed in as the administrator.</summary>
+    Private Shared Sub New_Db()
+        Open_Dbs()
+        OC_Curr_Gh = "0001"
+        Add_Sp("SP1", "690000000001", "苹果", 12.5D, 100)
+        Add_Sp("SP2", "690000000002", "香蕉", 8D, 50)
+    End Sub
+
+    ''' <summary>The POS opened as the main window opens it.</summary>
+    Private Shared Function Open_Qt() As frmqt
+        Dim F As New frmqt(True)
+        F.Show()
+        Application.DoEvents()
+        Return F
+    End Function
+
+    ''' <summary>Types Code (quantity Sl) into the code box and presses Enter.</summary>
+    Private Shared Sub Scan(ByVal F As frmqt, ByVal Code As String, ByVal Sl As String)
+        F.txtsl.Text = Sl
+        F.txtbhtm.Text = Code
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.txtbhtm, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    ''' <summary>Presses 结算 and pays Ssje in cash in the settle dialog; returns the change the change dialog shows.</summary>
+    Private Shared Function Settle(ByVal F As frmqt, ByVal Ssje As String) As String
+        Dim Zl As String = ""
+        Using D As New Dialogs With {.Fill = Sub(w)
+                                                 If TypeOf w Is frmqt_jywc Then
+                                                     CType(w, frmqt_jywc).txtje1.Text = Ssje
+                                                     w.AcceptButton.PerformClick()
+                                                 ElseIf TypeOf w Is frmqt_zl Then
+                                                     Zl = CType(w, frmqt_zl).txtzlje.Text
+                                                 End If
+                                             End Sub}
+            F.BtnJs_Cash.PerformClick()
+        End Using
+        Return Zl
+    End Function
+
+    Private Shared Sub Close_Qt(ByVal F As frmqt)
+        Close_Window_Prompt_Flag = False
+        F.Close()
+        Close_Window_Prompt_Flag = True
+    End Sub
+
+    <Fact>
+    Public Sub Sale_by_code_and_barcode_settled_in_cash_is_saved_lowers_the_stock_and_gives_the_change()
+        New_Db()
+        Dim F As frmqt = Open_Qt()
+        Scan(F, "SP1", "1")
+        Scan(F, "690000000002", "2")
+        Assert.Equal(2, F.DGV.Rows.Count)
+        Assert.Equal("28.50", F.txthjje.Text)
+        Assert.Equal(21.5D, CDec(Settle(F, "50")))
+        Assert.Equal(0, F.DGV.Rows.Count)
+        Close_Qt(F)
+        Assert.Equal(28.5D, Scalar("select 合计金额 from 零售总表 where 退货='销售'"))
+        Assert.Equal(21.5D, Scalar("select 找零金额 from 零售总表"))
+        Assert.Equal(2D, Scalar("select count(*) from 零售明细表"))
+        Assert.Equal(99D, Scalar("select 数量 from wj仓库 where 商品编号='SP1'"))
+        Assert.Equal(48D, Scalar("select 数量 from wj仓库 where 商品编号='SP2'"))
+    End Sub
+
+    <Fact>
+    Public Sub Return_sale_raises_the_stock()
+        New_Db()
+        Dim F As frmqt = Open_Qt()
+        F.optth.PerformClick()
+        Assert.True(F.TH_Flag)
+        Scan(F, "SP1", "3")
+        Settle(F, F.txthjje.Text)
+        Close_Qt(F)
+        Assert.Equal(-37.5D, Scalar("select 合计金额 from 零售总表 where 退货='退货'"))
+        Assert.Equal(-3D, Scalar("select 数量 from 零售明细表"))
+        Assert.Equal(103D, Scalar("select 数量 from wj仓库 where 商品编号='SP1'"))
+    End Sub
+
+    <Fact>
+    Public Sub Cancelled_sale_leaves_nothing()
+        New_Db()
+        Dim F As frmqt = Open_Qt()
+        Scan(F, "SP1", "2")
+        Using D As New Dialogs With {.Answer = DialogResult.Yes}
+            F.btnqxjy.PerformClick()
+        End Using
+        Assert.Equal(0, F.DGV.Rows.Count)
+        Assert.Equal("0.00", F.txthjje.Text)
+        Close_Qt(F)
+        Assert.Equal(0D, Scalar("select count(*) from 零售总表"))
+        Assert.Equal(100D, Scalar("select 数量 from wj仓库 where 商品编号='SP1'"))
+    End Sub
+
+    <Fact>
+    Public Sub Unknown_barcode_is_refused()
+        New_Db()
+        Dim F As frmqt = Open_Qt()
+        Dim Prompt As String = ""
+        Using D As New Dialogs With {.Fill = Sub(w) If TypeOf w Is frmprompt_nosp Then Prompt = CType(w, frmprompt_nosp).lbtext.Text}
+            Scan(F, "6999999999999", "1")
+        End Using
+        Assert.Contains("查不到该商品", Prompt)
+        Assert.Equal(0, F.DGV.Rows.Count)
+        Close_Qt(F)
+    End Sub
+
+    <Fact>
+    Public Sub Rights_the_employee_lacks_ask_frmenter_and_without_it_nothing_changes()
+        New_Db()
+        CNmain.RunSql_Para_Insert("员工信息", "工号,姓名,密码,门店名称,管理员,停用", "0002", "收银员", "", "总店", False, False)
+        OC_Curr_Gh = "0002"
+        Using D As New Dialogs
+            Assert.True(New frmqt(True).IsDisposed)
+            Assert.Contains(D.Seen, Function(s) s.Contains("前台零售"))
+        End Using
+        CNmain.RunSql_Para_Insert("员工权限", "工号,权限", "0002", "前台零售")
+        Dim F As frmqt = Open_Qt()
+        Scan(F, "SP1", "1")
+        Dim Asked As New List(Of String)
+        Using D As New Dialogs With {.Answer = DialogResult.Cancel, .Fill = Sub(w) If TypeOf w Is frmenter Then Asked.Add(CType(w, frmenter).lbqx.Text)}
+            F.btnqxjy.PerformClick()
+            F.optth.PerformClick()
+        End Using
+        Assert.Equal({"需要权限：零售_取消交易", "需要权限：零售退货"}, Asked)
+        Assert.Equal(1, F.DGV.Rows.Count)
+        Assert.False(F.TH_Flag)
+        Assert.True(F.optxs.Checked)
+        Close_Qt(F)
+    End Sub
+End Class

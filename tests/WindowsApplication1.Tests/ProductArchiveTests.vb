@@ -1,0 +1,136 @@
+Option Compare Text
+
+''' <summary>The product archive FrmDOC as the program opens it, and the batch change of frmDOC_Tool.</summary>
+Public Class ProductArchiveTests
+    Private Sub Start()
+        Open_Dbs()
+        OC_Curr_Gh = "0001"
+        CNmain.RunSql("insert into 类别 (顺序,类别,类别层次,项目) values (1,'日用品',1,'商品'),(2,'文具',1,'商品')")
+        SysVal_read("商品")
+    End Sub
+
+    ''' <summary>The archive opened for a new product (Class_SP.OPEN_window_SP_Add).</summary>
+    Private Function Open_Add() As FrmDOC
+        Dim F As FrmDOC = New Class_SP().OPEN_window_SP_Add(False, "", False)
+        Application.DoEvents()
+        Return F
+    End Function
+
+    Private Sub Fill(ByVal F As FrmDOC, ByVal Spbh As String, ByVal Txm As String)
+        F.TxtSpbh.Text = Spbh
+        F.TxtTxm.Text = Txm
+        F.Txtspmc.Text = "毛巾" & Spbh
+        F.CmbLb.Text = "日用品"
+        F.CmbDw.Text = "条"
+        F.Txtlsj.Text = "12.5"
+    End Sub
+
+    Private Sub Added(ByVal Spbh As String)
+        Dim F As FrmDOC = Open_Add()
+        Fill(F, Spbh, "")
+        Using New Dialogs
+            F.BtnAdd.PerformClick()
+        End Using
+        F.Close()
+    End Sub
+
+    ''' <summary>The archive opened on a product (Class_SP.OPEN_window_SP_Look), its Shown having loaded it.</summary>
+    Private Function Open_Look(ByVal Spbh As String) As FrmDOC
+        Assert.True(New Class_SP().OPEN_window_SP_Look(Spbh))
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of FrmDOC).Single
+    End Function
+
+    Private Function Field(ByVal Col As String, ByVal Spbh As String) As Object
+        Return CNmain.RunSql_Para_Scalar("select [" & Col & "] from 新商品信息 where 商品编号=?", Spbh)
+    End Function
+
+    <Fact>
+    Public Sub Product_is_added_from_the_boxes()
+        Start()
+        Added("P001")
+        Assert.Equal("毛巾P001", Field("商品名称", "P001"))
+        Assert.Equal("日用品", Field("类别", "P001"))
+        Assert.Equal(12.5D, CDec(Field("零售价", "P001")))
+    End Sub
+
+    <Fact>
+    Public Sub Price_is_changed()
+        Start()
+        Added("P001")
+        Dim F As FrmDOC = Open_Look("P001")
+        Assert.Equal("毛巾P001", F.Txtspmc.Text)
+        F.Txtlsj.Text = "15"
+        Using New Dialogs
+            F.BtnChg.PerformClick()
+        End Using
+        F.Close()
+        Assert.Equal(15D, CDec(Field("零售价", "P001")))
+    End Sub
+
+    <Fact>
+    Public Sub Product_is_deleted_and_one_with_stock_is_not()
+        Start()
+        Added("P001")
+        Added("P002")
+        ' Stock left by a purchase document.
+        CNmain.RunSql("insert into wj仓库 (商品编号,仓库,数量) values ('P002','主仓库',5)")
+        Using Answers As New Dialogs With {.Answer = DialogResult.Yes}
+            For Each Spbh As String In {"P001", "P002"}
+                Dim F As FrmDOC = Open_Look(Spbh)
+                F.BtnDel.PerformClick()
+                F.Close()
+            Next
+            Assert.Contains(Answers.Seen, Function(m) m.Contains("还有库存，不能删除"))
+        End Using
+        Assert.Null(Field("商品编号", "P001"))
+        Assert.Equal("P002", Field("商品编号", "P002"))
+    End Sub
+
+    <Fact>
+    Public Sub Duplicate_number_or_barcode_is_refused()
+        Start()
+        Dim F As FrmDOC = Open_Add()
+        Using Answers As New Dialogs
+            Fill(F, "P001", "6901")
+            F.BtnAdd.PerformClick()
+            Fill(F, "P001", "6902")
+            F.BtnAdd.PerformClick()
+            Assert.Contains(Answers.Seen, Function(m) m.Contains("P001 已存在"))
+            ' The barcode check (新增条形码相同提醒, on by default) asks; No refuses.
+            Answers.Answer = DialogResult.No
+            Fill(F, "P002", "6901")
+            F.BtnAdd.PerformClick()
+            Assert.Contains(Answers.Seen, Function(m) m.Contains("6901 已存在"))
+        End Using
+        F.Close()
+        Assert.Equal("6901", Field("条形码", "P001"))
+        Assert.Null(Field("商品编号", "P002"))
+    End Sub
+
+    <Fact>
+    Public Sub Category_of_two_products_is_changed_in_a_batch()
+        Start()
+        Added("P001")
+        Added("P002")
+        Added("P003")
+        Dim Tool As New frmDOC_Tool("批量更改")
+        Tool.Show()
+        Tool.批量增加行({"P001", "P002"}, Nothing)
+        Dim Done As Boolean = False
+        Using Answers As New Dialogs
+            Answers.Fill = Sub(D)
+                               If Done OrElse Not TypeOf D Is FrmDoc_Tool_Chg Then Return
+                               Done = True
+                               DirectCast(D, FrmDoc_Tool_Chg).cmblb.Text = "文具"
+                               DirectCast(D, FrmDoc_Tool_Chg).btnchglb.PerformClick()
+                           End Sub
+            Tool.BtnChg.PerformClick()
+        End Using
+        Tool.Close()
+        Assert.True(Done)
+        Assert.Equal("文具", Field("类别", "P001"))
+        Assert.Equal("文具", Field("类别", "P002"))
+        Assert.Equal("日用品", Field("类别", "P003"))
+    End Sub
+End Class
