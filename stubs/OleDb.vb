@@ -327,6 +327,9 @@ Namespace Global.System.Data.OleDb
                         j += 1
                     Loop
                     j = Math.Min(j, sql.Length - 1)
+                    ' Jet's + beside a text literal joins text, as & does.
+                    Dim Before As String = sb.ToString().TrimEnd()
+                    If Before.EndsWith("+") Then sb.Length = Before.Length - 1 : sb.Append(" || ")
                     If c = "'"c Then
                         sb.Append(sql, i, j - i + 1)
                     Else
@@ -334,6 +337,9 @@ Namespace Global.System.Data.OleDb
                         sb.Append("'").Append(text.Replace("'", "''")).Append("'")
                     End If
                     i = j + 1
+                    Dim k As Integer = i
+                    Do While k < sql.Length AndAlso sql(k) = " "c : k += 1 : Loop
+                    If k < sql.Length AndAlso sql(k) = "+"c Then sb.Append(" ||") : i = k + 1
                 ElseIf c = "["c Then
                     Dim j As Integer = sql.IndexOf("]"c, i)
                     If j < 0 Then j = sql.Length - 1

@@ -338,8 +338,8 @@ Partial Public Class FrmDOC
 
             Txtbzq.Text = SP.SpDefault.Bzq_day
             CmbBzq_dw.Text = SP.SpDefault.Bzq_Dw
-            DTPscrq.Text = SP.SpDefault.Scrq
-            DTPdqrq.Text = SP.SpDefault.Dqrq
+            DTPscrq.Value = SP.SpDefault.Scrq
+            DTPdqrq.Value = SP.SpDefault.Dqrq
             TxtXzsl.Text = SP.SpDefault.Xzsl
 
             TxtKczxspbh.Text = SP.SpDefault.Kczxspbh
@@ -463,8 +463,8 @@ Partial Public Class FrmDOC
 
             Txtbzq.Text = SP.Spxx.Bzq_day
             CmbBzq_dw.Text = SP.Spxx.Bzq_Dw
-            DTPscrq.Text = SP.Spxx.Scrq
-            DTPdqrq.Text = SP.Spxx.Dqrq
+            DTPscrq.Value = SP.Spxx.Scrq
+            DTPdqrq.Value = SP.Spxx.Dqrq
             TxtXzsl.Text = SP.Spxx.Xzsl.ToString(OC_format_Num)
 
             TxtKczxspbh.Text = SP.Spxx.Kczxspbh

@@ -296,6 +296,7 @@ Partial Public Class FrmDOC
                 CNmain.RunSql(SqlStr.ToString, dr)
                 Dim DCSbjg1 As New Class_SQLRD_DT_DGV
                 DCSbjg1.T_SQLreader = dr
+                Dt = New DataTable
                 DCSbjg1.T_Dt = Dt
                 DCSbjg1.T_Dgv = DGVkhjg
                 DCSbjg1.T_Add_NO = True
@@ -349,6 +350,7 @@ Partial Public Class FrmDOC
                 CNmain.RunSql(SqlStr.ToString, dr)
                 Dim DCSbjg1 As New Class_SQLRD_DT_DGV
                 DCSbjg1.T_SQLreader = dr
+                Dt = New DataTable
                 DCSbjg1.T_Dt = Dt
                 DCSbjg1.T_Dgv = dgvhistory_jh
                 DCSbjg1.T_Add_NO = True
@@ -403,6 +405,7 @@ Partial Public Class FrmDOC
                 CNmain.RunSql(SqlStr.ToString, dr)
                 Dim DCSbjg1 As New Class_SQLRD_DT_DGV
                 DCSbjg1.T_SQLreader = dr
+                Dt = New DataTable
                 DCSbjg1.T_Dt = Dt
                 DCSbjg1.T_Dgv = dgvhistory_pf
                 DCSbjg1.T_Add_NO = True
@@ -460,6 +463,7 @@ Partial Public Class FrmDOC
                 CNmain.RunSql(SqlStr.ToString, dr)
                 Dim DCSbjg1 As New Class_SQLRD_DT_DGV
                 DCSbjg1.T_SQLreader = dr
+                Dt = New DataTable
                 DCSbjg1.T_Dt = Dt
                 DCSbjg1.T_Dgv = DGVgysjg
                 DCSbjg1.T_Add_NO = True
@@ -516,6 +520,7 @@ Partial Public Class FrmDOC
                 CNmain.RunSql(SqlStr.ToString, dr)
                 Dim DCSbjg1 As New Class_SQLRD_DT_DGV
                 DCSbjg1.T_SQLreader = dr
+                Dt = New DataTable
                 DCSbjg1.T_Dt = Dt
                 DCSbjg1.T_Dgv = DGVXLH
                 DCSbjg1.T_Add_NO = True

@@ -162,6 +162,11 @@ Module Mdl_填充
         If Default_Flag AndAlso (OC_Curr_StoreName & "") <> "" Then Set_Cmb_Text(Cmb, OC_Curr_StoreName)
     End Sub
 
+    ''' <summary>Fills the box with the employee numbers (员工信息.工号); an empty text means all of them.</summary>
+    Public Sub Fill_Yggh(ByVal Cmb As ComboBox)
+        Fill_Cmb(Cmb, Read_Str_List("select 工号 from 员工信息 order by 工号", "工号"))
+    End Sub
+
     ''' <summary>Fills the box with the product categories (SysVal_Splb_name).</summary>
     Public Sub Fill_Splb(ByVal Cmb As ComboBox)
         Fill_Cmb(Cmb, SysVal_Splb_name)

@@ -126,10 +126,10 @@ Public Class UC_imglist
         Return True
     End Function
 
-    ''' <summary>把列表里的图片保存到 New_Key 下（原来在 Old_Key 下的图片被替换），如商品改了编号。</summary>
+    ''' <summary>把列表里的图片保存到 New_Key 下（原来在 Old_Key 下的图片被替换），如商品改了编号或复制新增。</summary>
     Public Function save(ByVal New_Key As String, ByVal Old_Key As String) As Boolean
         If New_Key = "" Or Table_Name() = "" Then Return False
-        If Not Changed_Flag And New_Key = Old_Key Then Return True
+        If Not Changed_Flag And New_Key = Old_Key And New_Key = Item_Key Then Return True
         Try
             CNmain.RunSql_Para("delete from [" & Table_Name() & "] where [商品编号]=? or [商品编号]=?", Old_Key, New_Key)
             For Each Img As Byte() In Pics

@@ -18,7 +18,6 @@ Public Class frmqt_chg_sl
         Me.ClientSize = New Size(300, 100)
         Lbzl.Text = "数量:" : Lbzl.SetBounds(15, 18, 80, 24)
         txtsl.SetBounds(100, 15, 180, 24)
-        txtsl.Font = New Font(Me.Font.FontFamily, 12)
         btnok.Text = "确定" : btnok.SetBounds(110, 60, 80, 28)
         btncancel.Text = "取消" : btncancel.SetBounds(200, 60, 80, 28) : btncancel.DialogResult = DialogResult.Cancel
         Me.Controls.AddRange(New Control() {Lbzl, txtsl, btnok, btncancel})

@@ -19,7 +19,6 @@ Public Class frmqt_chg_zdzk
         Dim Lb As New Label With {.Text = "整单折扣:"}
         Lb.SetBounds(15, 18, 80, 24)
         txtzk.SetBounds(100, 15, 180, 24)
-        txtzk.Font = New Font(Me.Font.FontFamily, 12)
         txtzk.Text = Zk.ToString(OC_format_ZK_Xsd)
         btnok.Text = "确定" : btnok.SetBounds(110, 60, 80, 28)
         btncancel.Text = "取消" : btncancel.SetBounds(200, 60, 80, 28) : btncancel.DialogResult = DialogResult.Cancel

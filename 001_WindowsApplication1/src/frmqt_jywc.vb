@@ -51,7 +51,6 @@ Public Class frmqt_jywc
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterParent
         Me.MaximizeBox = False : Me.MinimizeBox = False
-        Me.KeyPreview = True
         Me.ClientSize = New Size(470, 330)
         Dim Big As New Font(Me.Font.FontFamily, 16, FontStyle.Bold)
 
@@ -86,7 +85,7 @@ Public Class frmqt_jywc
             Cmb(i).Items.Add("")
             Cmb(i).Items.AddRange(SysVal_Jsfs_name)
             Cmb(i).SetBounds(15, 112 + i * 34, 110, 24)
-            Txtje(i).SetBounds(135, 110 + i * 34, 140, 28) : Txtje(i).Font = New Font(Me.Font.FontFamily, 12)
+            Txtje(i).SetBounds(135, 112 + i * 34, 140, 24)
             Txtkh(i).SetBounds(285, 112 + i * 34, 170, 24)
             Set_Jsfs(i, Jsfs(i) & "", "")
             AddHandler Txtje(i).TextChanged, Sub() Cmp_Zl()

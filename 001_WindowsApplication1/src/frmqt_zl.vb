@@ -28,7 +28,7 @@ Public Class frmqt_zl
         Me.StartPosition = FormStartPosition.CenterParent
         Me.MaximizeBox = False : Me.MinimizeBox = False
         Me.ShowInTaskbar = False
-        Me.ClientSize = New Size(360, 230)
+        Me.ClientSize = New Size(360, 245)
         Dim Big As New Font(Me.Font.FontFamily, 16, FontStyle.Bold)
         Dim Top As Integer = 12
         For Each P In {New With {.Mc = "应收金额:", .Txt = txtjelj}, New With {.Mc = "实收金额:", .Txt = txtssje}, New With {.Mc = "找零金额:", .Txt = txtzlje}}
@@ -46,14 +46,17 @@ Public Class frmqt_zl
         Lbin.SetBounds(15, 143, 90, 24)
         txtinput.SetBounds(110, 140, 230, 24)
         txtinput.Visible = (LOC_Int_qtls_ZL_input = 1)
-        lbreadme.SetBounds(15, 170, 330, 20)
-        lbye.SetBounds(15, 195, 330, 40)
-        btnprn.Text = "打印小票" : btnprn.SetBounds(170, 193, 80, 28)
-        btnclose.Text = "关闭" : btnclose.SetBounds(260, 193, 80, 28)
+        lbreadme.SetBounds(15, 172, 330, 20)
+        lbye.SetBounds(15, 200, 150, 40)
+        btnprn.Text = "打印小票" : btnprn.SetBounds(170, 205, 80, 28)
+        btnclose.Text = "关闭" : btnclose.SetBounds(260, 205, 80, 28)
         Me.Controls.AddRange(New Control() {Lbin, txtinput, lbreadme, lbye, btnprn, btnclose})
         Me.AcceptButton = btnclose
         Me.CancelButton = btnclose
         AddHandler Me.FormClosing, Sub(s, e) e.Cancel = Not Allow_Close
+        ' Shown first as the POS's owned window, then as a dialog that is not disposed on closing:
+        ' it lets go of its owner once closed.
+        AddHandler Me.FormClosed, Sub() Me.Owner = Nothing
         AddHandler Me.Shown, Sub() If txtinput.Visible Then txtinput.Focus() Else btnclose.Focus()
     End Sub
 

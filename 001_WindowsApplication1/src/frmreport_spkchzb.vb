@@ -322,6 +322,15 @@ Public Class frmreport_spkchzb
         End Try
     End Sub
     ''' <summary>
+    ''' The date of the latest closing snapshot (结帐表_商品) taken before Start, from which the
+    ''' opening balance is built forward; OC_Min_Date when there is none.
+    ''' </summary>
+    Private Function Get_Jz_Date(ByVal Start As Date) As Date
+        Dim V As Object = CNmain.RunSql_Para_Scalar("select max(结帐日期) from 结帐表_商品 where 结帐日期<?", Start)
+        If V Is Nothing OrElse IsDBNull(V) Then Return OC_Min_Date
+        Return CDate(V)
+    End Function
+    ''' <summary>
     ''' The money and quantity columns are passed to the permission routine. This is rerun after
     ''' anything that rebuilds or reconfigures the grid.
     ''' </summary>

@@ -357,7 +357,7 @@ Public Class frmreport_spxshzb
 
     Private Sub DGV_MouseUp(sender As Object, e As MouseEventArgs) Handles DGV.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            proc_dgv_mouse_right(sender, e, MousePosition, "")
+            Me.ContextMenuStrip_sp.Show(MousePosition.X, MousePosition.Y)
         End If
     End Sub
 
@@ -453,5 +453,21 @@ Public Class frmreport_spxshzb
 
     Private Sub btnfind_sp_Click(sender As Object, e As EventArgs) Handles btnfind_sp.Click
         Find_SP_Window_FLag_SetAndRet = Not Find_SP_Window_FLag
+    End Sub
+
+    ''' <summary>The row-choice menu: ticks of 选取 and hiding rows by them, as in frmDoc_Find.</summary>
+    Private Sub Row_Select_Menu_Click(sender As Object, e As EventArgs) Handles 将当前选中行置为选取状态ToolStripMenuItem.Click, 取消当前选中行的选取状态ToolStripMenuItem.Click,
+            选取所有行ToolStripMenuItem1.Click, 反向选取所有行ToolStripMenuItem.Click, 取消所有行的选取ToolStripMenuItem.Click,
+            隐藏没有选中的行ToolStripMenuItem.Click, 隐藏选中的行ToolStripMenuItem.Click, 显示所有行ToolStripMenuItem.Click
+        Select Case True
+            Case sender Is 将当前选中行置为选取状态ToolStripMenuItem : Dgv_Set_Select(Me.DGV.SelectedRows, True)
+            Case sender Is 取消当前选中行的选取状态ToolStripMenuItem : Dgv_Set_Select(Me.DGV.SelectedRows, False)
+            Case sender Is 选取所有行ToolStripMenuItem1 : Dgv_Set_Select(Me.DGV.Rows, True)
+            Case sender Is 反向选取所有行ToolStripMenuItem : Dgv_Reverse_Select(Me.DGV)
+            Case sender Is 取消所有行的选取ToolStripMenuItem : Dgv_Set_Select(Me.DGV.Rows, False)
+            Case sender Is 隐藏没有选中的行ToolStripMenuItem : Dgv_Hide_Rows(Me.DGV, False)
+            Case sender Is 隐藏选中的行ToolStripMenuItem : Dgv_Hide_Rows(Me.DGV, True)
+            Case sender Is 显示所有行ToolStripMenuItem : Dgv_Show_All_Rows(Me.DGV)
+        End Select
     End Sub
 End Class

@@ -16,6 +16,9 @@ Public Class MyDBTests
         Assert.Equal("0001-开机", Reader("内容"))
         Assert.False(Reader.Read())
         Reader.Close()
+        ' Jet's + beside a text literal joins text.
+        CNmain.RunSql("update 系统操作记录 set 操作内容=操作内容 + '(退)' where 工号='0001'")
+        Assert.Equal("开机(退)", CNmain.RunSql_Para_Scalar("select 操作内容 from 系统操作记录 where 工号='0001'"))
     End Sub
 
     <Fact>

@@ -34,15 +34,19 @@ Public Class PosDialogTests
         Close_Window_Prompt_Flag = True
     End Sub
 
-    ''' <summary>Presses 结算 and pays Ssje in cash; the dialogs that follow get Answer.</summary>
-    Private Shared Function Settle(ByVal F As frmqt, ByVal Ssje As String, ByVal Answer As DialogResult) As List(Of String)
+    ''' <summary>
+    ''' Presses 结算 and pays Ssje in cash (clicked once the timer's turn is over, so that a refusal
+    ''' can be answered); the settle dialog still open after that is cancelled, the others are answered OK.
+    ''' </summary>
+    Private Shared Function Settle(ByVal F As frmqt, ByVal Ssje As String) As List(Of String)
         Dim Paid As Boolean = False
-        Using D As New Dialogs With {.Answer = Answer}
+        Using D As New Dialogs
             D.Fill = Sub(w)
-                         If TypeOf w Is frmqt_jywc AndAlso Not Paid Then
+                         D.Answer = DialogResult.OK
+                         If TypeOf w Is frmqt_jywc Then
+                             D.Answer = If(Paid, DialogResult.Cancel, DialogResult.None)
+                             If Not Paid Then CType(w, frmqt_jywc).txtje1.Text = Ssje : w.BeginInvoke(New MethodInvoker(AddressOf CType(w, frmqt_jywc).btnok.PerformClick))
                              Paid = True
-                             CType(w, frmqt_jywc).txtje1.Text = Ssje
-                             CType(w, frmqt_jywc).btnok.PerformClick()
                          End If
                      End Sub
             F.BtnJs_Cash.PerformClick()
@@ -54,7 +58,7 @@ Public Class PosDialogTests
     Public Sub Settling_with_less_money_than_the_total_is_refused_and_nothing_is_saved()
         Dim F As frmqt = Open_Qt(12.5D)
         Assert.Equal("33.00", F.txthjje.Text)
-        Dim Seen As List(Of String) = Settle(F, "30", DialogResult.Cancel)
+        Dim Seen As List(Of String) = Settle(F, "30")
         Assert.Contains(Seen, Function(s) s.Contains("实收金额不足，还差:3.00"))
         Assert.Equal(2, F.DGV.Rows.Count)
         Close_Qt(F)
@@ -66,7 +70,7 @@ Public Class PosDialogTests
     Public Sub Settle_takes_the_total_to_the_precision_of_the_setting()
         ' 累计金额的精度 0.0, 四舍五入: 2 × 12.37 + 8 = 32.74 is settled as 32.70.
         Dim F As frmqt = Open_Qt(12.37D)
-        Settle(F, "50", DialogResult.OK)
+        Settle(F, "50")
         Close_Qt(F)
         Assert.Equal(32.74D, Scalar("select 合计金额 from 零售总表"))
         Assert.Equal(17.3D, Scalar("select 找零金额 from 零售总表"))

@@ -117,18 +117,18 @@ Public Class ProductArchiveTests
         Dim Tool As New frmDOC_Tool("批量更改")
         Tool.Show()
         Tool.批量增加行({"P001", "P002"}, Nothing)
-        Dim Done As Boolean = False
         Using Answers As New Dialogs
+            ' The change dialog is modal; its own message box is answered by a second timer.
             Answers.Fill = Sub(D)
-                               If Done OrElse Not TypeOf D Is FrmDoc_Tool_Chg Then Return
-                               Done = True
+                               If Not TypeOf D Is FrmDoc_Tool_Chg Then Return
                                DirectCast(D, FrmDoc_Tool_Chg).cmblb.Text = "文具"
-                               DirectCast(D, FrmDoc_Tool_Chg).btnchglb.PerformClick()
+                               Using New Dialogs
+                                   DirectCast(D, FrmDoc_Tool_Chg).btnchglb.PerformClick()
+                               End Using
                            End Sub
             Tool.BtnChg.PerformClick()
         End Using
         Tool.Close()
-        Assert.True(Done)
         Assert.Equal("文具", Field("类别", "P001"))
         Assert.Equal("文具", Field("类别", "P002"))
         Assert.Equal("日用品", Field("类别", "P003"))

@@ -309,7 +309,7 @@ CREATE TABLE [转仓待审核单] (
     [机器编号] TEXT COLLATE NOCASE
 );
 
--- 盘点单 .. 调拨待审核单 (8 tables): the code names only 商品编号 (Class_SP.9 renumbering); 单据编号 added as the line key
+-- 盘点待审核单 .. 调拨待审核单 (7 tables): the code names only 商品编号 (Class_SP.9 renumbering); 单据编号 added as the line key
 -- 盘点单: one row per line with the document's header and totals (Class_SP.PDD_ADD, _DJStruct_PDD)
 CREATE TABLE [盘点单] (
     [id] INTEGER PRIMARY KEY AUTOINCREMENT,

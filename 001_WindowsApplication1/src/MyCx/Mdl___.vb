@@ -42,7 +42,7 @@ Module Mdl_促销
                     Sqlstr &= " and mx.[数量]>mx.[已销售数量]"
                     ' With top 1, the lowest document number among running promotions with quota
                     ' left is used.
-                    Sqlstr &= " order by [单据编号]"
+                    Sqlstr &= " order by mx.[单据编号]"
 
                     CNmain.RunSql(Sqlstr, Mrs)
 

@@ -392,7 +392,7 @@ Namespace MyProg
         ''' <summary>Copies the search conditions typed in one product search panel into another: text, ticks, dates and numbers of the same-named controls.</summary>
         Public Sub Copy_UC_find_windows_sp(ByVal Sou As Control, ByVal Dest As Control)
             For Each C As Control In Sou.Controls
-                Dim D() As Control = Dest.Controls.Find(C.Name, False)
+                Dim D() As Control = If(C.Name & "" = "", New Control() {}, Dest.Controls.Find(C.Name, False))
                 If C.Name <> "" AndAlso D.Length > 0 AndAlso D(0).GetType Is C.GetType Then
                     If TypeOf C Is TextBox OrElse TypeOf C Is ComboBox Then
                         D(0).Text = C.Text

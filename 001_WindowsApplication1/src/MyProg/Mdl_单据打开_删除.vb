@@ -23,6 +23,17 @@ Namespace MyProg
             Return Frm
         End Function
 
+        ''' <summary>Opens a new purchase receipt holding the products Spbh with the quantities Sl (e.g. to restock what sold); Nothing as Creat_New_Windows_Cg_jh.</summary>
+        Public Function Creat_New_Windows_jh_bh(ByVal Spbh() As String, ByVal Sl() As Decimal) As Frmjh
+            Dim Frm As Frmjh = Creat_Jh(False)
+            If Frm Is Nothing Then Return Nothing
+            MyInData.IN_Rec_num = Spbh.GetUpperBound(0)
+            MyInData.IN_spbh = Spbh
+            MyInData.IN_SL = Sl
+            Frm.IN_Add_SP(False, False)
+            Return Frm
+        End Function
+
         ''' <summary>Opens a new wholesale window; Nothing when the employee may not open or save one.</summary>
         Public Function Creat_New_Windows_pf_xs(ByVal Djbh As String) As frmpf
             Return Creat_Pf(False)

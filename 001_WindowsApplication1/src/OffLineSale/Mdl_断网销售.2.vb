@@ -14,7 +14,16 @@ Namespace OffLineSale
         ''' <summary>The main-database tables the till reads while selling, copied whole by Down_Info.</summary>
         Private ReadOnly Offline_Down_Tables() As String = {"新商品信息", "分店价格表", "sp会员折扣", "关联商品", "序列号", "类别", "仓库信息", "默认机器信息",
             "结算方式", "会员信息", "会员类别", "类别积分设置表", "会员限购商品", "零售活动", "零售活动_捆绑销售", "hdtime",
-            "商品促销单总表", "商品促销单明细表", "新系统设置", "单据编号定义"}
+            "商品促销单总表", "商品促销单明细表", "新系统设置", "单据编号定义", "员工信息", "员工权限", "门店信息", "常用类",
+            "代金券", "IC卡", "结帐表_商品"}
+
+        ''' <summary>
+        ''' The tables a sale writes (and wj仓库 新商品图片 when they are not downloaded): the local copy
+        ''' gets them with the main database's columns; their rows stay until Upload_Data moves them.
+        ''' </summary>
+        Private ReadOnly Offline_Sale_Tables() As String = {"零售总表", "零售明细表", "出入金记录", "库存动态表", "wj仓库", "新商品图片",
+            "挂单总表", "挂单明细表", "零售预订单", "异常结算单据", "系统操作记录", "单据操作记录", "会员积分表", "会员充值记录表",
+            "代金券使用记录", "代金券赠送", "赠品总表", "赠品清单", "收款单", "收款单明细", "当日流水号"}
 
         ''' <summary>
         ''' Replaces the local copy's tables of Offline_Down_Tables with the main database's (and 库存
@@ -35,6 +44,10 @@ Namespace OffLineSale
             Try
                 Server_Db = Open_Server_Db()
                 Local_Db = Open_Local_Db()
+
+                For Each T As String In Offline_Down_Tables.Concat(Offline_Sale_Tables)
+                    Make_Local_Table(Server_Db, Local_Db, T)
+                Next
 
                 Dim Tables As New List(Of String)(Offline_Down_Tables)
                 If LOC_Int_Offline_Down_info_kcsl = 1 Then Tables.Add("wj仓库")
@@ -174,6 +187,41 @@ Namespace OffLineSale
             Db.OpenDb("access", Db_File, "", MyRunTimes.Mdl_加密.Mdb_Pass, "")
             Return Db
         End Function
+
+        ''' <summary>
+        ''' Gives the local copy the main database's table T (made from the 3-table template, it
+        ''' lacks most): the table when it is missing, else the columns it lacks, in the column
+        ''' types the main database's reader gives; an id column is the counter.
+        ''' </summary>
+        Private Sub Make_Local_Table(ByVal Server_Db As MyDB, ByVal Local_Db As MyDB, ByVal T As String)
+            If Not Server_Db.DB_Table_Check_exist(T) Then Exit Sub
+            Dim Cols As New List(Of String), Types As New List(Of String)
+            Dim Rd As OleDbDataReader = Server_Db.RunSql_Para_Reader("select * from [" & T & "] where 1=0")
+            Try
+                For i As Integer = 0 To Rd.FieldCount - 1
+                    Cols.Add(Rd.GetName(i))
+                    Select Case Type.GetTypeCode(Rd.GetFieldType(i))
+                        Case TypeCode.String : Types.Add("TEXT")
+                        Case TypeCode.Decimal : Types.Add("MONEY")
+                        Case TypeCode.Double, TypeCode.Single : Types.Add("FLOAT")
+                        Case TypeCode.Boolean : Types.Add("BIT")
+                        Case TypeCode.DateTime : Types.Add("DATETIME")
+                        Case TypeCode.Object : Types.Add("IMAGE")
+                        Case Else : Types.Add(IIf(Cols(i).ToUpper = "ID", "COUNTER", "INTEGER"))
+                    End Select
+                Next
+            Finally
+                Rd.Close()
+            End Try
+            If Not Local_Db.DB_Table_Check_exist(T) Then
+                Cols.Insert(0, "") : Types.Insert(0, "")
+                Local_Db.DB_Table_add(T, Cols.ToArray, Types.ToArray)
+                Exit Sub
+            End If
+            For i As Integer = 0 To Cols.Count - 1
+                If Not Local_Db.DB_Field_Check_exist(T, Cols(i)) Then Local_Db.DB_field_add(T, Cols(i), Types(i))
+            Next
+        End Sub
 
         ''' <summary>
         ''' Copies the rows of Table matching Where (values Vals for its ?) from Src to Dst, in the

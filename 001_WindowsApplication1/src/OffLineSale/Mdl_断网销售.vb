@@ -27,8 +27,26 @@ Namespace OffLineSale
             End Try
         End Function
 
+        ''' <summary>
+        ''' Sets the selling state: offline the main database (LOC_Str_DbType, LOC_Str_dbpath and
+        ''' CNmain when it is open) is the local copy that Down_Info fills; back online it is the
+        ''' one kept in the system database again.
+        ''' </summary>
         Public Sub Set_OffLine_Info(ByVal OffLine_Flag As Boolean)
+            If OffLine_Flag Then
+                Open_Local_Db().Close()
+                LOC_Str_DbType = "access"
+                LOC_Str_dbpath = Offline_Db_Path
+            ElseIf Cur_OffLine_State_Flag Then
+                LOC_Str_DbType = IIf(Read_gsxx_simp_para("DbType") = "", "access", Read_gsxx_simp_para("DbType"))
+                LOC_Str_dbpath = IIf(Read_gsxx_simp_para("数据库路径") = "", Application.StartupPath, Read_gsxx_simp_para("数据库路径"))
+                LOC_Str_SQLDBname = Read_gsxx_simp_para("SQLDBname")
+                LOC_Str_SQLUsername = Read_gsxx_simp_para("SQLUsername")
+                LOC_Str_SQLPassword = Read_gsxx_simp_para("SQLPassword")
+                LOC_Str_SQLServerName = Read_gsxx_simp_para("SQLServerName")
+            End If
             Cur_OffLine_State_Flag = OffLine_Flag
+            If CNmain.State = ConnectionState.Open Then DbMain_open()
         End Sub
     End Module
 End Namespace

@@ -1,3 +1,0 @@
-Public Class FrmSet_OffLineSale
-    Inherits Form
-End Class

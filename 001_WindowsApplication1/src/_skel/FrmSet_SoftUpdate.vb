@@ -1,3 +1,0 @@
-Public Class FrmSet_SoftUpdate
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class FrmSet_gsxx
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class Uc_Select_StoreName
-    Inherits UserControl
-End Class

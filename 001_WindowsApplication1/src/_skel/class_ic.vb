@@ -1,2 +1,0 @@
-Public Class class_ic
-End Class

@@ -1,3 +1,0 @@
-Public Class frmabout
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class frmhyxx_GetHykh
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class frmhyxx_hycz
-    Inherits Form
-End Class

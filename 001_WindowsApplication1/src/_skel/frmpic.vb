@@ -1,3 +1,0 @@
-Public Class frmpic
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class frmqt2
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class frmqt_TouchScreen_findSp
-    Inherits Form
-End Class

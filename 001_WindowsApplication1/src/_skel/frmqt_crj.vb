@@ -1,3 +1,0 @@
-Public Class frmqt_crj
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class frmqt_crj_find
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class frmqt_find
-    Inherits Form
-End Class

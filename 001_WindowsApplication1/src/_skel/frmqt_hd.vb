@@ -1,3 +1,0 @@
-Public Class frmqt_hd
-    Inherits Form
-End Class

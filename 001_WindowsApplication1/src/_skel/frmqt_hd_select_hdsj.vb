@@ -1,3 +1,0 @@
-Public Class frmqt_hd_select_hdsj
-    Inherits Form
-End Class

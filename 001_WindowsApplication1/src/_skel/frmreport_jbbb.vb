@@ -1,3 +1,0 @@
-Public Class frmreport_jbbb
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class frmreport_sysrec
-    Inherits Form
-End Class

@@ -1,3 +1,0 @@
-Public Class frmselect_dgv
-    Inherits Form
-End Class

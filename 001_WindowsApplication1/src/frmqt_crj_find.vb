@@ -1,0 +1,103 @@
+Option Compare Text
+
+''' <summary>
+''' 出入金记录查询 at the till: the money records (sales by payment method, 出金, 入金, ...) of a
+''' period, of one kind, store and machine, with their sum.
+''' </summary>
+Public Class frmqt_crj_find
+    Inherits Form
+
+    Friend DTPrq1 As New DateTimePicker
+    Friend DTPrq2 As New DateTimePicker
+    Friend cmbdjlx As New ComboBox
+    Friend cmbStoreName As New ComboBox
+    Friend txtjqbh As New TextBox
+    Friend WithEvents BtnFind As New Button
+    Friend WithEvents BtnPrn As New Button
+    Friend WithEvents Btnclose As New Button
+    Friend DGV As New DataGridView
+    Dim Class_Dgv As New Class_SQLRD_DT_DGV
+
+    Public Sub New()
+        Me.Name = "frmqt_crj_find"
+        Me.Text = "出入金记录查询"
+        Me.Size = New Size(900, 560)
+        Me.StartPosition = FormStartPosition.CenterScreen
+        Dim Pan As New Panel With {.Dock = DockStyle.Top, .Height = 72}
+        Add_Field(Pan, "起始时间:", DTPrq1, 8, 8, 150)
+        Add_Field(Pan, "终止时间:", DTPrq2, 240, 8, 150)
+        Add_Field(Pan, "类型:", cmbdjlx, 472, 8, 110)
+        Add_Field(Pan, "门店:", cmbStoreName, 8, 40, 150)
+        Add_Field(Pan, "机器编号:", txtjqbh, 240, 40, 80)
+        Dim X As Integer = 480
+        For Each B As Button In {BtnFind, BtnPrn, Btnclose}
+            B.SetBounds(X, 38, 70, 28) : X += 76
+            Pan.Controls.Add(B)
+        Next
+        BtnFind.Text = "查询" : BtnPrn.Text = "打印" : Btnclose.Text = "关闭"
+        For Each D As DateTimePicker In {DTPrq1, DTPrq2}
+            D.Format = DateTimePickerFormat.Custom : D.CustomFormat = "yyyy-MM-dd HH:mm:ss"
+        Next
+        DTPrq1.Value = Today
+        DTPrq2.Value = Today.AddDays(1).AddSeconds(-1)
+        cmbdjlx.DropDownStyle = ComboBoxStyle.DropDownList
+        cmbdjlx.Items.AddRange({"所有类型", YwDj_Type.Cj, YwDj_Type.Rj, YwDj_Type.Lsd, YwDj_Type.Lsthd})
+        cmbdjlx.SelectedIndex = 0
+        Fill_StoreName(cmbStoreName, True, True, True)
+        txtjqbh.Text = OC_Curr_jqbh
+        DGV.Name = "DGV" : DGV.Dock = DockStyle.Fill
+        DGV.AllowUserToAddRows = False
+        DGV.ReadOnly = True
+        Me.Controls.Add(DGV)
+        Me.Controls.Add(Pan)
+        Me.AcceptButton = BtnFind
+    End Sub
+
+    Private Sub Add_Field(ByVal Pan As Panel, ByVal Caption As String, ByVal C As Control, ByVal L As Integer, ByVal T As Integer, ByVal W As Integer)
+        Pan.Controls.Add(New Label With {.Text = Caption, .Location = New Point(L, T + 4), .AutoSize = True})
+        C.SetBounds(L + 66, T, W, 22)
+        Pan.Controls.Add(C)
+    End Sub
+
+    Private Sub me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        Find_Crj()
+    End Sub
+
+    Private Sub BtnFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnFind.Click
+        Find_Crj()
+    End Sub
+
+    Public Sub Find_Crj()
+        Dim Para As New List(Of Object)
+        Dim Sqlstr As String = "select 日期,单据类型,单据类型_单据编号 as 单据编号,结算方式,金额,会员卡号,工号,业务员,经手人,备注,门店名称,机器编号 from 出入金记录 where 日期 between ? and ?"
+        Para.Add(DTPrq1.Value) : Para.Add(DTPrq2.Value)
+        If cmbdjlx.Text <> "所有类型" Then Sqlstr &= " and 单据类型=?" : Para.Add(cmbdjlx.Text)
+        If cmbStoreName.Text <> "" And cmbStoreName.Text <> "所有门店" Then Sqlstr &= " and 门店名称=?" : Para.Add(cmbStoreName.Text)
+        If txtjqbh.Text <> "" Then Sqlstr &= " and 机器编号=?" : Para.Add(txtjqbh.Text)
+        Sqlstr &= " order by 日期"
+        Try
+            Class_Dgv.T_Dt = CNmain.RunSql_Para_Table(Sqlstr, Para.ToArray)
+            Class_Dgv.T_Dgv = DGV
+            Class_Dgv.T_Sumcol_Text = "单据类型"
+            Class_Dgv.T_Sumcol_hjcols = {"金额"}
+            Class_Dgv.T_Add_NO = True
+            Class_Dgv.T_RowHeadersVisible = False
+            Class_Dgv.T_table_Name = Me.Name & "." & DGV.Name
+            Class_Dgv.OC_DT_Add_SumRow(Nothing, Nothing, "", "")
+            Class_Dgv.OC_Dt_To_Dgv()
+        Catch ex As Exception
+            MsgBox("查询出入金记录出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    Private Sub BtnPrn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnPrn.Click
+        Dim fr As New frmprndgv(DGV, Me.Name & "." & DGV.Name, "出入金记录", "起始时间:" & DTPrq1.Text & vbCrLf & "终止时间:" & DTPrq2.Text)
+        If fr Is Nothing OrElse fr.IsDisposed Then Exit Sub
+        fr.ShowDialog()
+        fr.Dispose()
+    End Sub
+
+    Private Sub Btnclose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btnclose.Click
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,105 @@
+Option Compare Text
+Imports System.IO
+
+''' <summary>
+''' The till's records: cash put in and taken out through frmqt's 入金 / 出金 and frmqt_crj, and a
+''' sale made offline in the local copy that reaches the main database on upload.
+''' </summary>
+Public Class PosRecordTests
+    Private Shared Function Scalar(ByVal Sql As String, ByVal ParamArray Vals() As Object) As Object
+        Return CNmain.RunSql_Para_Scalar(Sql, Vals)
+    End Function
+
+    Private Shared Function Open_Qt() As frmqt
+        Open_Dbs()
+        OC_Curr_Gh = "0001"
+        Dim F As New frmqt(True)
+        F.Show()
+        Application.DoEvents()
+        Return F
+    End Function
+
+    Private Shared Sub Close_Qt(ByVal F As frmqt)
+        Close_Window_Prompt_Flag = False
+        F.Close()
+        Close_Window_Prompt_Flag = True
+    End Sub
+
+    ''' <summary>Presses Btn and enters Je in the cash dialog that opens.</summary>
+    Private Shared Function Crj(ByVal Btn As Button, ByVal Je As String) As List(Of String)
+        Using D As New Dialogs With {.Fill = Sub(w)
+                                                 If TypeOf w Is frmqt_crj AndAlso w.Tag Is Nothing Then
+                                                     w.Tag = Je
+                                                     CType(w, frmqt_crj).txtje.Text = Je
+                                                     CType(w, frmqt_crj).btnok.PerformClick()
+                                                 End If
+                                             End Sub}
+            Btn.PerformClick()
+            Return D.Seen
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub Cash_in_and_cash_out_are_recorded_in_出入金记录()
+        Dim F As frmqt = Open_Qt()
+        Crj(F.BtnRj, "100")
+        Crj(F.BtnCj, "30.5")
+        Close_Qt(F)
+        Assert.Equal(100D, CDec(Scalar("select 金额 from 出入金记录 where 单据类型='入金'")))
+        Assert.Equal(-30.5D, CDec(Scalar("select 金额 from 出入金记录 where 单据类型='出金'")))
+        Assert.Equal("现金", Scalar("select 结算方式 from 出入金记录 where 单据类型='出金'"))
+        Assert.Equal("0001", Scalar("select 工号 from 出入金记录 where 单据类型='出金'"))
+    End Sub
+
+    <Fact>
+    Public Sub Cash_amount_that_is_no_positive_number_is_refused()
+        Dim F As frmqt = Open_Qt()
+        Dim Seen As List(Of String) = Crj(F.BtnCj, "abc")
+        Crj(F.BtnRj, "-5")
+        Close_Qt(F)
+        Assert.Contains(Seen, Function(s) s.Contains("请录入正确的金额"))
+        Assert.Equal(0L, CLng(Scalar("select count(*) from 出入金记录")))
+    End Sub
+
+    <Fact>
+    Public Sub Sale_made_offline_reaches_the_main_database_on_upload()
+        Open_Dbs()
+        OC_Curr_Gh = "0001"
+        CNmain.RunSql_Para_Insert("新商品信息", "商品编号,条形码,商品名称,单位,零售价,零售折扣,成本单价,数量,删除,停用", "SP1", "690000000001", "苹果", "个", 12.5D, 1D, 5D, 100, False, False)
+        CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", "SP1", "主仓库", 100)
+        Dim Local_File As String = Path.Combine(Application.StartupPath, "OffLine", MyVal.Mdl_全局常量.Main_Mdb_Filename)
+        If File.Exists(Local_File) Then File.Delete(Local_File)
+        Dim Emp As String = Path.Combine(Path.GetTempPath(), "wj_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Emp)
+        File.Copy(Make_Db("wjjxc_emp", Emp), Path.Combine(Application.StartupPath, MyVal.Mdl_全局常量.Main_Mdb_EMP_Filename), True)
+        Assert.True(OffLineSale.Down_Info(True, False))
+        Try
+            OffLineSale.Set_OffLine_Info(True)
+            Dim F As New frmqt(True)
+            F.Show()
+            F.txtsl.Text = "2"
+            F.txtbhtm.Text = "SP1"
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.txtbhtm, {New KeyEventArgs(Keys.Enter)})
+            Using D As New Dialogs With {.Fill = Sub(w)
+                                                     If TypeOf w Is frmqt_jywc Then
+                                                         CType(w, frmqt_jywc).txtje1.Text = "30"
+                                                         w.AcceptButton.PerformClick()
+                                                     End If
+                                                 End Sub}
+                F.BtnJs_Cash.PerformClick()
+            End Using
+            Close_Qt(F)
+            Assert.Equal(25D, CDec(Scalar("select 合计金额 from 零售总表")))
+        Finally
+            OffLineSale.Set_OffLine_Info(False)
+        End Try
+        Assert.Equal(0L, CLng(Scalar("select count(*) from 零售总表")))
+        Assert.True(OffLineSale.Upload_Data(False, False))
+        Assert.EndsWith("-off", CStr(Scalar("select 单据编号 from 零售总表 where 合计金额=25")))
+        Assert.Equal(2D, CDec(Scalar("select 数量 from 零售明细表 where 商品编号='SP1'")))
+        Assert.Equal(25D, CDec(Scalar("select sum(金额) from 出入金记录 where 单据类型='零售单'")))
+        Assert.Equal(98D, CDec(Scalar("select 数量 from wj仓库 where 商品编号='SP1'")))
+        Assert.True(OffLineSale.Upload_Data(False, False))
+        Assert.Equal(1L, CLng(Scalar("select count(*) from 零售总表")))
+    End Sub
+End Class
