@@ -186,6 +186,13 @@ Partial Public Class UC_input_key
                     商品备注不录入ToolStripMenuItem.Checked = True
                 End If
 
+                ' The kept wholesale price source (单据录入商品_批发单_单价取值, written by the price menu) is
+                ' checked, as the purchase and promotion branches do with theirs.
+                MenuDj_Cancel_Select()
+                For Each Price_Item As ToolStripMenuItem In 单价取值ToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)
+                    If Price_Item.Text = Loc_str_input_dj_pfd Then Price_Item.Checked = True
+                Next
+
                 优先使用记忆的上次进货单价ToolStripMenuItem.Visible = False
 
             Case LSHD.KBXS, LSHD.GDZHXS

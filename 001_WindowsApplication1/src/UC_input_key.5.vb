@@ -295,6 +295,8 @@ Partial Public Class UC_input_key
 
         '保质期不能小于0。
         loc_txt = sender
+        ' A blank box counts as 0, as the LostFocus handler that follows makes it.
+        If loc_txt.Text.Trim = "" Then loc_txt.Text = "0"
 
         Try
             loc_bzq = loc_txt.Text

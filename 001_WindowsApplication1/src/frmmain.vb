@@ -24,6 +24,7 @@ Public Class frmmain
         Add_Group(Right_Side, "基础资料", My.Resources.主窗口右边_基础资料)
         Add_Group(Right_Side, "报表", My.Resources.主窗口右边_报表)
 
+        Add_Entry("商品销售", "零售", Sub() Open_Form(New frmqt(True)))
         Add_Entry("商品销售", "批发销售", Sub() Creat_New_Windows_pf_xs(""))
         Add_Entry("商品销售", "批发退货", Sub() Creat_New_Windows_pf_th(""))
         Add_Entry("采购进货", "采购进货", Sub() Creat_New_Windows_Cg_jh(""))
@@ -37,6 +38,14 @@ Public Class frmmain
         Add_Entry("基础资料", "商品查询", Sub() Call New frmDoc_Find().Show())
         Add_Entry("基础资料", "批量更改", Sub() Call New frmDOC_Tool("批量更改").Show())
         Add_Entry("基础资料", "打印标价签", Sub() Call New frmDOC_Tool("打印标价签").Show())
+        Add_Entry("常见业务", "收款单", Sub() Open_Form(New frmsk))
+        Add_Entry("常见业务", "预收款单", Sub() Open_Form(New frmsk_ys(True)))
+        Add_Entry("常见业务", "付款单", Sub() Open_Form(New frmfk))
+        Add_Entry("常见业务", "预付款单", Sub() Open_Form(New Frmfk_yf(True)))
+        Add_Entry("其它业务", "增值服务", Sub() Open_Form(New frmreport_wxxcx))
+        Add_Entry("报表", "到期商品", Sub() Open_Form(New frmreport_dqsp))
+        Add_Entry("报表", "商品库存汇总表", Sub() Open_Form(New frmreport_spkchzb))
+        Add_Entry("报表", "商品销售汇总表", Sub() Open_Form(New frmreport_spxshzb))
         Add_Entry("系统工具", "系统设置", Sub() Call New frmset().Show())
         Add_Entry("系统工具", "导入旧版数据", Sub() Call New FrmSet_In_old_mdb().ShowDialog())
         Add_Entry("系统工具", "从销售管理系统导入", Sub() Call New Frmset_in_old_jxcsoft_mdb().ShowDialog())
@@ -47,6 +56,13 @@ Public Class frmmain
         ' Mdb_Bak.Auto_Bak backs up every LOC_Int_Bak_auto_time minutes while the program is open.
         Dim Bak_Timer As New Timer With {.Interval = 60000, .Enabled = True}
         AddHandler Bak_Timer.Tick, Sub() Mdb_Bak.Auto_Bak()
+        ' 进入软件后自动打开零售窗口
+        AddHandler Shown, Sub() If LOC_Int_Auto_Open_LS = 1 Then Open_Form(New frmqt(True))
+    End Sub
+
+    ''' <summary>Shows a form unless it closed itself in New (a right the employee lacks).</summary>
+    Private Sub Open_Form(ByVal Frm As Form)
+        If Not Frm.IsDisposed Then Frm.Show()
     End Sub
 
     Private Sub Add_Group(ByVal Side As FlowLayoutPanel, ByVal Name As String, ByVal Art As Image)

@@ -3,7 +3,7 @@ Option Compare Text
 ''' <summary>
 ''' The touch-screen keyboard for finding products at the till: keys type a pinyin code or product
 ''' code into txtcpbh, which the till's own txtcpbh follows (its TextChanged filters the product
-''' tiles); chklike matches anywhere instead of exactly.
+''' tiles); chklike matches anywhere instead of exactly; 关闭 closes it.
 ''' </summary>
 Public Class frmqt_TouchScreen_findSp
     Inherits Form
@@ -19,7 +19,7 @@ Public Class frmqt_TouchScreen_findSp
         Fqt = Fqt_Frm
         Me.Name = "frmqt_TouchScreen_findSp"
         Me.Text = "查找商品"
-        Me.FormBorderStyle = FormBorderStyle.FixedToolWindow
+        Me.FormBorderStyle = FormBorderStyle.None
         Me.ShowInTaskbar = False
         Pantext.SetBounds(0, 0, 10 * 52 + 10, 40)
         txtcpbh.SetBounds(6, 8, 300, 24)
@@ -27,12 +27,12 @@ Public Class frmqt_TouchScreen_findSp
         chklike.Text = "模糊查找" : chklike.SetBounds(316, 10, 100, 22)
         Pantext.Controls.AddRange(New Control() {txtcpbh, chklike})
         Me.Controls.Add(Pantext)
-        Dim Rows() As String = {"1234567890", "QWERTYUIOP", "ASDFGHJKL←", "ZXCVBNM  C"}
+        Dim Rows() As String = {"1234567890", "QWERTYUIOP", "ASDFGHJKL<", "ZXCVBNM #!"}
         For R As Integer = 0 To Rows.Length - 1
             For C As Integer = 0 To 9
                 Dim Key As String = Rows(R).Substring(C, 1)
                 If Key = " " Then Continue For
-                Dim B As New Button With {.Text = IIf(Key = "C", "清空", Key), .Tag = Key}
+                Dim B As New Button With {.Text = Key.Replace("<", "←").Replace("!", "清空").Replace("#", "关闭"), .Tag = Key}
                 B.SetBounds(4 + C * 52, Pantext.Height + R * 52, 50, 50)
                 B.Font = New Font(Me.Font.FontFamily, 12, FontStyle.Bold)
                 AddHandler B.Click, AddressOf Key_Click
@@ -46,10 +46,12 @@ Public Class frmqt_TouchScreen_findSp
 
     Private Sub Key_Click(ByVal sender As Object, ByVal e As EventArgs)
         Select Case CStr(CType(sender, Button).Tag)
-            Case "←"
+            Case "<"
                 If txtcpbh.Text <> "" Then txtcpbh.Text = txtcpbh.Text.Substring(0, txtcpbh.Text.Length - 1)
-            Case "C"
+            Case "!"
                 txtcpbh.Text = ""
+            Case "#"
+                Me.Close()
             Case Else
                 txtcpbh.Text &= CStr(CType(sender, Button).Tag)
         End Select

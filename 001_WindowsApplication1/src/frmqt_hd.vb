@@ -48,7 +48,7 @@ Public Class frmqt_hd
             Dt.Columns.Add("要求", GetType(String))
             For Each r As DataRow In Dt.Rows
                 Dim t As _HD_time = HDtime_read(r("活动类型").ToString, r("活动名称").ToString)
-                r("活动时间") = t.readme
+                r("活动时间") = t.readme & ""
                 r("要求") = Get_HdYq_Text(OC_DbFiledVal_Ret_IntegetVal(r("活动要求")))
             Next
             Dt.Columns.Remove("活动要求")

@@ -9,6 +9,7 @@ Public Class frmset
     Friend WithEvents btnwjsb As New Button With {.Text = "外接设备", .Visible = False}
     Friend WithEvents btnhy As New Button With {.Text = "会员设置"}
     Friend WithEvents btnwmsp As New Button With {.Text = "无码商品"}
+    Friend WithEvents btnprn As New Button With {.Text = "打印设置"}
     Private ReadOnly Pan_Frm As New Panel With {.Dock = DockStyle.Fill}
     Private ReadOnly Frm_Of As New Dictionary(Of Button, Func(Of Form))
     Private Cur_Frm As Form
@@ -23,7 +24,8 @@ Public Class frmset
         Frm_Of(btnls) = Function() New frmset_LS
         Frm_Of(btnhy) = Function() New frmset_hy
         Frm_Of(btnwmsp) = Function() New frmset_wmsp
-        For Each Btn As Button In {btnls, btnwjsb, btnhy, btnwmsp}
+        Frm_Of(btnprn) = Function() New frmset_prn
+        For Each Btn As Button In {btnls, btnwjsb, btnhy, btnwmsp, btnprn}
             Btn.Size = New Size(120, 36)
             Pan_Btn.Controls.Add(Btn)
             AddHandler Btn.Click, Sub(sender, e) Set_CurFrm(CType(sender, Button))
@@ -35,6 +37,7 @@ Public Class frmset
         If Not Frm_Of.ContainsKey(Btn) Then Exit Sub
         If Cur_Frm IsNot Nothing Then Cur_Frm.Close()
         Cur_Frm = Frm_Of(Btn)()
+        If Cur_Frm.IsDisposed Then Exit Sub
         Cur_Frm.TopLevel = False
         Cur_Frm.FormBorderStyle = FormBorderStyle.None
         Cur_Frm.Dock = DockStyle.Fill

@@ -470,7 +470,7 @@ Partial Public Class frmset_prn
         ' minimized on the taskbar while printing.
         frm.WindowState = FormWindowState.Minimized
         frm.Show()
-        frm.Prn_Dj("ls000044", 1, True, Prn_MbFilename, Prn_Test_Page_Flag)
+        frm.Prn_Dj("ls000044", 1, True, Prn_MbFilename, Prn_Test_Page_Flag, False)
         ' The global flag is cleared only around this Close and then set back to True. That is
         ' True whatever its value was before. If Close throws, the flag stays False.
         Close_Window_Prompt_Flag = False
@@ -478,7 +478,7 @@ Partial Public Class frmset_prn
         Close_Window_Prompt_Flag = True
     End Sub
     ''' <summary>
-    ''' This matches Prn_Set_LS except for the extra final True passed to Prn_Dj. The box only feeds
+    ''' This matches Prn_Set_LS except for the final True (second printer) passed to Prn_Dj. The box only feeds
     ''' the test print; TH_Flag is always False from the button.
     ''' </summary>
     Public Sub Prn_Set_2LS(Prn_MbFilename As String, TH_Flag As Boolean, Optional ByVal Prn_Test_Page_Flag As Boolean = False)

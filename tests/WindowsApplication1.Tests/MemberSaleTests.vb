@@ -38,17 +38,26 @@ Public Class MemberSaleTests
         Return F
     End Function
 
-    ''' <summary>Settles the sale: paid Je by Jsfs (with the member's card for 会员卡), or with 会员挂账 when Jsfs is "".</summary>
+    ''' <summary>
+    ''' Settles the sale: paid Je by Jsfs (with the member's card for 会员卡), or with 会员挂账 when
+    ''' Jsfs is "". The button is clicked once the timer's turn is over, so that its prompt can be answered.
+    ''' </summary>
     Private Shared Sub Settle(ByVal F As frmqt, ByVal Jsfs As String, ByVal Je As String)
-        Using D As New Dialogs With {.Fill = Sub(w)
-                                                 If Not TypeOf w Is frmqt_jywc Then Exit Sub
-                                                 Dim J As frmqt_jywc = CType(w, frmqt_jywc)
-                                                 If Jsfs = "" Then J.btnhyqk.PerformClick() : Exit Sub
-                                                 J.cmbjsfs1.SelectedIndex = J.cmbjsfs1.FindStringExact(Jsfs)
-                                                 J.txtkh1.Text = F.lbhykh.Text
-                                                 J.txtje1.Text = Je
-                                                 J.btnok.PerformClick()
-                                             End Sub}
+        Dim Paid As Boolean = False
+        Using D As New Dialogs
+            D.Fill = Sub(w)
+                         D.Answer = DialogResult.OK
+                         If Not TypeOf w Is frmqt_jywc Then Exit Sub
+                         D.Answer = DialogResult.None
+                         If Paid Then Exit Sub
+                         Paid = True
+                         Dim J As frmqt_jywc = CType(w, frmqt_jywc)
+                         If Jsfs = "" Then J.BeginInvoke(New MethodInvoker(AddressOf J.btnhyqk.PerformClick)) : Exit Sub
+                         J.cmbjsfs1.SelectedIndex = J.cmbjsfs1.FindStringExact(Jsfs)
+                         J.txtkh1.Text = F.lbhykh.Text
+                         J.txtje1.Text = Je
+                         J.BeginInvoke(New MethodInvoker(AddressOf J.btnok.PerformClick))
+                     End Sub
             F.BtnJs_Cash.PerformClick()
         End Using
         Close_Window_Prompt_Flag = False
@@ -60,7 +69,7 @@ Public Class MemberSaleTests
     Public Sub Member_sale_uses_the_member_price_and_earns_the_points_of_the_member_category()
         New_Db()
         ' 会员类别 rate (frmset_hy_jfhs_hylb): 10 yuan spent for one point.
-        LOA_Str_hyjjfs = "会员价" : LOA_Sng_hyjf_Hsmode = 1
+        LOA_Int_hyjf_use = 1 : LOA_Str_hyjjfs = "会员价" : LOA_Sng_hyjf_Hsmode = 1
         CNmain.RunSql_Para_Insert("类别积分设置表", "项目,类别编号,积分比率", "会员", "金卡", 10D)
         Dim F As frmqt = Member_Sale("H1")
         Assert.Equal("H1", F.lbhykh.Text)

@@ -25,15 +25,21 @@ Public Class PosRecordTests
         Close_Window_Prompt_Flag = True
     End Sub
 
-    ''' <summary>Presses Btn and enters Je in the cash dialog that opens.</summary>
+    ''' <summary>
+    ''' Presses Btn and enters Je in the cash dialog (clicked once the timer's turn is over, so that
+    ''' a refusal can be answered); the dialog still open after that is cancelled.
+    ''' </summary>
     Private Shared Function Crj(ByVal Btn As Button, ByVal Je As String) As List(Of String)
-        Using D As New Dialogs With {.Fill = Sub(w)
-                                                 If TypeOf w Is frmqt_crj AndAlso w.Tag Is Nothing Then
-                                                     w.Tag = Je
-                                                     CType(w, frmqt_crj).txtje.Text = Je
-                                                     CType(w, frmqt_crj).btnok.PerformClick()
-                                                 End If
-                                             End Sub}
+        Dim Entered As Boolean = False
+        Using D As New Dialogs
+            D.Fill = Sub(w)
+                         D.Answer = DialogResult.OK
+                         If TypeOf w Is frmqt_crj Then
+                             D.Answer = If(Entered, DialogResult.Cancel, DialogResult.None)
+                             If Not Entered Then CType(w, frmqt_crj).txtje.Text = Je : w.BeginInvoke(New MethodInvoker(AddressOf CType(w, frmqt_crj).btnok.PerformClick))
+                             Entered = True
+                         End If
+                     End Sub
             Btn.PerformClick()
             Return D.Seen
         End Using

@@ -53,7 +53,7 @@ Public Class PromotionTests
     End Sub
 
     ''' <summary>Opens the promotion list, presses 新增 for Hdtype and fills the editor with Fill before 保存.</summary>
-    Private Shared Function Add_HD(ByVal Hdtype As String, ByVal Fill As Action(Of frmqt_hd_input)) As List(Of String)
+    Private Shared Sub Add_HD(ByVal Hdtype As String, ByVal Fill As Action(Of frmqt_hd_input))
         Dim L As New frmqt_hd
         L.Show()
         L.cmbhdtype.Text = Hdtype
@@ -66,9 +66,8 @@ Public Class PromotionTests
                                              End Sub}
             L.btnadd.PerformClick()
             L.Close()
-            Return D.Seen
         End Using
-    End Function
+    End Sub
 
     Private Shared Sub Mj100_10(ByVal E As frmqt_hd_input)
         E.txthdmc.Text = "满100减10"
@@ -170,10 +169,16 @@ Public Class PromotionTests
         End Using
         Ed.btnsave.PerformClick()
         Ed.Close()
-        Assert.Equal(2L, CLng(Scalar("select count(*) from 零售活动")))
+        ' Only this smaller one is in its time and stores.
+        Add_HD(LSHD.MJJE, Sub(E)
+                              Mj100_10(E)
+                              E.txthdmc.Text = "满100减5"
+                              E.txthdje.Text = "5"
+                          End Sub)
+        Assert.Equal(3L, CLng(Scalar("select count(*) from 零售活动")))
         Dim F As frmqt = Open_Qt()
         Scan(F, "SP1", "10")
-        Assert.Equal(125D, Settle(F, "200"))
+        Assert.Equal(120D, Settle(F, "200"))
         Close_Qt(F)
     End Sub
     <Fact>
@@ -186,7 +191,7 @@ Public Class PromotionTests
         Using Socat As Process = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & Port & " pty,raw,echo=0,link=" & Peer) With {.UseShellExecute = False})
             Do Until IO.File.Exists(Peer) And IO.File.Exists(Port) : Threading.Thread.Sleep(20) : Loop
             Dim Scale As New Threading.Thread(Sub()
-                                                  Using R As New IO.FileStream(Peer, IO.FileMode.Open, IO.FileAccess.Read), W As New IO.FileStream(Peer, IO.FileMode.Open, IO.FileAccess.Write)
+                                                  Using R As New IO.FileStream(Peer, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite), W As New IO.FileStream(Peer, IO.FileMode.Open, IO.FileAccess.Write, IO.FileShare.ReadWrite)
                                                       If R.ReadByte() = AscW("P") Then W.Write({2, &H20, &H30, &H31, &H2E, &H32, &H35, &H30, &HD}, 0, 9)
                                                   End Using
                                               End Sub) With {.IsBackground = True}

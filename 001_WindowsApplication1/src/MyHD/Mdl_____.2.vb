@@ -202,6 +202,8 @@ Partial Module Mdl_零售活动
             Do While rs.Read()
                 Dim THhdjebk() As _HD_MJJE = Nothing
                 THhdjebk = HD_MJJE_Read_ALL(rs("活动名称"), OC_Curr_StoreName, True, False)
+                ' Nothing when the promotion is outside its time: the next one is tried.
+                If IsNothing(THhdjebk) Then Continue Do
                 ' OnlyHY_Flag 1 needs a member card number on the sale; 2 is only for sales
                 ' without one.
                 If THhdjebk(0).OnlyHY_Flag = 1 And Fqt.lbhykh.Text = "" Then Continue Do

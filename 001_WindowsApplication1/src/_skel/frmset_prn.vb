@@ -1,3 +1,0 @@
-Public Class frmset_prn
-    Inherits Form
-End Class
