@@ -127,7 +127,7 @@ Public Class frmhyxx_GetHykh
     Private Sub txthykh_KeyDown(sender As Object, e As KeyEventArgs) Handles txthykh.KeyDown, txtpass.KeyDown
         If e.KeyCode <> Keys.Enter Then Exit Sub
         e.SuppressKeyPress = True
-        If sender Is txthykh AndAlso txtpass.Visible AndAlso HY.HY_Read(txthykh.Text, False) AndAlso HY.Hyxx.Pass <> "" Then
+        If sender Is txthykh AndAlso txtpass.Visible AndAlso HY.HY_Read(txthykh.Text, False) AndAlso HY.Hyxx.Pass <> "" AndAlso HY.Hyxx.Pass_Check_Mode = HY.Hy_Pass_Check_Mode.Pass Then
             Disp_Hyxx()
             If Loc_Int_Sound_Use = 1 Then PlaySound_Text(Loc_Str_Soundext_Hy_input_pass)
             txtpass.Focus()

@@ -33,6 +33,7 @@ Namespace OffLineSale
         ''' one kept in the system database again.
         ''' </summary>
         Public Sub Set_OffLine_Info(ByVal OffLine_Flag As Boolean)
+            Dim Changed As Boolean = OffLine_Flag <> Cur_OffLine_State_Flag
             If OffLine_Flag Then
                 Open_Local_Db().Close()
                 LOC_Str_DbType = "access"
@@ -46,7 +47,7 @@ Namespace OffLineSale
                 LOC_Str_SQLServerName = Read_gsxx_simp_para("SQLServerName")
             End If
             Cur_OffLine_State_Flag = OffLine_Flag
-            If CNmain.State = ConnectionState.Open Then DbMain_open()
+            If Changed AndAlso CNmain.State = ConnectionState.Open Then DbMain_open()
         End Sub
     End Module
 End Namespace
