@@ -5,8 +5,7 @@
 Public Class frmset
     Inherits System.Windows.Forms.Form
     Friend WithEvents btnls As New Button With {.Text = "零售参数设置"}
-    ''' <summary>The device settings; hidden until a device settings form is in the program.</summary>
-    Friend WithEvents btnwjsb As New Button With {.Text = "外接设备", .Visible = False}
+    Friend WithEvents btnwjsb As New Button With {.Text = "外接设备"}
     Friend WithEvents btnhy As New Button With {.Text = "会员设置"}
     Friend WithEvents btnwmsp As New Button With {.Text = "无码商品"}
     Friend WithEvents btnprn As New Button With {.Text = "打印设置"}
@@ -23,6 +22,7 @@ Public Class frmset
         Controls.Add(Pan_Btn)
         Frm_Of(btnls) = Function() New frmset_LS
         Frm_Of(btnhy) = Function() New frmset_hy
+        Frm_Of(btnwjsb) = AddressOf Device_Settings
         Frm_Of(btnwmsp) = Function() New frmset_wmsp
         Frm_Of(btnprn) = Function() New frmset_prn
         For Each Btn As Button In {btnls, btnwjsb, btnhy, btnwmsp, btnprn}
@@ -45,4 +45,21 @@ Public Class frmset
         Cur_Frm.Show()
         Text = "系统设置 - " & Btn.Text
     End Sub
+
+    ''' <summary>The device settings: the IC card reader and the customer's second screen, a tab each.</summary>
+    Private Function Device_Settings() As Form
+        Dim Frm As New Form
+        Dim Tabs As New TabControl With {.Dock = DockStyle.Fill}
+        For Each Page As Form In {New frmset_ic With {.Text = "IC卡"}, New frmset_screen2 With {.Text = "客显副屏"}}
+            Dim Tab As New TabPage(Page.Text)
+            Page.TopLevel = False
+            Page.FormBorderStyle = FormBorderStyle.None
+            Page.Dock = DockStyle.Fill
+            Tab.Controls.Add(Page)
+            Tabs.TabPages.Add(Tab)
+            Page.Show()
+        Next
+        Frm.Controls.Add(Tabs)
+        Return Frm
+    End Function
 End Class

@@ -112,4 +112,23 @@ Public Class SettingsTests
         Read_sysinfo()
         Assert.Equal("WM1", LOA_Str_wmsp)
     End Sub
+
+    <Fact>
+    Public Sub Device_settings_show_the_IC_reader_and_second_screen_and_find_no_reader()
+        Open_Dbs()
+        Using D As New Dialogs
+            Dim Win As New frmset
+            Win.Show()
+            Win.Set_CurFrm(Win.btnwjsb)
+            Dim Port As ComboBox = Win.Controls.Find("comboPort", True)(0)
+            Port.Text = "3"
+            CType(Win.Controls.Find("btnConnecttest", True)(0), Button).PerformClick()
+            Assert.NotEmpty(Win.Controls.Find("BtnSelectpicFile", True))
+            Win.Close()
+            Assert.DoesNotContain(D.Seen, Function(s) s.Contains("测试通过"))
+        End Using
+        LOA_Int_IC_PortNO = 0
+        Read_sysinfo()
+        Assert.Equal(3, LOA_Int_IC_PortNO)
+    End Sub
 End Class
