@@ -5,88 +5,21 @@ Option Compare Text
 ''' through Select_gysmc_2.
 ''' </summary>
 Public Class frmgys_Find
-    Inherits Form
-
-    Public DGV As New DataGridView
-    Public Txtfind As New TextBox
-    Public WithEvents BtnFind As New Button, BtnOk As New Button, Btnclose As New Button
-    ''' <summary>The names chosen with 确定, in the grid's order.</summary>
-    Public Select_gysmc_2() As String = {}
-    Private Findsql As String = ""
+    Inherits FrmDw_Find
 
     Public Sub New()
-        Text = "查找供应商"
-        StartPosition = FormStartPosition.CenterScreen
-        ClientSize = New Size(760, 460)
-        Dim Pan As New Panel With {.Dock = DockStyle.Top, .Height = 40}
-        Pan.Controls.Add(New Label With {.Text = "查找:", .Location = New Point(10, 12), .AutoSize = True})
-        Txtfind.SetBounds(55, 9, 220, 22)
-        BtnFind.Text = "查找" : BtnFind.SetBounds(285, 6, 75, 28)
-        BtnOk.Text = "确定" : BtnOk.SetBounds(580, 6, 75, 28) : BtnOk.Visible = False
-        Btnclose.Text = "关闭" : Btnclose.SetBounds(665, 6, 75, 28) : Btnclose.DialogResult = DialogResult.Cancel
-        Pan.Controls.AddRange(New Control() {Txtfind, BtnFind, BtnOk, Btnclose})
-        DGV.Dock = DockStyle.Fill
-        DGV.ReadOnly = True
-        DGV.AllowUserToAddRows = False
-        DGV.AllowUserToDeleteRows = False
-        DGV.MultiSelect = False
-        DGV.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        DGV.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
-        Controls.Add(DGV)
-        Controls.Add(Pan)
-        AcceptButton = BtnFind
-        CancelButton = Btnclose
-        AddHandler DGV.CellDoubleClick, Sub(s, e) If BtnOk.Visible And e.RowIndex >= 0 Then BtnOk.PerformClick()
-        AddHandler Me.Load, Sub(s, e) If DGV.DataSource Is Nothing Then Find_gys("", "")
+        MyBase.New("供应商", "供应商信息", "总金额-总付款-总预付-总去零 as 应付账款")
     End Sub
 
-    ''' <summary>单选 / 多选 let the user pick suppliers with 确定; any other state only lists them.</summary>
-    Public Function Set_Window_Work_State(ByVal Work_State As String) As Boolean
-        BtnOk.Visible = (Work_State = "单选" Or Work_State = "多选")
-        DGV.MultiSelect = (Work_State = "多选")
-        If BtnOk.Visible Then AcceptButton = BtnOk
-        Return True
-    End Function
+    ''' <summary>The names chosen with 确定, in the grid's order.</summary>
+    Public ReadOnly Property Select_gysmc_2() As String()
+        Get
+            Return Select_Names
+        End Get
+    End Property
 
-    ''' <summary>Lists the suppliers meeting a SQL condition (on 供应商信息's columns) and keeps it for later searches.</summary>
-    Public Sub Set_Window_Findsql(ByVal Sqlstr As String, ByVal Add_Flag As Boolean)
-        Findsql = IIf(Add_Flag And Findsql <> "", Findsql & " and ", "") & Sqlstr
-        Find_gys("outform_in_sqlstr", Findsql)
-    End Sub
-
-    ''' <summary>
-    ''' Fills the grid. Mode outform_in_sqlstr takes Sqlstr as the condition; otherwise the keyword
-    ''' in Txtfind is looked for in the code, name, contact, phones and address.
-    ''' </summary>
+    ''' <summary>Fills the grid (see FrmDw_Find.Find_List).</summary>
     Public Sub Find_gys(ByVal Mode As String, ByVal Sqlstr As String)
-        Const Cols As String = "select 供应商编号,供应商,类别,联系人1 as 联系人,电话,手机,传真,地址,邮编,税号,备注,总金额-总付款-总预付-总去零 as 应付账款 from 供应商信息"
-        Try
-            If Mode = "outform_in_sqlstr" Then
-                DGV.DataSource = CNmain.RunSql_Para_Table(Cols & IIf(Trim(Sqlstr) <> "", " where " & Sqlstr, "") & " order by 供应商编号")
-            Else
-                Dim K As String = "%" & Trim(Txtfind.Text) & "%"
-                DGV.DataSource = CNmain.RunSql_Para_Table(Cols & " where 供应商编号 like ? or 供应商 like ? or 联系人1 like ? or 电话 like ? or 手机 like ? or 地址 like ? order by 供应商编号", K, K, K, K, K, K)
-            End If
-        Catch ex As Exception
-            MsgBox("查找供应商出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
-        End Try
-    End Sub
-
-    Private Sub BtnFind_Click(sender As Object, e As EventArgs) Handles BtnFind.Click
-        Find_gys("", "")
-    End Sub
-
-    Private Sub BtnOk_Click(sender As Object, e As EventArgs) Handles BtnOk.Click
-        Dim Names As New List(Of String)
-        For Each r As DataGridViewRow In DGV.Rows
-            If r.Selected Then Names.Add(OC_DbFiledVal_Ret_StrVal(r.Cells("供应商").Value))
-        Next
-        If Names.Count = 0 AndAlso DGV.CurrentRow IsNot Nothing Then Names.Add(OC_DbFiledVal_Ret_StrVal(DGV.CurrentRow.Cells("供应商").Value))
-        If Names.Count = 0 Then
-            MessageBox.Show("请先选择供应商！")
-            Exit Sub
-        End If
-        Select_gysmc_2 = Names.ToArray
-        DialogResult = DialogResult.OK
+        Find_List(Mode, Sqlstr)
     End Sub
 End Class

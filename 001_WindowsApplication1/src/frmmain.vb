@@ -42,6 +42,8 @@ Public Class frmmain
         Add_Entry("常见业务", "预收款单", Sub() Open_Form(New frmsk_ys(True)))
         Add_Entry("常见业务", "付款单", Sub() Open_Form(New frmfk))
         Add_Entry("常见业务", "预付款单", Sub() Open_Form(New Frmfk_yf(True)))
+        Add_Entry("其它业务", "零售活动", Sub() Open_Form(New frmqt_hd))
+        Add_Entry("其它业务", "赠品记录", Sub() Open_Form(New frmqt_zpqd_find))
         Add_Entry("其它业务", "增值服务", Sub() Open_Form(New frmreport_wxxcx))
         Add_Entry("报表", "到期商品", Sub() Open_Form(New frmreport_dqsp))
         Add_Entry("报表", "商品库存汇总表", Sub() Open_Form(New frmreport_spkchzb))

@@ -24,20 +24,14 @@ Public Class frmqt_crj_find
         Me.Size = New Size(900, 560)
         Me.StartPosition = FormStartPosition.CenterScreen
         Dim Pan As New Panel With {.Dock = DockStyle.Top, .Height = 72}
-        Add_Field(Pan, "起始时间:", DTPrq1, 8, 8, 150)
-        Add_Field(Pan, "终止时间:", DTPrq2, 240, 8, 150)
-        Add_Field(Pan, "类型:", cmbdjlx, 472, 8, 110)
-        Add_Field(Pan, "门店:", cmbStoreName, 8, 40, 150)
-        Add_Field(Pan, "机器编号:", txtjqbh, 240, 40, 80)
-        Dim X As Integer = 480
-        For Each B As Button In {BtnFind, BtnPrn, Btnclose}
-            B.SetBounds(X, 38, 70, 28) : X += 76
-            Pan.Controls.Add(B)
-        Next
+        Report_Add_Field(Pan, "起始时间:", DTPrq1, 8, 8, 150)
+        Report_Add_Field(Pan, "终止时间:", DTPrq2, 240, 8, 150)
+        Report_Add_Field(Pan, "类型:", cmbdjlx, 472, 8, 110)
+        Report_Add_Field(Pan, "门店:", cmbStoreName, 8, 40, 150)
+        Report_Add_Field(Pan, "机器编号:", txtjqbh, 240, 40, 80)
+        Report_Add_Buttons(Pan, 480, 38, BtnFind, BtnPrn, Btnclose)
         BtnFind.Text = "查询" : BtnPrn.Text = "打印" : Btnclose.Text = "关闭"
-        For Each D As DateTimePicker In {DTPrq1, DTPrq2}
-            D.Format = DateTimePickerFormat.Custom : D.CustomFormat = "yyyy-MM-dd HH:mm:ss"
-        Next
+        Report_Format_Dates(DTPrq1, DTPrq2)
         DTPrq1.Value = Today
         DTPrq2.Value = Today.AddDays(1).AddSeconds(-1)
         cmbdjlx.DropDownStyle = ComboBoxStyle.DropDownList
@@ -51,12 +45,6 @@ Public Class frmqt_crj_find
         Me.Controls.Add(DGV)
         Me.Controls.Add(Pan)
         Me.AcceptButton = BtnFind
-    End Sub
-
-    Private Sub Add_Field(ByVal Pan As Panel, ByVal Caption As String, ByVal C As Control, ByVal L As Integer, ByVal T As Integer, ByVal W As Integer)
-        Pan.Controls.Add(New Label With {.Text = Caption, .Location = New Point(L, T + 4), .AutoSize = True})
-        C.SetBounds(L + 66, T, W, 22)
-        Pan.Controls.Add(C)
     End Sub
 
     Private Sub me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
@@ -76,25 +64,14 @@ Public Class frmqt_crj_find
         If txtjqbh.Text <> "" Then Sqlstr &= " and 机器编号=?" : Para.Add(txtjqbh.Text)
         Sqlstr &= " order by 日期"
         Try
-            Class_Dgv.T_Dt = CNmain.RunSql_Para_Table(Sqlstr, Para.ToArray)
-            Class_Dgv.T_Dgv = DGV
-            Class_Dgv.T_Sumcol_Text = "单据类型"
-            Class_Dgv.T_Sumcol_hjcols = {"金额"}
-            Class_Dgv.T_Add_NO = True
-            Class_Dgv.T_RowHeadersVisible = False
-            Class_Dgv.T_table_Name = Me.Name & "." & DGV.Name
-            Class_Dgv.OC_DT_Add_SumRow(Nothing, Nothing, "", "")
-            Class_Dgv.OC_Dt_To_Dgv()
+            Report_Dt_To_Dgv(Class_Dgv, CNmain.RunSql_Para_Table(Sqlstr, Para.ToArray), Me, DGV, "单据类型", {"金额"})
         Catch ex As Exception
             MsgBox("查询出入金记录出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
     Private Sub BtnPrn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnPrn.Click
-        Dim fr As New frmprndgv(DGV, Me.Name & "." & DGV.Name, "出入金记录", "起始时间:" & DTPrq1.Text & vbCrLf & "终止时间:" & DTPrq2.Text)
-        If fr Is Nothing OrElse fr.IsDisposed Then Exit Sub
-        fr.ShowDialog()
-        fr.Dispose()
+        Report_Prn_Dgv(Me, DGV, "出入金记录", DTPrq1, DTPrq2)
     End Sub
 
     Private Sub Btnclose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btnclose.Click

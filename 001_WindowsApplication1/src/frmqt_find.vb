@@ -32,17 +32,15 @@ Public Class frmqt_find
         Me.Size = New Size(960, 580)
         Me.StartPosition = FormStartPosition.CenterScreen
         Pan_find.Dock = DockStyle.Top : Pan_find.Height = 70
-        Add_Field("起始时间:", DTPrq1, 8, 8, 150)
-        Add_Field("终止时间:", DTPrq2, 240, 8, 150)
-        Add_Field("会员卡号:", txthykh, 472, 8, 120)
-        Add_Field("单据编号:", txtdjbh, 8, 38, 150)
+        Report_Add_Field(Pan_find, "起始时间:", DTPrq1, 8, 8, 150)
+        Report_Add_Field(Pan_find, "终止时间:", DTPrq2, 240, 8, 150)
+        Report_Add_Field(Pan_find, "会员卡号:", txthykh, 472, 8, 120)
+        Report_Add_Field(Pan_find, "单据编号:", txtdjbh, 8, 38, 150)
         chkjszt_qk.Text = "欠款" : chkjszt_qk.Checked = True : chkjszt_qk.SetBounds(240, 38, 60, 22)
         chkjszt_jq.Text = "结清" : chkjszt_jq.Checked = True : chkjszt_jq.SetBounds(304, 38, 60, 22)
         BtnFind.Text = "查询" : BtnFind.SetBounds(472, 36, 70, 28)
         Pan_find.Controls.AddRange(New Control() {chkjszt_qk, chkjszt_jq, BtnFind})
-        For Each D As DateTimePicker In {DTPrq1, DTPrq2}
-            D.Format = DateTimePickerFormat.Custom : D.CustomFormat = "yyyy-MM-dd HH:mm:ss"
-        Next
+        Report_Format_Dates(DTPrq1, DTPrq2)
         DTPrq1.Value = Today
         DTPrq2.Value = Today.AddDays(1).AddSeconds(-1)
 
@@ -63,12 +61,6 @@ Public Class frmqt_find
         Me.Controls.Add(DGV)
         Me.Controls.Add(Pan_btn)
         Me.Controls.Add(Pan_find)
-    End Sub
-
-    Private Sub Add_Field(ByVal Caption As String, ByVal C As Control, ByVal L As Integer, ByVal T As Integer, ByVal W As Integer)
-        Pan_find.Controls.Add(New Label With {.Text = Caption, .Location = New Point(L, T + 4), .AutoSize = True})
-        C.SetBounds(L + 66, T, W, 22)
-        Pan_find.Controls.Add(C)
     End Sub
 
     Private Sub me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
@@ -94,15 +86,7 @@ Public Class frmqt_find
         If Not chkjszt_qk.Checked And Not chkjszt_jq.Checked Then Sqlstr &= " and 1=0"
         Sqlstr &= " order by 日期"
         Try
-            Class_Dgv.T_Dt = CNmain.RunSql_Para_Table(Sqlstr, Para.ToArray)
-            Class_Dgv.T_Dgv = DGV
-            Class_Dgv.T_Sumcol_Text = "单据编号"
-            Class_Dgv.T_Sumcol_hjcols = {"合计数量", "合计金额"}
-            Class_Dgv.T_Add_NO = True
-            Class_Dgv.T_RowHeadersVisible = False
-            Class_Dgv.T_table_Name = Me.Name & "." & DGV.Name
-            Class_Dgv.OC_DT_Add_SumRow(Nothing, Nothing, "", "")
-            Class_Dgv.OC_Dt_To_Dgv()
+            Report_Dt_To_Dgv(Class_Dgv, CNmain.RunSql_Para_Table(Sqlstr, Para.ToArray), Me, DGV, "单据编号", {"合计数量", "合计金额"})
         Catch ex As Exception
             MsgBox("查询零售记录出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
         End Try

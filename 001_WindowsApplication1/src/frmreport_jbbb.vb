@@ -28,25 +28,16 @@ Public Class frmreport_jbbb
         Me.Size = New Size(760, 560)
         Me.StartPosition = FormStartPosition.CenterScreen
         Dim Pan As New Panel With {.Dock = DockStyle.Top, .Height = 72}
-        Add_Field(Pan, "起始时间:", DTPrq1, 8, 8, 150)
-        Add_Field(Pan, "终止时间:", DTPrq2, 240, 8, 150)
-        Add_Field(Pan, "工号:", cmbgh, 8, 40, 100)
-        Add_Field(Pan, "机器编号:", txtjqbh, 190, 40, 80)
-        Dim X As Integer = 360
-        For Each B As Button In {BtnFind, BtnPrn, Btnclose}
-            B.SetBounds(X, 38, 70, 28) : X += 76
-            Pan.Controls.Add(B)
-        Next
+        Report_Add_Field(Pan, "起始时间:", DTPrq1, 8, 8, 150)
+        Report_Add_Field(Pan, "终止时间:", DTPrq2, 240, 8, 150)
+        Report_Add_Field(Pan, "工号:", cmbgh, 8, 40, 100)
+        Report_Add_Field(Pan, "机器编号:", txtjqbh, 190, 40, 80)
+        Report_Add_Buttons(Pan, 360, 38, BtnFind, BtnPrn, Btnclose)
         BtnFind.Text = "查询" : BtnPrn.Text = "打印" : Btnclose.Text = "关闭"
-        For Each D As DateTimePicker In {DTPrq1, DTPrq2}
-            D.Format = DateTimePickerFormat.Custom : D.CustomFormat = "yyyy-MM-dd HH:mm:ss"
-        Next
+        Report_Format_Dates(DTPrq1, DTPrq2)
         DTPrq1.Value = Today
         DTPrq2.Value = Now
-        cmbgh.Items.Add("")
-        For Each R As DataRow In CNmain.RunSql_Para_Table("select 工号 from 员工信息 order by 工号").Rows
-            cmbgh.Items.Add(OC_DbFiledVal_Ret_StrVal(R("工号")))
-        Next
+        Report_Fill_Gh(cmbgh)
         cmbgh.Text = OC_Curr_Gh
         cmbgh.Enabled = Not Cur_Gh_Flag
         txtjqbh.Text = OC_Curr_jqbh
@@ -57,12 +48,6 @@ Public Class frmreport_jbbb
         Me.Controls.Add(DGV)
         Me.Controls.Add(lbhz)
         Me.Controls.Add(Pan)
-    End Sub
-
-    Private Sub Add_Field(ByVal Pan As Panel, ByVal Caption As String, ByVal C As Control, ByVal L As Integer, ByVal T As Integer, ByVal W As Integer)
-        Pan.Controls.Add(New Label With {.Text = Caption, .Location = New Point(L, T + 4), .AutoSize = True})
-        C.SetBounds(L + 66, T, W, 22)
-        Pan.Controls.Add(C)
     End Sub
 
     Private Sub me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
@@ -87,14 +72,7 @@ Public Class frmreport_jbbb
             Dim Para As New List(Of Object)
             Dim Dt As DataTable = CNmain.RunSql_Para_Table("select 单据类型 as 项目,结算方式,count(*) as 笔数,sum(金额) as 金额 from 出入金记录" & Where_Str(Para) & " group by 单据类型,结算方式 order by 单据类型,结算方式", Para.ToArray)
             Dim Xj As Decimal = Dt.Rows.Cast(Of DataRow).Where(Function(R) OC_DbFiledVal_Ret_StrVal(R("结算方式")) = "现金").Sum(Function(R) OC_DbFiledVal_Ret_DecimalVal(R("金额")))
-            Class_Dgv.T_Dt = Dt
-            Class_Dgv.T_Dgv = DGV
-            Class_Dgv.T_Sumcol_Text = "项目"
-            Class_Dgv.T_Sumcol_hjcols = {"笔数", "金额"}
-            Class_Dgv.T_RowHeadersVisible = False
-            Class_Dgv.T_table_Name = Me.Name & "." & DGV.Name
-            Class_Dgv.OC_DT_Add_SumRow(Nothing, Nothing, "", "")
-            Class_Dgv.OC_Dt_To_Dgv()
+            Report_Dt_To_Dgv(Class_Dgv, Dt, Me, DGV, "项目", {"笔数", "金额"}, False)
 
             Para.Clear()
             Dim Ls As DataTable = CNmain.RunSql_Para_Table("select 退货,count(*) as bs,sum(合计金额) as je from 零售总表" & Where_Str(Para) & " group by 退货", Para.ToArray)

@@ -32,9 +32,7 @@ Public Class frmreport_spcgmxb
         Dim Lb2 As New Label With {.Text = "终止时间:", .AutoSize = True, .Location = New Point(240, 42)}
         Dim Lb3 As New Label With {.Text = "仓库:", .AutoSize = True, .Location = New Point(472, 42)}
         DTPrq1.SetBounds(74, 38, 150, 22) : DTPrq2.SetBounds(306, 38, 150, 22) : cmbck.SetBounds(510, 38, 100, 22)
-        For Each D As DateTimePicker In {DTPrq1, DTPrq2}
-            D.Format = DateTimePickerFormat.Custom : D.CustomFormat = "yyyy-MM-dd HH:mm:ss"
-        Next
+        Report_Format_Dates(DTPrq1, DTPrq2)
         BtnFind.Text = "查询" : BtnFind.SetBounds(620, 36, 70, 28)
         BtnPrn.Text = "打印" : BtnPrn.SetBounds(696, 36, 70, 28)
         Btnclose.Text = "关闭" : Btnclose.SetBounds(772, 36, 70, 28)
@@ -73,15 +71,7 @@ Public Class frmreport_spcgmxb
         Me.Cursor = Cursors.WaitCursor
         Try
             Dt = CNmain.RunSql_Para_Table(Sqlstr, Para.ToArray)
-            CLass_Dgv.T_Dt = Dt
-            CLass_Dgv.T_Dgv = DGV
-            CLass_Dgv.T_Sumcol_Text = "单据编号"
-            CLass_Dgv.T_Sumcol_hjcols = {"采购数量", "采购金额"}
-            CLass_Dgv.T_Add_NO = True
-            CLass_Dgv.T_RowHeadersVisible = False
-            CLass_Dgv.T_table_Name = Me.Name & "." & DGV.Name
-            CLass_Dgv.OC_DT_Add_SumRow(Nothing, Nothing, "", "")
-            CLass_Dgv.OC_Dt_To_Dgv()
+            Report_Dt_To_Dgv(CLass_Dgv, Dt, Me, DGV, "单据编号", {"采购数量", "采购金额"})
             Set_DGV_YgQx(DGV, {"单价", "采购金额"}, {})
         Catch ex As Exception
             MsgBox("报表出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
@@ -91,10 +81,7 @@ Public Class frmreport_spcgmxb
     End Sub
 
     Private Sub BtnPrn_Click(sender As Object, e As EventArgs) Handles BtnPrn.Click
-        Dim fr As New frmprndgv(Me.DGV, Me.Name & "." & Me.DGV.Name, LBmain.Text, "起始时间:" & Me.DTPrq1.Text & vbCrLf & "终止时间:" & Me.DTPrq2.Text)
-        If fr Is Nothing OrElse fr.IsDisposed <> False Then Exit Sub
-        fr.ShowDialog()
-        fr.Dispose()
+        Report_Prn_Dgv(Me, DGV, LBmain.Text, DTPrq1, DTPrq2)
     End Sub
 
     Private Sub Btnclose_Click(sender As Object, e As EventArgs) Handles Btnclose.Click

@@ -7,32 +7,15 @@ Imports WindowsApplication1.MyProg.Mdl_公共子程序
 ''' product through doc_history_pf_more.
 ''' </summary>
 Public Class frmreport_spxsmxb
-    Inherits System.Windows.Forms.Form
+    Inherits frmreport_spmx_Base
 
-    Friend WithEvents LBmain As New Label
-    Friend WithEvents Pan_btn As New Panel
-    Friend WithEvents BtnFind As New Button
-    Friend WithEvents btnfind_sp As New Button
-    Friend WithEvents BtnPrn As New Button
-    Friend WithEvents Btnclose As New Button
-    Friend WithEvents Pan_find As New Panel
-    Friend WithEvents pandj As New Panel
-    Friend WithEvents Pansp As New Panel
-    Friend WithEvents DTPrq1 As New DateTimePicker
-    Friend WithEvents DTPrq2 As New DateTimePicker
     Friend WithEvents Uc_kh1 As New Uc_kh
-    Friend WithEvents cmbck As New ComboBox
     Friend WithEvents cmbStoreName As New ComboBox
     Friend WithEvents cmbgh As New ComboBox
     Friend WithEvents cmbywy As New ComboBox
     Friend WithEvents chkyw_ls As New CheckBox
     Friend WithEvents chkyw_pf As New CheckBox
-    Friend WithEvents UC_find_windows_sp1 As New UC_find_windows_sp
-    Friend WithEvents DGV As New DataGridView
 
-    Dim CLass_Dgv As New Class_SQLRD_DT_DGV
-    Dim Dt As New DataTable
-    Dim Find_SP_Window_FLag As Boolean = False
     ''' <summary>The one product the archive asked for ("" = no such filter).</summary>
     Dim Doc_Spbh As String = ""
 
@@ -46,61 +29,19 @@ Public Class frmreport_spxsmxb
     End Sub
 
     Private Sub InitializeComponent()
-        Me.Text = "商品销售明细表"
-        Me.Size = New Size(1000, 600)
-        Pan_btn.Dock = DockStyle.Top : Pan_btn.Height = 40
-        LBmain.Text = "商品销售明细表" : LBmain.Font = New Font(LBmain.Font.FontFamily, 14, FontStyle.Bold)
-        LBmain.SetBounds(8, 8, 400, 26)
-        Pan_btn.Controls.Add(LBmain)
-        Dim X As Integer = 420
-        For Each B As Button In {BtnFind, btnfind_sp, BtnPrn, Btnclose}
-            B.SetBounds(X, 6, IIf(B Is btnfind_sp, 140, 70), 28) : X += B.Width + 6
-            Pan_btn.Controls.Add(B)
-        Next
-        BtnFind.Text = "查询" : btnfind_sp.Text = "增加商品筛选条件▼" : BtnPrn.Text = "打印" : Btnclose.Text = "关闭"
-
-        pandj.Dock = DockStyle.Top : pandj.Height = 66
-        Add_Field("起始时间:", DTPrq1, 8, 8, 150)
-        Add_Field("终止时间:", DTPrq2, 240, 8, 150)
-        Add_Field("客户:", Uc_kh1, 472, 8, 200)
-        Add_Field("仓库:", cmbck, 8, 36, 100)
-        Add_Field("门店:", cmbStoreName, 190, 36, 100)
-        Add_Field("制单工号:", cmbgh, 372, 36, 80)
-        Add_Field("业务员:", cmbywy, 534, 36, 80)
+        Init_Layout("商品销售明细表", 400, 66)
+        BtnFind.Text = "查询" : BtnPrn.Text = "打印" : Btnclose.Text = "关闭"
+        Report_Add_Field(pandj, "起始时间:", DTPrq1, 8, 8, 150)
+        Report_Add_Field(pandj, "终止时间:", DTPrq2, 240, 8, 150)
+        Report_Add_Field(pandj, "客户:", Uc_kh1, 472, 8, 200)
+        Report_Add_Field(pandj, "仓库:", cmbck, 8, 36, 100)
+        Report_Add_Field(pandj, "门店:", cmbStoreName, 190, 36, 100)
+        Report_Add_Field(pandj, "制单工号:", cmbgh, 372, 36, 80)
+        Report_Add_Field(pandj, "业务员:", cmbywy, 534, 36, 80)
         chkyw_ls.Text = "零售" : chkyw_ls.Checked = True : chkyw_ls.SetBounds(700, 36, 60, 22)
         chkyw_pf.Text = "批发" : chkyw_pf.Checked = True : chkyw_pf.SetBounds(762, 36, 60, 22)
         pandj.Controls.Add(chkyw_ls)
         pandj.Controls.Add(chkyw_pf)
-        For Each D As DateTimePicker In {DTPrq1, DTPrq2}
-            D.Format = DateTimePickerFormat.Custom : D.CustomFormat = "yyyy-MM-dd HH:mm:ss"
-        Next
-
-        Pansp.Dock = DockStyle.Top : Pansp.Visible = False
-        UC_find_windows_sp1.Location = New Point(0, 0)
-        Pansp.Controls.Add(UC_find_windows_sp1)
-        Pan_find.Dock = DockStyle.Top
-        Pan_find.Controls.Add(Pansp)
-        Pan_find.Controls.Add(pandj)
-        Pan_find.Height = pandj.Height
-
-        DGV.Dock = DockStyle.Fill
-        DGV.AllowUserToAddRows = False
-        DGV.ReadOnly = True
-        Me.Controls.Add(DGV)
-        Me.Controls.Add(Pan_find)
-        Me.Controls.Add(Pan_btn)
-    End Sub
-
-    Private Sub Add_Field(ByVal Caption As String, ByVal C As Control, ByVal L As Integer, ByVal T As Integer, ByVal W As Integer)
-        Dim Lb As New Label With {.Text = Caption, .AutoSize = True}
-        Lb.Location = New Point(L, T + 4)
-        C.SetBounds(L + 66, T, W, 22)
-        pandj.Controls.Add(Lb)
-        pandj.Controls.Add(C)
-    End Sub
-
-    Private Sub me_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        Find_SP_Window_FLag_SetAndRet = Find_SP_Window_FLag
     End Sub
 
     Private Sub my_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -109,17 +50,8 @@ Public Class frmreport_spxsmxb
         Uc_kh1.Fill_Val(False, DTPrq1)
         Fill_Ck(cmbck, "", True, True, True)
         Fill_StoreName(cmbStoreName, True, True, True)
-        Fill_Gh(cmbgh)
-        Fill_Gh(cmbywy)
-    End Sub
-
-    ''' <summary>The employees' numbers, after an empty entry that means "all".</summary>
-    Private Sub Fill_Gh(ByVal Cmb As ComboBox)
-        Cmb.Items.Clear()
-        Cmb.Items.Add("")
-        For Each R As DataRow In CNmain.RunSql_Para_Table("select 工号 from 员工信息 order by 工号").Rows
-            Cmb.Items.Add(OC_DbFiledVal_Ret_StrVal(R("工号")))
-        Next
+        Report_Fill_Gh(cmbgh)
+        Report_Fill_Gh(cmbywy)
     End Sub
 
     ''' <summary>The product archive's "more" button: the whole wholesale history of product Spbh.</summary>
@@ -170,67 +102,12 @@ Public Class frmreport_spxsmxb
             For Each R As DataRow In Dt.Rows
                 R("销售毛利") = OC_DbFiledVal_Ret_DecimalVal(R("销售金额")) - OC_DbFiledVal_Ret_DecimalVal(R("销售成本"))
             Next
-            CLass_Dgv.T_Dt = Dt
-            CLass_Dgv.T_Dgv = DGV
-            CLass_Dgv.T_Sumcol_Text = "单据编号"
-            CLass_Dgv.T_Sumcol_hjcols = {"销售数量", "销售金额", "销售成本", "销售毛利"}
-            CLass_Dgv.T_Add_NO = True
-            CLass_Dgv.T_RowHeadersVisible = False
-            CLass_Dgv.T_table_Name = Me.Name & "." & DGV.Name
-            CLass_Dgv.OC_DT_Add_SumRow(Nothing, Nothing, "", "")
-            CLass_Dgv.OC_Dt_To_Dgv()
+            Report_Dt_To_Dgv(CLass_Dgv, Dt, Me, DGV, "单据编号", {"销售数量", "销售金额", "销售成本", "销售毛利"})
             Set_DGV_YgQx(DGV, {"销售成本", "销售毛利"}, {})
         Catch ex As Exception
             MsgBox("报表出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
         Finally
             Me.Cursor = Cursors.Default
         End Try
-    End Sub
-
-    Private Sub BtnPrn_Click(sender As Object, e As EventArgs) Handles BtnPrn.Click
-        Dim fr As New frmprndgv(Me.DGV, Me.Name & "." & Me.DGV.Name, LBmain.Text, "起始时间:" & Me.DTPrq1.Text & vbCrLf & "终止时间:" & Me.DTPrq2.Text)
-        If fr Is Nothing OrElse fr.IsDisposed <> False Then Exit Sub
-        fr.ShowDialog()
-        fr.Dispose()
-    End Sub
-
-    Private Sub Btnclose_Click(sender As Object, e As EventArgs) Handles Btnclose.Click
-        Me.Close()
-    End Sub
-
-    Private Sub DGV_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGV.CellDoubleClick
-        If e.RowIndex < 0 Then Exit Sub
-        ' The sum row has no document type.
-        Dim Ywlx As String = OC_DbFiledVal_Ret_StrVal(DGV.Rows(e.RowIndex).Cells("业务").Value)
-        If Ywlx = "" Then Exit Sub
-        Look_YWDJ(Ywlx, OC_DbFiledVal_Ret_StrVal(DGV.Rows(e.RowIndex).Cells("单据编号").Value), False, False)
-    End Sub
-
-    Private Sub Find_SP_Windows_Disp()
-        If Find_SP_Window_FLag = False Then
-            btnfind_sp.Text = "增加商品筛选条件▼"
-            Pansp.Visible = False
-            Pan_find.Height = pandj.Height
-        Else
-            btnfind_sp.Text = "隐藏商品筛选条件▲"
-            Pansp.Visible = True
-            Pansp.Height = UC_find_windows_sp1.Top + UC_find_windows_sp1.Height
-            Pan_find.Height = pandj.Height + Pansp.Height
-        End If
-    End Sub
-
-    ''' <summary>Setting this also shows or hides the product filter panel.</summary>
-    Public Property Find_SP_Window_FLag_SetAndRet As Boolean
-        Get
-            Return Find_SP_Window_FLag
-        End Get
-        Set(value As Boolean)
-            Find_SP_Window_FLag = value
-            Find_SP_Windows_Disp()
-        End Set
-    End Property
-
-    Private Sub btnfind_sp_Click(sender As Object, e As EventArgs) Handles btnfind_sp.Click
-        Find_SP_Window_FLag_SetAndRet = Not Find_SP_Window_FLag
     End Sub
 End Class

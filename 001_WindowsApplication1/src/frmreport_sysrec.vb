@@ -19,16 +19,13 @@ Public Class frmreport_sysrec
         Me.Size = New Size(900, 560)
         Me.StartPosition = FormStartPosition.CenterScreen
         Dim Pan As New Panel With {.Dock = DockStyle.Top, .Height = 72}
-        Add_Field(Pan, "起始时间:", DTPrq1, 8, 8, 150)
-        Add_Field(Pan, "终止时间:", DTPrq2, 240, 8, 150)
-        Add_Field(Pan, "工号:", txtgh, 8, 40, 100)
-        Add_Field(Pan, "操作内容:", txtnr, 190, 40, 180)
-        BtnFind.Text = "查询" : BtnFind.SetBounds(460, 38, 70, 28)
-        Btnclose.Text = "关闭" : Btnclose.SetBounds(536, 38, 70, 28)
-        Pan.Controls.AddRange(New Control() {BtnFind, Btnclose})
-        For Each D As DateTimePicker In {DTPrq1, DTPrq2}
-            D.Format = DateTimePickerFormat.Custom : D.CustomFormat = "yyyy-MM-dd HH:mm:ss"
-        Next
+        Report_Add_Field(Pan, "起始时间:", DTPrq1, 8, 8, 150)
+        Report_Add_Field(Pan, "终止时间:", DTPrq2, 240, 8, 150)
+        Report_Add_Field(Pan, "工号:", txtgh, 8, 40, 100)
+        Report_Add_Field(Pan, "操作内容:", txtnr, 190, 40, 180)
+        Report_Add_Buttons(Pan, 460, 38, BtnFind, Btnclose)
+        BtnFind.Text = "查询" : Btnclose.Text = "关闭"
+        Report_Format_Dates(DTPrq1, DTPrq2)
         DTPrq1.Value = Today
         DTPrq2.Value = Today.AddDays(1).AddSeconds(-1)
         DGV.Name = "DGV" : DGV.Dock = DockStyle.Fill
@@ -37,12 +34,6 @@ Public Class frmreport_sysrec
         Me.Controls.Add(DGV)
         Me.Controls.Add(Pan)
         Me.AcceptButton = BtnFind
-    End Sub
-
-    Private Sub Add_Field(ByVal Pan As Panel, ByVal Caption As String, ByVal C As Control, ByVal L As Integer, ByVal T As Integer, ByVal W As Integer)
-        Pan.Controls.Add(New Label With {.Text = Caption, .Location = New Point(L, T + 4), .AutoSize = True})
-        C.SetBounds(L + 66, T, W, 22)
-        Pan.Controls.Add(C)
     End Sub
 
     Private Sub me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
@@ -61,12 +52,7 @@ Public Class frmreport_sysrec
         If txtnr.Text <> "" Then Sqlstr &= " and 操作内容 like ?" : Para.Add("%" & txtnr.Text & "%")
         Sqlstr &= " order by 时间 desc"
         Try
-            Class_Dgv.T_Dt = CNmain.RunSql_Para_Table(Sqlstr, Para.ToArray)
-            Class_Dgv.T_Dgv = DGV
-            Class_Dgv.T_Add_NO = True
-            Class_Dgv.T_RowHeadersVisible = False
-            Class_Dgv.T_table_Name = Me.Name & "." & DGV.Name
-            Class_Dgv.OC_Dt_To_Dgv()
+            Report_Dt_To_Dgv(Class_Dgv, CNmain.RunSql_Para_Table(Sqlstr, Para.ToArray), Me, DGV, "", Nothing)
         Catch ex As Exception
             MsgBox("查询系统操作记录出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
         End Try
