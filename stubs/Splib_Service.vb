@@ -10,57 +10,30 @@ Imports System.Net
 Imports Newtonsoft.Json.Linq
 
 Public Class Splib_Service
-    Implements IDisposable
-    Private ReadOnly Listener As New HttpListener
+    Inherits Loopback_Json_Service
     Private ReadOnly Data_File As String
-    ''' <summary>The address to put in ASHX.mdl_ashx.LOA_Str_splib.</summary>
-    Public ReadOnly Url As String
     Private Shared ReadOnly Fields() As String = {"txm", "mc", "lb", "dw", "dj", "spjj", "bk_cbs", "bk_zz", "bk_ys", "bk_cbrq", "cs_ggxh", "cs_cd", "cs_pp"}
 
     Public Sub New(ByVal Data_File As String)
+        MyBase.New("xcx", "splib.ashx")
         Me.Data_File = Data_File
-        Dim Probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
-        Probe.Start()
-        Dim Port As Integer = CType(Probe.LocalEndpoint, IPEndPoint).Port
-        Probe.Stop()
-        Listener.Prefixes.Add("http://127.0.0.1:" & Port & "/xcx/")
-        Url = "http://127.0.0.1:" & Port & "/xcx/splib.ashx"
-        Listener.Start()
-        Dim Worker As New Threading.Thread(AddressOf Serve) With {.IsBackground = True}
-        Worker.Start()
     End Sub
 
-    Private Sub Serve()
-        While Listener.IsListening
-            Dim Ctx As HttpListenerContext
-            Try
-                Ctx = Listener.GetContext()
-            Catch ex As Exception
-                Exit While
-            End Try
-            Dim Body As String
-            Using Rd As New StreamReader(Ctx.Request.InputStream, Text.Encoding.UTF8)
-                Body = Rd.ReadToEnd
-            End Using
-            Dim Para As Specialized.NameValueCollection = Web.HttpUtility.ParseQueryString(Body, Text.Encoding.UTF8)
-            Dim Ret As JObject
-            SyncLock Listener
-                Select Case Para("opertype")
-                    Case "api_libget_list"
-                        Ret = Get_List(Para)
-                    Case "api_libsave"
-                        Ret = Save(Para)
-                    Case Else
-                        Ret = Reply("2", "不支持的操作：" & Para("opertype"))
-                End Select
-            End SyncLock
-            Dim Bytes() As Byte = Text.Encoding.UTF8.GetBytes(Ret.ToString)
-            Ctx.Response.ContentType = "application/json; charset=utf-8"
-            Ctx.Response.ContentLength64 = Bytes.Length
-            Ctx.Response.OutputStream.Write(Bytes, 0, Bytes.Length)
-            Ctx.Response.Close()
-        End While
-    End Sub
+    Protected Overrides Function Answer(ByVal Request As HttpListenerRequest, ByVal Response As HttpListenerResponse) As JObject
+        Dim Body As String
+        Using Rd As New StreamReader(Request.InputStream, Text.Encoding.UTF8)
+            Body = Rd.ReadToEnd
+        End Using
+        Dim Para As Specialized.NameValueCollection = Web.HttpUtility.ParseQueryString(Body, Text.Encoding.UTF8)
+        Select Case Para("opertype")
+            Case "api_libget_list"
+                Return Get_List(Para)
+            Case "api_libsave"
+                Return Save(Para)
+            Case Else
+                Return Reply("2", "不支持的操作：" & Para("opertype"))
+        End Select
+    End Function
 
     Private Function Read_Items() As JArray
         If Not File.Exists(Data_File) Then Return New JArray
@@ -106,8 +79,4 @@ Public Class Splib_Service
         File.WriteAllText(Data_File, Items.ToString, Text.Encoding.UTF8)
         Return Reply("0", "")
     End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Listener.Close()
-    End Sub
 End Class

@@ -11,10 +11,13 @@ Public MustInherit Class FrmDoc_Dwjg
     Friend WithEvents Txtdj As New TextBox
     Friend WithEvents BtnSave As New Button
     Friend WithEvents Btnclose As New Button
+    ''' <summary>The picker of the customer or supplier.</summary>
+    Protected ReadOnly Dw As Control
     Private Cur_Dgv_Row As Integer = -1
 
     ''' <summary>Lays the form out around Dw, the picker labelled Dw_Label.</summary>
     Protected Sub New(ByVal Title As String, ByVal Dw_Label As String, ByVal Dw As Control)
+        Me.Dw = Dw
         Text = Title
         FormBorderStyle = FormBorderStyle.FixedDialog
         StartPosition = FormStartPosition.CenterParent

@@ -50,16 +50,21 @@ Partial Public Class FrmDoc_Tool_Chg
         Return Format_Str.Length - i - 1
     End Function
 
-    ''' <summary>表格里每个商品的 新商品信息.[Field] 设为 Val。</summary>
-    Private Sub Chg_Field(ByVal Field As String, ByVal Val As Object)
+    ''' <summary>表格里每个商品的商品编号依次交给 Work，然后提示操作完成；出错时停下并提示更改失败。</summary>
+    Private Sub For_Each_Sp(ByVal Work As Action(Of String))
         Try
             For ii As Integer = 0 To DGV.Rows.Count - 1
-                CNmain.RunSql_Para("update 新商品信息 set [" & Field & "]=? where 商品编号=?", Val, DGV.Rows(ii).Cells("商品编号").Value.ToString)
+                Work(DGV.Rows(ii).Cells("商品编号").Value.ToString)
             Next
             MsgBox("操作完成！", MsgBoxStyle.Information)
         Catch ex As Exception
             MessageBox.Show("更改失败！" & vbCrLf & ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>表格里每个商品的 新商品信息.[Field] 设为 Val。</summary>
+    Private Sub Chg_Field(ByVal Field As String, ByVal Val As Object)
+        For_Each_Sp(Sub(Spbh) CNmain.RunSql_Para("update 新商品信息 set [" & Field & "]=? where 商品编号=?", Val, Spbh))
     End Sub
 
     Private Sub btnchglb_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnchglb.Click
@@ -83,28 +88,12 @@ Partial Public Class FrmDoc_Tool_Chg
         cmblb.Focus()
     End Sub
 
-    Private Sub btnchg_zt_cx_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnchg_zt_cx.Click
-        Chg_Field("促销商品", Chkcxsp_flag.Checked)
-    End Sub
-
-    Private Sub btnchg_zt_jf_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnchg_zt_jf.Click
-        Chg_Field("积分商品", Chkjfsp_flag.Checked)
-    End Sub
-
-    Private Sub btnchg_zt_fd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnchg_zt_fd.Click
-        Chg_Field("返点商品", Chkfdsp_flag.Checked)
-    End Sub
-
-    Private Sub btnchg_zt_stop_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnchg_zt_stop.Click
-        Chg_Field("停用", Chkstop_flag.Checked)
-    End Sub
-
-    Private Sub btnchg_zt_tj_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnchg_zt_tj.Click
-        Chg_Field("特价商品", Chktjsp_flag.Checked)
-    End Sub
-
-    Private Sub btnchg_zt_dx_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnchg_zt_dx.Click
-        Chg_Field("代销商品", ChkDxsp_Flag.Checked)
+    ''' <summary>状态按钮：这个按钮的字段设为它旁边勾选框的值。</summary>
+    Private Sub btnchg_zt_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnchg_zt_cx.Click, btnchg_zt_jf.Click, btnchg_zt_fd.Click, btnchg_zt_stop.Click, btnchg_zt_tj.Click, btnchg_zt_dx.Click
+        For Each Zt In {Tuple.Create(btnchg_zt_cx, "促销商品", Chkcxsp_flag), Tuple.Create(btnchg_zt_jf, "积分商品", Chkjfsp_flag), Tuple.Create(btnchg_zt_fd, "返点商品", Chkfdsp_flag),
+                        Tuple.Create(btnchg_zt_stop, "停用", Chkstop_flag), Tuple.Create(btnchg_zt_tj, "特价商品", Chktjsp_flag), Tuple.Create(btnchg_zt_dx, "代销商品", ChkDxsp_Flag)}
+            If sender Is Zt.Item1 Then Chg_Field(Zt.Item2, Zt.Item3.Checked)
+        Next
     End Sub
 
     Private Sub btnchgzk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnchgzk.Click
@@ -132,14 +121,7 @@ Partial Public Class FrmDoc_Tool_Chg
             Txt.Focus() : Exit Sub
         End If
         Dim Op As String = IIf(optzk.Checked, "*", "+")
-        Try
-            For ii As Integer = 0 To DGV.Rows.Count - 1
-                CNmain.RunSql_Para("update 新商品信息 set [" & cmbdjnew.Text & "]=round([" & cmbdjsou.Text & "]" & Op & "?," & Get_Xsd_lenger(LOA_Str_dj_xsd) & ") where 商品编号=?", CDec(Txt.Text), DGV.Rows(ii).Cells("商品编号").Value.ToString)
-            Next
-            MsgBox("操作完成！", MsgBoxStyle.Information)
-        Catch ex As Exception
-            MessageBox.Show("更改失败！" & vbCrLf & ex.Message)
-        End Try
+        For_Each_Sp(Sub(Spbh) CNmain.RunSql_Para("update 新商品信息 set [" & cmbdjnew.Text & "]=round([" & cmbdjsou.Text & "]" & Op & "?," & Get_Xsd_lenger(LOA_Str_dj_xsd) & ") where 商品编号=?", CDec(Txt.Text), Spbh))
     End Sub
 
     ''' <summary>商品对应这个会员类别的折扣设为 Zk：没有记录时增加。</summary>
@@ -155,14 +137,7 @@ Partial Public Class FrmDoc_Tool_Chg
             Exit Sub
         End If
         If Check_TextBox_To_ZK(txtchghylb_zk) = False Then txtchghylb_zk.Focus() : Exit Sub
-        Try
-            For ii As Integer = 0 To DGV.Rows.Count - 1
-                Hylb_Zk_Save(DGV.Rows(ii).Cells("商品编号").Value.ToString, cmbhylb.Text, CDec(txtchghylb_zk.Text))
-            Next
-            MsgBox("操作完成！", MsgBoxStyle.Information)
-        Catch ex As Exception
-            MessageBox.Show("更改失败！" & vbCrLf & ex.Message)
-        End Try
+        For_Each_Sp(Sub(Spbh) Hylb_Zk_Save(Spbh, cmbhylb.Text, CDec(txtchghylb_zk.Text)))
     End Sub
 
     ''' <summary>【新会员类别】的折扣 =【原会员类别】的折扣加上录入的值。</summary>
@@ -180,14 +155,6 @@ Partial Public Class FrmDoc_Tool_Chg
             addzk = CDec(txtchghylb_addzk.Text)
         End If
         Dim Sp As New Class_SP
-        Try
-            For ii As Integer = 0 To DGV.Rows.Count - 1
-                Dim Spbh As String = DGV.Rows(ii).Cells("商品编号").Value.ToString
-                Hylb_Zk_Save(Spbh, cmbnewhylb.Text, Sp.SP_Read_HyLB_ZK(Spbh, cmbsouhylb.Text) + addzk)
-            Next
-            MsgBox("操作完成！", MsgBoxStyle.Information)
-        Catch ex As Exception
-            MessageBox.Show("更改失败！" & vbCrLf & ex.Message)
-        End Try
+        For_Each_Sp(Sub(Spbh) Hylb_Zk_Save(Spbh, cmbnewhylb.Text, Sp.SP_Read_HyLB_ZK(Spbh, cmbsouhylb.Text) + addzk))
     End Sub
 End Class

@@ -129,11 +129,7 @@ Partial Public Class Frmjh
 
     ''' <summary>Deletes the selected lines (or the current one) after asking.</summary>
     Private Sub Del_Row()
-        Dim Rows As New List(Of DataGridViewRow)
-        For Each r As DataGridViewRow In DGV.SelectedRows
-            Rows.Add(r)
-        Next
-        If Rows.Count = 0 AndAlso DGV.CurrentRow IsNot Nothing Then Rows.Add(DGV.CurrentRow)
+        Dim Rows As List(Of DataGridViewRow) = Dgv_Chosen_Rows(DGV)
         If Rows.Count = 0 Then Exit Sub
         If MessageBox.Show("您确认要删除选中的 " & Rows.Count & " 行记录吗？", "删除", MessageBoxButtons.YesNo) = DialogResult.No Then Exit Sub
         ' From the bottom up, so the temporary copy's renumbering matches the grid's.
@@ -156,15 +152,7 @@ Partial Public Class Frmjh
 
     ''' <summary>Swaps the current line with the one Stp rows away and keeps the numbering.</summary>
     Private Sub Dgv_Row_Move(ByVal D As DataGridView, ByVal Stp As Integer)
-        If D.CurrentRow Is Nothing Then Exit Sub
-        Dim r As Integer = D.CurrentRow.Index
-        If r + Stp < 0 Or r + Stp > Dt.Rows.Count - 1 Then Exit Sub
-        Dim Col As Integer = D.CurrentCell.ColumnIndex
-        Dim Tmp() As Object = Dt.Rows(r).ItemArray
-        Dt.Rows(r).ItemArray = Dt.Rows(r + Stp).ItemArray
-        Dt.Rows(r + Stp).ItemArray = Tmp
-        Class_Dgv.OC_Dgv_XH_rewrite()
-        D.CurrentCell = D.Rows(r + Stp).Cells(Col)
+        If Not Dgv_Dt_Row_Move(D, Dt, Class_Dgv, Stp) Then Exit Sub
         Re_Creat_ALL(TempSave_Djbh_Rq, Uc_Gys1.Getmc(), cmbck.Text, YwDj_Type.Jh_zsd, TH_Flag, DGV)
     End Sub
 #End Region
@@ -235,12 +223,7 @@ Partial Public Class Frmjh
     End Sub
 
     Private Sub BtnDgvSet_Click(sender As Object, e As EventArgs) Handles BtnDgvSet.Click
-        Dim frmct As New frmDgvMenu(Me, DGV, Me.Name & "." & DGV.Name, DGVCOL_name, Get_DGVCOL_DispFlag)
-        If frmct Is Nothing OrElse frmct.IsDisposed Then Exit Sub
-        frmct.Left = MousePosition.X
-        frmct.Top = MousePosition.Y
-        frmct.ShowDialog()
-        frmct.Dispose()
+        Show_Dgv_Menu(Me, DGV, DGVCOL_name, Get_DGVCOL_DispFlag)
         Check_Qx()
     End Sub
 
@@ -283,17 +266,8 @@ Partial Public Class Frmjh
         If DGV.ReadOnly Or e.RowIndex < 0 Then Exit Sub
         Dim colname As String = DGV.Columns(e.ColumnIndex).Name
         If colname <> "数量" And colname <> "单价" And colname <> "折扣" Then Exit Sub
-        If IsNumeric(e.FormattedValue.ToString) = False Then
-            MsgBox("要求录入数字！", MsgBoxStyle.Information)
-            e.Cancel = True
-            Exit Sub
-        End If
+        If Not Dgv_Num_Input_Ok(e) Then Exit Sub
         Dim V As Decimal = CDec(e.FormattedValue.ToString)
-        If V > MyVal.OC_Max_Val Then
-            MsgBox("录入的值太大！", MsgBoxStyle.Information)
-            e.Cancel = True
-            Exit Sub
-        End If
         With DGV.Rows(e.RowIndex)
             Dim Old_SL As Decimal = .Cells("数量").Value
             Dim Old_Je As Decimal = .Cells("金额").Value
@@ -370,11 +344,7 @@ Partial Public Class Frmjh
             MessageBox.Show("折扣要求录入 0 到 " & LOA_Sng_Zk_Max_Val & " 之间的数字！")
             Exit Sub
         End If
-        Dim Rows As New List(Of DataGridViewRow)
-        For Each r As DataGridViewRow In DGV.SelectedRows
-            Rows.Add(r)
-        Next
-        If Rows.Count = 0 AndAlso DGV.CurrentRow IsNot Nothing Then Rows.Add(DGV.CurrentRow)
+        Dim Rows As List(Of DataGridViewRow) = Dgv_Chosen_Rows(DGV)
         For Each r As DataGridViewRow In Rows
             Dim Old_SL As Decimal = r.Cells("数量").Value
             Dim Old_Je As Decimal = r.Cells("金额").Value

@@ -3,7 +3,7 @@ Option Compare Text
 ''' <summary>
 ''' What the report and search windows laid out in code share: the labelled fields and the row of
 ''' buttons of a find panel, the date pickers' format, the grid filled through Class_SQLRD_DT_DGV
-''' (with its sum row) and the grid's print.
+''' (with its sum row) and the grid's print; and the layout of a list dialog.
 ''' </summary>
 Public Module Mdl_Report_Form
 
@@ -64,5 +64,23 @@ Public Module Mdl_Report_Form
         If fr Is Nothing OrElse fr.IsDisposed Then Exit Sub
         fr.ShowDialog()
         fr.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Lays out a list dialog Frm: the read-only grid Dgv filling it (whole rows, one at a time unless
+    ''' Multi_Select) and the panel Pan of its buttons; Ok_Btn answers Enter, Cancel_Btn Esc.
+    ''' </summary>
+    Public Sub Report_Layout_List(ByVal Frm As Form, ByVal Dgv As DataGridView, ByVal Pan As Panel, ByVal Multi_Select As Boolean, ByVal Ok_Btn As Button, ByVal Cancel_Btn As Button)
+        Dgv.Dock = DockStyle.Fill
+        Dgv.ReadOnly = True
+        Dgv.AllowUserToAddRows = False
+        Dgv.MultiSelect = Multi_Select
+        Dgv.RowHeadersVisible = False
+        Dgv.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        Dgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
+        Frm.Controls.Add(Dgv)
+        Frm.Controls.Add(Pan)
+        Frm.AcceptButton = Ok_Btn
+        Frm.CancelButton = Cancel_Btn
     End Sub
 End Module

@@ -8,7 +8,7 @@ Public Class frmDoc_gysjg
 
     Public Sub New()
         MyBase.New("供应商价格", "供应商:", New Uc_Gys)
-        Uc_Gys1 = Controls.OfType(Of Uc_Gys).First
+        Uc_Gys1 = DirectCast(Dw, Uc_Gys)
         Uc_Gys1.Fill_Val(False, Txtdj)
     End Sub
 

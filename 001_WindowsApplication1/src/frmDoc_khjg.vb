@@ -8,7 +8,7 @@ Public Class frmDoc_khjg
 
     Public Sub New()
         MyBase.New("客户价格", "客户:", New Uc_kh)
-        Uc_kh1 = Controls.OfType(Of Uc_kh).First
+        Uc_kh1 = DirectCast(Dw, Uc_kh)
         Uc_kh1.Fill_Val(False, Txtdj)
     End Sub
 

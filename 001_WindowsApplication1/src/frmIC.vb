@@ -19,29 +19,9 @@ Public Class frmIC
     ''' </summary>
     Public Sub Prn_Dj(ByVal Kh As String, ByVal Czje As Decimal, ByVal Knye As Decimal, ByVal Rq As Date, ByVal Jsfs As String, ByVal Gh As String, ByVal StoreName As String,
                       ByVal PrinterName As String, ByVal Edit_Flag As Boolean, ByVal FrxFilename As String)
-        Try
-            Dim Ds As New DataSet
-            Dim Dt_Com As New DataTable With {.TableName = "公司信息"} : Ds.Tables.Add(Dt_Com)
-            Dim Dt_Hz As New DataTable With {.TableName = "单据汇总"} : Ds.Tables.Add(Dt_Hz)
-            Mdl_prn.Prn_Fill_Gsxx(Dt_Com)
-            For Each V As String() In {New String() {"业务类型", YwDj_Type.ICcz}, New String() {"卡号", Kh}, New String() {"充值金额", Czje.ToString(LOA_Str_dj_xsd)},
-                                       New String() {"充值金额_大写", RMB_DX(Czje)}, New String() {"卡内余额", Knye.ToString(LOA_Str_dj_xsd)}, New String() {"日期", Rq.ToString(OC_format_DateTime)},
-                                       New String() {"结算方式", Jsfs}, New String() {"经手人", Gh}, New String() {"门店名称", StoreName}}
-                Mdl_prn.Dt_Add_ColAndVal_Str(Dt_Hz, V(0), V(1))
-            Next
-            Dim Report As New FastReport.Report
-            Report.RegisterData(Ds)
-            If Edit_Flag Then
-                Report.Load(IIf(IO.Path.GetFileName(FrxFilename) = FrxFilename, Application.StartupPath & "\" & FrxFilename, FrxFilename))
-                Report.Design()
-            Else
-                Report.Load(Application.StartupPath & "\" & LOC_Str_PrnFile_ickcz)
-                Report.PrintSettings.Printer = PrinterName
-                Report.PrintSettings.ShowDialog = (PrinterName = "")
-                Report.Print()
-            End If
-        Catch ex As Exception
-            MessageBox.Show("打印出错" & vbCrLf & ex.Message)
-        End Try
+        Prn_Frx_Dj(LOC_Str_PrnFile_ickcz, PrinterName, Edit_Flag, FrxFilename,
+                   Function() {New String() {"业务类型", YwDj_Type.ICcz}, New String() {"卡号", Kh}, New String() {"充值金额", Czje.ToString(LOA_Str_dj_xsd)},
+                               New String() {"充值金额_大写", RMB_DX(Czje)}, New String() {"卡内余额", Knye.ToString(LOA_Str_dj_xsd)}, New String() {"日期", Rq.ToString(OC_format_DateTime)},
+                               New String() {"结算方式", Jsfs}, New String() {"经手人", Gh}, New String() {"门店名称", StoreName}})
     End Sub
 End Class

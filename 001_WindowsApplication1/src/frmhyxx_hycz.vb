@@ -135,35 +135,17 @@ Public Class frmhyxx_hycz
     ''' with Edit_Flag the template FrxFilename is opened for design instead.
     ''' </summary>
     Public Sub Prn_Dj(ByVal PrinterName As String, ByVal Edit_Flag As Boolean, ByVal FrxFilename As String)
-        Try
-            Dim Ds As New DataSet
-            Dim Dt_Com As New DataTable With {.TableName = "公司信息"} : Ds.Tables.Add(Dt_Com)
-            Dim Dt_Hz As New DataTable With {.TableName = "单据汇总"} : Ds.Tables.Add(Dt_Hz)
-            Mdl_prn.Prn_Fill_Gsxx(Dt_Com)
-            Dim Hy_Info As New Class_hy
-            Hy_Info.HY_Read(txthykh.Text, False)
-            Dim Je As Decimal = OC_DbFiledVal_Ret_DecimalVal(txtczje.Text) + OC_DbFiledVal_Ret_DecimalVal(txtzsje.Text)
-            For Each V As String() In {New String() {"业务类型", YwDj_Type.Hycz}, New String() {"单据编号", Txtdjbh.Text}, New String() {"日期", DTPrq.Value.ToString(OC_format_DateTime)},
-                                       New String() {"会员卡号", txthykh.Text}, New String() {"会员姓名", Hy_Info.Hyxx.Xm}, New String() {"会员类别", Hy_Info.Hyxx.Lb},
-                                       New String() {"充值金额", txtczje.Text}, New String() {"赠送金额", txtzsje.Text}, New String() {"金额", Je.ToString(LOA_Str_dj_xsd)},
-                                       New String() {"卡内余额", Hy_Info.Hyxx.Knye.ToString(LOA_Str_dj_xsd)}, New String() {"卡内余额_大写", RMB_DX(Hy_Info.Hyxx.Knye)},
-                                       New String() {"结算方式", cmbjsfs.Text}, New String() {"经手人", OC_Curr_Gh}, New String() {"门店名称", OC_Curr_StoreName}, New String() {"备注", cmbbz.Text}}
-                Mdl_prn.Dt_Add_ColAndVal_Str(Dt_Hz, V(0), V(1))
-            Next
-            Dim Report As New FastReport.Report
-            Report.RegisterData(Ds)
-            If Edit_Flag Then
-                Report.Load(IIf(IO.Path.GetFileName(FrxFilename) = FrxFilename, Application.StartupPath & "\" & FrxFilename, FrxFilename))
-                Report.Design()
-            Else
-                Report.Load(Application.StartupPath & "\" & LOC_Str_PrnFile_hycz)
-                Report.PrintSettings.Printer = PrinterName
-                Report.PrintSettings.ShowDialog = (PrinterName = "")
-                Report.Print()
-            End If
-        Catch ex As Exception
-            MessageBox.Show("打印出错" & vbCrLf & ex.Message)
-        End Try
+        Prn_Frx_Dj(LOC_Str_PrnFile_hycz, PrinterName, Edit_Flag, FrxFilename,
+                   Function()
+                       Dim Hy_Info As New Class_hy
+                       Hy_Info.HY_Read(txthykh.Text, False)
+                       Dim Je As Decimal = OC_DbFiledVal_Ret_DecimalVal(txtczje.Text) + OC_DbFiledVal_Ret_DecimalVal(txtzsje.Text)
+                       Return {New String() {"业务类型", YwDj_Type.Hycz}, New String() {"单据编号", Txtdjbh.Text}, New String() {"日期", DTPrq.Value.ToString(OC_format_DateTime)},
+                               New String() {"会员卡号", txthykh.Text}, New String() {"会员姓名", Hy_Info.Hyxx.Xm}, New String() {"会员类别", Hy_Info.Hyxx.Lb},
+                               New String() {"充值金额", txtczje.Text}, New String() {"赠送金额", txtzsje.Text}, New String() {"金额", Je.ToString(LOA_Str_dj_xsd)},
+                               New String() {"卡内余额", Hy_Info.Hyxx.Knye.ToString(LOA_Str_dj_xsd)}, New String() {"卡内余额_大写", RMB_DX(Hy_Info.Hyxx.Knye)},
+                               New String() {"结算方式", cmbjsfs.Text}, New String() {"经手人", OC_Curr_Gh}, New String() {"门店名称", OC_Curr_StoreName}, New String() {"备注", cmbbz.Text}}
+                   End Function)
     End Sub
 
     Private Sub BtnPrn_Click(sender As Object, e As EventArgs) Handles BtnPrn.Click

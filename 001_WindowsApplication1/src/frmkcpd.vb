@@ -37,12 +37,7 @@ Public Class frmkcpd
 
     Sub New(ByVal Check_Qx_Flag As Boolean)
         InitializeComponent()
-        If Check_Qx_Flag Then
-            If Not MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx("库存盘点_查看单据", True, "") Then
-                Me.Close()
-                Exit Sub
-            End If
-        End If
+        If Check_Qx_Flag AndAlso Not MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx("库存盘点_查看单据", True, "") Then Me.Close()
     End Sub
 
     Private Sub InitializeComponent()
@@ -168,17 +163,7 @@ Public Class frmkcpd
         Dt.Columns.Add("盘点金额", GetType(Decimal))
         Dt.Columns.Add("盈亏金额", GetType(Decimal))
         Dt.Columns.Add("备注", GetType(String))
-        With Class_Dgv
-            .T_Add_NO = False
-            .T_Dgv = DGV
-            .T_Dt = Dt
-            .T_RowHeadersVisible = True
-            .T_SQLreader = Nothing
-            .T_Sumcol_hjcols = {}
-            .T_Sumcol_Text = ""
-            .T_table_Name = Me.Name & "." & DGV.Name
-            .OC_Dt_To_Dgv()
-        End With
+        Dj_Dt_To_Dgv(Class_Dgv, DGV, Dt, False, Me.Name & "." & DGV.Name, Nothing, Nothing)
         DGV.ReadOnly = False
         For Each Col As DataGridViewColumn In DGV.Columns
             Col.SortMode = DataGridViewColumnSortMode.NotSortable
@@ -403,12 +388,8 @@ Public Class frmkcpd
     End Function
 
     Public Sub Prn_Dj(ByVal Djtype As String, Optional ByVal _PrinterName As String = "", Optional ByVal _Edit_Flag As Boolean = False, Optional ByVal _FrxFilename As String = "")
-        Dim myds As New DataSet
-        Dim dt_Com As New DataTable : dt_Com.TableName = "公司信息" : myds.Tables.Add(dt_Com)
-        Dim dt_HZ As New DataTable : dt_HZ.TableName = "单据汇总" : myds.Tables.Add(dt_HZ)
-        Dim dt_Mx As New DataTable : dt_Mx.TableName = "明细记录" : myds.Tables.Add(dt_Mx)
-
-        Mdl_prn.Prn_Fill_Gsxx(dt_Com)
+        Dim dt_HZ As DataTable = Nothing
+        Dim myds As DataSet = Dj_Prn_DataSet(DGV, dt_HZ)
         Dt_Add_ColAndVal_Str(dt_HZ, "业务类型", Djtype)
         Dt_Add_ColAndVal_Str(dt_HZ, "单据编号", Txtdjbh.Text)
         Dt_Add_ColAndVal_Str(dt_HZ, "制单工号", OC_Curr_Gh)
@@ -423,32 +404,7 @@ Public Class frmkcpd
         Dt_Add_ColAndVal_Str(dt_HZ, "合计金额", txthjje.Text)
         Dt_Add_ColAndVal_Str(dt_HZ, "合计盈亏金额", txthjykje.Text)
         Dt_Add_ColAndVal_Str(dt_HZ, "打印次数", Ywdj_Prn_Flag_read(YwDj_Type.Pd_zsd, Txtdjbh.Text) + 1)
-        Mdl_prn.Prn_Fill_Dgv_To_DataTable(dt_Mx, DGV, True)
-
-        Dim myreport As New FastReport.Report
-        myreport.RegisterData(myds)
-        myreport.PrintSettings.ShowDialog = False
-        If _Edit_Flag Then
-            myreport.Load(_FrxFilename)
-            myreport.Design()
-        Else
-            myreport.Load(Application.StartupPath & "\" & LOC_Str_PrnFile_pd)
-            If _PrinterName = "" Then
-                Dim FRM As New frmprndj(DGV, LOC_Str_PrnFile_pd, Djtype)
-                If FRM.ShowDialog <> DialogResult.OK Then Exit Sub
-                myreport.Load(Application.StartupPath & "\" & FRM.cmbprnfilename.Text)
-                myreport.PrintSettings.Printer = FRM.CmbPrinter.Text
-                myreport.PrintSettings.Copies = FRM.NUDcopierNum.Value
-                If FRM.Pre_Flag Then
-                    myreport.Show(True)
-                    Exit Sub
-                End If
-            Else
-                myreport.PrintSettings.Printer = _PrinterName
-            End If
-            Ywdj_Prn_Flag_Set(YwDj_Type.Pd_zsd, Txtdjbh.Text)
-            myreport.Print()
-        End If
+        Dj_Prn_Report(myds, DGV, LOC_Str_PrnFile_pd, Djtype, YwDj_Type.Pd_zsd, Txtdjbh.Text, _PrinterName, _Edit_Flag, _FrxFilename)
     End Sub
 
     Private Sub BtnPrn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnPrn.Click

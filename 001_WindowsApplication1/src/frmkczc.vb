@@ -34,12 +34,7 @@ Public Class frmkczc
 
     Public Sub New(ByVal Check_Qx_Flag As Boolean)
         InitializeComponent()
-        If Check_Qx_Flag Then
-            If Not OC_Check_Ygqx("库存转仓_查看单据", True, "") Then
-                Me.Close()
-                Exit Sub
-            End If
-        End If
+        If Check_Qx_Flag AndAlso Not OC_Check_Ygqx("库存转仓_查看单据", True, "") Then Me.Close()
     End Sub
 
     Private Sub InitializeComponent()
@@ -246,6 +241,23 @@ Public Class frmkczc
         Return True
     End Function
 
+    ''' <summary>The totals of the lines: Hjsl their quantity, Hjje their cost (成本单价 × 数量).</summary>
+    Private Shared Sub Lines_Hj(ByVal Dt As DataTable, ByRef Hjsl As Decimal, ByRef Hjje As Decimal)
+        Hjsl = Dt.Compute("sum(数量)", "")
+        Hjje = 0
+        For Each R As DataRow In Dt.Rows
+            Hjje += R("成本单价") * R("数量")
+        Next
+    End Sub
+
+    ''' <summary>Opens a save's transaction and takes the next number of DjType; without one it throws, and the caller rolls back.</summary>
+    Private Shared Function Begin_Save(ByVal DjType As String) As String
+        CNmain.BeginTransaction()
+        Dim Djbh As String = MyDJBH.Mdl_单据编号.GetORSet_New_Djbh(DjType, True, True)
+        If Djbh = "" Then Throw New Exception("取单据编号失败！")
+        Return Djbh
+    End Function
+
     ''' <summary>
     ''' Saves a formal transfer (转仓单) under a new number and gives the number, "" on failure. With
     ''' Rec_Flag the receiving warehouse has it at once: every line is received in full and the stock
@@ -256,16 +268,11 @@ Public Class frmkczc
                                         ByVal Dt As DataTable, ByVal Rec_Flag As Boolean, ByVal Gh As String, ByVal StoreName As String, ByVal Jqbh As String, Optional ByVal Ydd_Djbh As String = "") As String
         Dim Sp As New Class_SP
         Dim Shsj As String = Now.ToString(OC_format_DateTime)
-        Dim Hjsl As Decimal = Dt.Compute("sum(数量)", "")
-        Dim Hjje As Decimal = 0
-        For Each R As DataRow In Dt.Rows
-            Hjje += R("成本单价") * R("数量")
-        Next
+        Dim Hjsl, Hjje As Decimal
+        Lines_Hj(Dt, Hjsl, Hjje)
         Dim Djbh As String = ""
         Try
-            CNmain.BeginTransaction()
-            Djbh = MyDJBH.Mdl_单据编号.GetORSet_New_Djbh(YwDj_Type.Zc_zsd, True, True)
-            If Djbh = "" Then Throw New Exception("取单据编号失败！")
+            Djbh = Begin_Save(YwDj_Type.Zc_zsd)
             For Each R As DataRow In Dt.Rows
                 Dim Recsl As Decimal = IIf(Rec_Flag, R("数量"), 0D)
                 CNmain.RunSql_Para_Insert("转仓单", "单据编号,日期,审核时间,转出仓库,转入仓库,合计数量,合计金额,合计接收数,合计拒收数,商品编号,成本单价,数量,成本金额,接收数量,接收时间,接收备注,接收拒收工号,拒收数量,拒收时间,拒收原因,备注,单据备注,工号,门店名称,机器编号,作废",
@@ -296,16 +303,11 @@ Public Class frmkczc
     Private Sub BtnSave_temp_Click(sender As Object, e As EventArgs) Handles BtnSave_temp.Click
         Dim Dt As DataTable = Lines()
         If Not Zcd_Check(cmbckout.Text, cmbckin.Text, Dt, False) Then Exit Sub
-        Dim Hjsl As Decimal = Dt.Compute("sum(数量)", "")
-        Dim Hjje As Decimal = 0
-        For Each R As DataRow In Dt.Rows
-            Hjje += R("成本单价") * R("数量")
-        Next
+        Dim Hjsl, Hjje As Decimal
+        Lines_Hj(Dt, Hjsl, Hjje)
         Dim Djbh As String = ""
         Try
-            CNmain.BeginTransaction()
-            Djbh = MyDJBH.Mdl_单据编号.GetORSet_New_Djbh(YwDj_Type.Zc_ydd, True, True)
-            If Djbh = "" Then Throw New Exception("取单据编号失败！")
+            Djbh = Begin_Save(YwDj_Type.Zc_ydd)
             For Each R As DataRow In Dt.Rows
                 CNmain.RunSql_Para_Insert("转仓待审核单", "单据编号,日期,转出仓库,转入仓库,合计数量,合计金额,商品编号,成本单价,数量,成本金额,备注,单据备注,工号,门店名称,机器编号",
                                           Djbh, DTPrq.Value.ToString(OC_format_DateTime), cmbckout.Text, cmbckin.Text, Hjsl, Hjje, R("商品编号"), R("成本单价"), R("数量"), R("成本单价") * R("数量"),
@@ -343,11 +345,8 @@ Public Class frmkczc
 
     ''' <summary>Prints the document with the transfer template; with _Edit_Flag the template opens in the designer instead.</summary>
     Public Sub Prn_Dj(ByVal Djtype As String, Optional ByVal _PrinterName As String = "", Optional ByVal _Edit_Flag As Boolean = False, Optional ByVal _FrxFilename As String = "")
-        Dim myds As New DataSet
-        Dim dt_Com As New DataTable : dt_Com.TableName = "公司信息" : myds.Tables.Add(dt_Com)
-        Dim dt_HZ As New DataTable : dt_HZ.TableName = "单据汇总" : myds.Tables.Add(dt_HZ)
-        Dim dt_Mx As New DataTable : dt_Mx.TableName = "明细记录" : myds.Tables.Add(dt_Mx)
-        Mdl_prn.Prn_Fill_Gsxx(dt_Com)
+        Dim dt_HZ As DataTable = Nothing
+        Dim myds As DataSet = Dj_Prn_DataSet(DGV, dt_HZ)
         Dt_Add_ColAndVal_Str(dt_HZ, "业务类型", Djtype)
         Dt_Add_ColAndVal_Str(dt_HZ, "单据编号", Txtdjbh.Text)
         Dt_Add_ColAndVal_Str(dt_HZ, "转出仓库", cmbckout.Text)
@@ -359,31 +358,7 @@ Public Class frmkczc
         Dt_Add_ColAndVal_Str(dt_HZ, "制单日期时间", DTPrq.Value.ToString(OC_format_DateTime))
         Dt_Add_ColAndVal_Str(dt_HZ, "单据备注", cmbdjbz.Text)
         Dt_Add_ColAndVal_Str(dt_HZ, "合计", lbhj.Text)
-        Mdl_prn.Prn_Fill_Dgv_To_DataTable(dt_Mx, DGV, True)
-        Dim myreport As New FastReport.Report
-        myreport.RegisterData(myds)
-        myreport.PrintSettings.ShowDialog = False
-        If _Edit_Flag Then
-            myreport.Load(_FrxFilename)
-            myreport.Design()
-            Exit Sub
-        End If
-        myreport.Load(Application.StartupPath & "\" & LOC_Str_PrnFile_zc)
-        If _PrinterName = "" Then
-            Dim FRM As New frmprndj(DGV, LOC_Str_PrnFile_zc, Djtype)
-            If FRM.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
-            myreport.Load(Application.StartupPath & "\" & FRM.cmbprnfilename.Text)
-            myreport.PrintSettings.Printer = FRM.CmbPrinter.Text
-            myreport.PrintSettings.Copies = FRM.NUDcopierNum.Value
-            If FRM.Pre_Flag Then
-                myreport.Show(True)
-                Exit Sub
-            End If
-        Else
-            myreport.PrintSettings.Printer = _PrinterName
-        End If
-        Ywdj_Prn_Flag_Set(YwDj_Type.Zc_zsd, Txtdjbh.Text)
-        myreport.Print()
+        Dj_Prn_Report(myds, DGV, LOC_Str_PrnFile_zc, Djtype, YwDj_Type.Zc_zsd, Txtdjbh.Text, _PrinterName, _Edit_Flag, _FrxFilename)
     End Sub
 #End Region
 End Class

@@ -5,28 +5,19 @@ Option Compare Text
 ''' values, or all of the quantity accepted when nothing was entered yet.
 ''' </summary>
 Public Class frmkczc_input_recsl_jssl
-    Inherits System.Windows.Forms.Form
+    Inherits frmkczc_input_dlg
 
-    Friend WithEvents lbspxx As New Label With {.AutoSize = True, .Location = New Point(12, 12)}
     Friend WithEvents txtrecsl As New TextBox With {.Location = New Point(90, 40), .Width = 90}
     Friend WithEvents dtprecsj As New DateTimePicker With {.Location = New Point(190, 40), .Width = 150}
     Friend WithEvents cmbrecbz As New ComboBox With {.Location = New Point(350, 40), .Width = 150}
     Friend WithEvents txtnojssl As New TextBox With {.Location = New Point(90, 72), .Width = 90}
     Friend WithEvents dtpnojssj As New DateTimePicker With {.Location = New Point(190, 72), .Width = 150}
     Friend WithEvents cmbnojsbz As New ComboBox With {.Location = New Point(350, 72), .Width = 150}
-    Friend WithEvents btnok As New Button With {.Text = "确定", .Location = New Point(330, 108), .Width = 75}
-    Friend WithEvents btncancel As New Button With {.Text = "取消", .Location = New Point(420, 108), .Width = 75, .DialogResult = DialogResult.Cancel}
 
     Public Sub New(ByVal Djbh As String, ByVal Spbh As String)
-        Me.Text = "填写接收与拒收数量"
-        Me.FormBorderStyle = FormBorderStyle.FixedDialog
-        Me.StartPosition = FormStartPosition.CenterParent
-        Me.MaximizeBox = False : Me.MinimizeBox = False
-        Me.ClientSize = New Size(515, 145)
-        Me.Controls.AddRange({lbspxx, New Label With {.Text = "接收数量:", .AutoSize = True, .Location = New Point(12, 43)}, txtrecsl, dtprecsj, cmbrecbz,
-                              New Label With {.Text = "拒收数量:", .AutoSize = True, .Location = New Point(12, 75)}, txtnojssl, dtpnojssj, cmbnojsbz, btnok, btncancel})
-        Me.AcceptButton = btnok
-        Me.CancelButton = btncancel
+        Init_Dlg("填写接收与拒收数量", New Size(515, 145), New Point(330, 108),
+                 {New Label With {.Text = "接收数量:", .AutoSize = True, .Location = New Point(12, 43)}, txtrecsl, dtprecsj, cmbrecbz,
+                  New Label With {.Text = "拒收数量:", .AutoSize = True, .Location = New Point(12, 75)}, txtnojssl, dtpnojssj, cmbnojsbz}, {txtrecsl, txtnojssl})
         For Each Dtp As DateTimePicker In {dtprecsj, dtpnojssj}
             Dtp.Format = DateTimePickerFormat.Custom
             Dtp.CustomFormat = "yyyy-MM-dd HH:mm:ss"
@@ -48,13 +39,5 @@ Public Class frmkczc_input_recsl_jssl
         End If
         txtrecsl.Text = Recsl.ToString(OC_format_Num)
         txtnojssl.Text = Nojssl.ToString(OC_format_Num)
-    End Sub
-
-    Private Sub btnok_Click(sender As Object, e As EventArgs) Handles btnok.Click
-        If Not IsNumeric(txtrecsl.Text) Or Not IsNumeric(txtnojssl.Text) Then
-            MsgBox("请录入正确的数量！")
-            Exit Sub
-        End If
-        DialogResult = DialogResult.OK
     End Sub
 End Class

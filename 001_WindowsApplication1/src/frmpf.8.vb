@@ -68,19 +68,7 @@ Partial Public Class frmpf
         For I As Integer = 0 To DGVCOL_name.GetUpperBound(0)
             Dt.Columns.Add(DGVCOL_name(I), DGVCOL_Type(I))
         Next
-        With Class_Dgv
-            .T_Add_NO = True
-            .T_Dgv = DGV
-            .T_Dt = Dt
-            .T_RowHeadersVisible = True
-            .T_SQLreader = Nothing
-            .T_Sumcol_hjcols = {}
-            .T_Sumcol_Text = ""
-            .T_table_Name = Me.Name & "." & DGV.Name
-            .T_DGVCOL_name = Get_DGVCOL_Name
-            .T_DGVCOL_DispFlag = Get_DGVCOL_DispFlag
-            .OC_Dt_To_Dgv()
-        End With
+        Dj_Dt_To_Dgv(Class_Dgv, DGV, Dt, True, Me.Name & "." & DGV.Name, Get_DGVCOL_Name, Get_DGVCOL_DispFlag)
         DGV.ReadOnly = False
         For J As Integer = 0 To DGV.Columns.Count - 1
             DGV.Columns(J).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -254,11 +242,7 @@ Partial Public Class frmpf
 
     Private Sub Del_Row()
         If DGV.Rows.Count = 0 Then Exit Sub
-        Dim Rows As New List(Of DataGridViewRow)
-        For Each r As DataGridViewRow In DGV.SelectedRows
-            Rows.Add(r)
-        Next
-        If Rows.Count = 0 AndAlso DGV.CurrentRow IsNot Nothing Then Rows.Add(DGV.CurrentRow)
+        Dim Rows As List(Of DataGridViewRow) = Dgv_Chosen_Rows(DGV)
         If Rows.Count = 0 Then Exit Sub
         If MessageBox.Show("您确认要删除选中的 " & Rows.Count & " 行记录吗？", "删除", MessageBoxButtons.YesNo) = DialogResult.No Then Exit Sub
         For Each r As DataGridViewRow In Rows
@@ -270,15 +254,7 @@ Partial Public Class frmpf
     End Sub
 
     Private Sub Dgv_Row_Move(ByVal Stp As Integer)
-        If DGV.CurrentRow Is Nothing Then Exit Sub
-        Dim r As Integer = DGV.CurrentRow.Index
-        If r + Stp < 0 Or r + Stp > Dt.Rows.Count - 1 Then Exit Sub
-        Dim Col As Integer = DGV.CurrentCell.ColumnIndex
-        Dim Tmp() As Object = Dt.Rows(r).ItemArray
-        Dt.Rows(r).ItemArray = Dt.Rows(r + Stp).ItemArray
-        Dt.Rows(r + Stp).ItemArray = Tmp
-        Class_Dgv.OC_Dgv_XH_rewrite()
-        DGV.CurrentCell = DGV.Rows(r + Stp).Cells(Col)
+        Dgv_Dt_Row_Move(DGV, Dt, Class_Dgv, Stp)
     End Sub
 #End Region
 
@@ -434,11 +410,7 @@ Partial Public Class frmpf
             MessageBox.Show("折扣要求录入大于等于0的数字！")
             Exit Sub
         End If
-        Dim Rows As New List(Of DataGridViewRow)
-        For Each r As DataGridViewRow In DGV.SelectedRows
-            Rows.Add(r)
-        Next
-        If Rows.Count = 0 AndAlso DGV.CurrentRow IsNot Nothing Then Rows.Add(DGV.CurrentRow)
+        Dim Rows As List(Of DataGridViewRow) = Dgv_Chosen_Rows(DGV)
         For Each r As DataGridViewRow In Rows
             r.Cells("折扣").Value = CDec(s)
             r.Cells("金额").Value = r.Cells("数量").Value * r.Cells("单价").Value * r.Cells("折扣").Value
@@ -547,12 +519,7 @@ Partial Public Class frmpf
     End Sub
 
     Private Sub BtnDgvSet_Click(sender As Object, e As EventArgs) Handles BtnDgvSet.Click
-        Dim frmct As New frmDgvMenu(Me, DGV, Me.Name & "." & DGV.Name, DGVCOL_name, Get_DGVCOL_DispFlag)
-        If frmct Is Nothing OrElse frmct.IsDisposed Then Exit Sub
-        frmct.Left = MousePosition.X
-        frmct.Top = MousePosition.Y
-        frmct.ShowDialog()
-        frmct.Dispose()
+        Show_Dgv_Menu(Me, DGV, DGVCOL_name, Get_DGVCOL_DispFlag)
         Check_Qx()
     End Sub
 
@@ -561,16 +528,7 @@ Partial Public Class frmpf
         If DGV.ReadOnly Or DGV.IsCurrentCellDirty = False Then Exit Sub
         Dim colname As String = DGV.Columns(e.ColumnIndex).Name
         If colname <> "数量" And colname <> "单价" And colname <> "折扣" Then Exit Sub
-        If IsNumeric(e.FormattedValue.ToString) = False Then
-            MsgBox("要求录入数字！", MsgBoxStyle.Information)
-            e.Cancel = True
-            Exit Sub
-        End If
-        If CDec(e.FormattedValue.ToString) > OC_Max_Val Then
-            MsgBox("录入的值太大！", MsgBoxStyle.Information)
-            e.Cancel = True
-            Exit Sub
-        End If
+        If Not Dgv_Num_Input_Ok(e) Then Exit Sub
         With DGV.Rows(e.RowIndex)
             Dim Old_SL As Decimal = .Cells("数量").Value
             Dim Old_Je As Decimal = .Cells("金额").Value

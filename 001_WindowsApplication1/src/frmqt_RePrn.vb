@@ -22,16 +22,7 @@ Public Class frmqt_RePrn
         btnok.Text = "打印" : btnok.SetBounds(510, 8, 80, 28)
         btncancel.Text = "取消" : btncancel.SetBounds(600, 8, 80, 28) : btncancel.DialogResult = DialogResult.Cancel
         Pan.Controls.AddRange(New Control() {btnok, btncancel})
-        DGV.Dock = DockStyle.Fill
-        DGV.ReadOnly = True
-        DGV.AllowUserToAddRows = False
-        DGV.RowHeadersVisible = False
-        DGV.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        DGV.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
-        Me.Controls.Add(DGV)
-        Me.Controls.Add(Pan)
-        Me.AcceptButton = btnok
-        Me.CancelButton = btncancel
+        Report_Layout_List(Me, DGV, Pan, True, btnok, btncancel)
         AddHandler Me.Load, AddressOf Load_List
     End Sub
 

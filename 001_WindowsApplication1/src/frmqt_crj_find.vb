@@ -5,54 +5,26 @@ Option Compare Text
 ''' period, of one kind, store and machine, with their sum.
 ''' </summary>
 Public Class frmqt_crj_find
-    Inherits Form
+    Inherits frmreport_Find_Base
 
-    Friend DTPrq1 As New DateTimePicker
-    Friend DTPrq2 As New DateTimePicker
     Friend cmbdjlx As New ComboBox
     Friend cmbStoreName As New ComboBox
     Friend txtjqbh As New TextBox
-    Friend WithEvents BtnFind As New Button
     Friend WithEvents BtnPrn As New Button
-    Friend WithEvents Btnclose As New Button
-    Friend DGV As New DataGridView
-    Dim Class_Dgv As New Class_SQLRD_DT_DGV
 
     Public Sub New()
-        Me.Name = "frmqt_crj_find"
-        Me.Text = "出入金记录查询"
-        Me.Size = New Size(900, 560)
-        Me.StartPosition = FormStartPosition.CenterScreen
-        Dim Pan As New Panel With {.Dock = DockStyle.Top, .Height = 72}
-        Report_Add_Field(Pan, "起始时间:", DTPrq1, 8, 8, 150)
-        Report_Add_Field(Pan, "终止时间:", DTPrq2, 240, 8, 150)
+        Init_Layout("frmqt_crj_find", "出入金记录查询", 900, Today.AddDays(1).AddSeconds(-1), AddressOf Find_Crj)
         Report_Add_Field(Pan, "类型:", cmbdjlx, 472, 8, 110)
         Report_Add_Field(Pan, "门店:", cmbStoreName, 8, 40, 150)
         Report_Add_Field(Pan, "机器编号:", txtjqbh, 240, 40, 80)
         Report_Add_Buttons(Pan, 480, 38, BtnFind, BtnPrn, Btnclose)
-        BtnFind.Text = "查询" : BtnPrn.Text = "打印" : Btnclose.Text = "关闭"
-        Report_Format_Dates(DTPrq1, DTPrq2)
-        DTPrq1.Value = Today
-        DTPrq2.Value = Today.AddDays(1).AddSeconds(-1)
+        BtnPrn.Text = "打印"
         cmbdjlx.DropDownStyle = ComboBoxStyle.DropDownList
         cmbdjlx.Items.AddRange({"所有类型", YwDj_Type.Cj, YwDj_Type.Rj, YwDj_Type.Lsd, YwDj_Type.Lsthd})
         cmbdjlx.SelectedIndex = 0
         Fill_StoreName(cmbStoreName, True, True, True)
         txtjqbh.Text = OC_Curr_jqbh
-        DGV.Name = "DGV" : DGV.Dock = DockStyle.Fill
-        DGV.AllowUserToAddRows = False
-        DGV.ReadOnly = True
-        Me.Controls.Add(DGV)
-        Me.Controls.Add(Pan)
         Me.AcceptButton = BtnFind
-    End Sub
-
-    Private Sub me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        Find_Crj()
-    End Sub
-
-    Private Sub BtnFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnFind.Click
-        Find_Crj()
     End Sub
 
     Public Sub Find_Crj()
@@ -72,9 +44,5 @@ Public Class frmqt_crj_find
 
     Private Sub BtnPrn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnPrn.Click
         Report_Prn_Dgv(Me, DGV, "出入金记录", DTPrq1, DTPrq2)
-    End Sub
-
-    Private Sub Btnclose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btnclose.Click
-        Me.Close()
     End Sub
 End Class

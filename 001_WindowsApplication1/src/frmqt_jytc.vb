@@ -22,17 +22,7 @@ Public Class frmqt_jytc
         btndel.Text = "删除" : btndel.SetBounds(570, 8, 80, 28)
         btncancel.Text = "取消" : btncancel.SetBounds(660, 8, 80, 28) : btncancel.DialogResult = DialogResult.Cancel
         Pan.Controls.AddRange(New Control() {btnok, btndel, btncancel})
-        DGV.Dock = DockStyle.Fill
-        DGV.ReadOnly = True
-        DGV.AllowUserToAddRows = False
-        DGV.MultiSelect = False
-        DGV.RowHeadersVisible = False
-        DGV.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        DGV.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
-        Me.Controls.Add(DGV)
-        Me.Controls.Add(Pan)
-        Me.AcceptButton = btnok
-        Me.CancelButton = btncancel
+        Report_Layout_List(Me, DGV, Pan, False, btnok, btncancel)
         AddHandler DGV.CellDoubleClick, Sub(s, e) If e.RowIndex >= 0 Then btnok.PerformClick()
         AddHandler Me.Load, AddressOf Load_List
     End Sub

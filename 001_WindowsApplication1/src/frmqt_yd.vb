@@ -25,17 +25,7 @@ Public Class frmqt_yd
         btnqd.Text = "取单" : btnqd.SetBounds(500, 8, 80, 28)
         btnclose.Text = "关闭" : btnclose.SetBounds(590, 8, 80, 28) : btnclose.DialogResult = DialogResult.Cancel
         Pan.Controls.AddRange(New Control() {txtfind, chkall, btnfind, btnqd, btnclose})
-        DGV.Dock = DockStyle.Fill
-        DGV.ReadOnly = True
-        DGV.AllowUserToAddRows = False
-        DGV.MultiSelect = False
-        DGV.RowHeadersVisible = False
-        DGV.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        DGV.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
-        Me.Controls.Add(DGV)
-        Me.Controls.Add(Pan)
-        Me.AcceptButton = btnfind
-        Me.CancelButton = btnclose
+        Report_Layout_List(Me, DGV, Pan, False, btnfind, btnclose)
         AddHandler Me.Load, Sub() btnfind.PerformClick()
     End Sub
 

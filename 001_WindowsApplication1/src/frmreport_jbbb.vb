@@ -7,55 +7,27 @@ Option Compare Text
 ''' Cur_Gh_Flag limits it to the employee signed in.
 ''' </summary>
 Public Class frmreport_jbbb
-    Inherits Form
+    Inherits frmreport_Find_Base
 
-    Friend DTPrq1 As New DateTimePicker
-    Friend DTPrq2 As New DateTimePicker
     Friend cmbgh As New ComboBox
     Friend txtjqbh As New TextBox
     Friend lbhz As New Label
-    Friend WithEvents BtnFind As New Button
     Friend WithEvents BtnPrn As New Button
-    Friend WithEvents Btnclose As New Button
-    Friend DGV As New DataGridView
-    Dim Class_Dgv As New Class_SQLRD_DT_DGV
     ''' <summary>The summary lines (项目, 值) that lbhz shows and the print's 汇总 holds.</summary>
     Dim Hz As New List(Of KeyValuePair(Of String, String))
 
     Public Sub New(ByVal Cur_Gh_Flag As Boolean)
-        Me.Name = "frmreport_jbbb"
-        Me.Text = "交班报表"
-        Me.Size = New Size(760, 560)
-        Me.StartPosition = FormStartPosition.CenterScreen
-        Dim Pan As New Panel With {.Dock = DockStyle.Top, .Height = 72}
-        Report_Add_Field(Pan, "起始时间:", DTPrq1, 8, 8, 150)
-        Report_Add_Field(Pan, "终止时间:", DTPrq2, 240, 8, 150)
+        Init_Layout("frmreport_jbbb", "交班报表", 760, Now, AddressOf Find_Jb)
         Report_Add_Field(Pan, "工号:", cmbgh, 8, 40, 100)
         Report_Add_Field(Pan, "机器编号:", txtjqbh, 190, 40, 80)
         Report_Add_Buttons(Pan, 360, 38, BtnFind, BtnPrn, Btnclose)
-        BtnFind.Text = "查询" : BtnPrn.Text = "打印" : Btnclose.Text = "关闭"
-        Report_Format_Dates(DTPrq1, DTPrq2)
-        DTPrq1.Value = Today
-        DTPrq2.Value = Now
+        BtnPrn.Text = "打印"
         Report_Fill_Gh(cmbgh)
         cmbgh.Text = OC_Curr_Gh
         cmbgh.Enabled = Not Cur_Gh_Flag
         txtjqbh.Text = OC_Curr_jqbh
         lbhz.Dock = DockStyle.Bottom : lbhz.Height = 110 : lbhz.Font = New Font(Me.Font.FontFamily, 11)
-        DGV.Name = "DGV" : DGV.Dock = DockStyle.Fill
-        DGV.AllowUserToAddRows = False
-        DGV.ReadOnly = True
-        Me.Controls.Add(DGV)
         Me.Controls.Add(lbhz)
-        Me.Controls.Add(Pan)
-    End Sub
-
-    Private Sub me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        Find_Jb()
-    End Sub
-
-    Private Sub BtnFind_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnFind.Click
-        Find_Jb()
     End Sub
 
     ''' <summary>The where clause (and its values) of the employee, machine and period chosen.</summary>
@@ -128,9 +100,5 @@ Public Class frmreport_jbbb
         Catch ex As Exception
             MessageBox.Show("打印交班报表失败！" & vbCrLf & ex.Message)
         End Try
-    End Sub
-
-    Private Sub Btnclose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btnclose.Click
-        Me.Close()
     End Sub
 End Class

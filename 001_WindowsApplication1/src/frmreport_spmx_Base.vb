@@ -66,6 +66,15 @@ Public Class frmreport_spmx_Base
         Me.Controls.Add(Pan_btn)
     End Sub
 
+    ''' <summary>Closes the form when the employee lacks the right Qx_Name, else fills the product filter.</summary>
+    Protected Sub Check_Qx(ByVal Qx_Name As String)
+        If MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx(Qx_Name, True, "") = False Then
+            Me.Close()
+        Else
+            Fill_Uc_Find_windows_Sp(UC_find_windows_sp1)
+        End If
+    End Sub
+
     Private Sub me_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Find_SP_Window_FLag_SetAndRet = Find_SP_Window_FLag
     End Sub

@@ -21,11 +21,7 @@ Public Class frmreport_spxsmxb
 
     Public Sub New()
         InitializeComponent()
-        If MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx("报表_商品销售汇总表\明细表", True, "") = False Then
-            Me.Close()
-        Else
-            Fill_Uc_Find_windows_Sp(UC_find_windows_sp1)
-        End If
+        Check_Qx("报表_商品销售汇总表\明细表")
     End Sub
 
     Private Sub InitializeComponent()

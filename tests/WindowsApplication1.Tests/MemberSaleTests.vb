@@ -6,10 +6,6 @@ Option Compare Text
 ''' and the refusals the jobs rest on (a stopped or unknown card, no IC card reader).
 ''' </summary>
 Public Class MemberSaleTests
-    Private Shared Function Scalar(ByVal Sql As String, ByVal ParamArray Vals() As Object) As Decimal
-        Return CDec(CNmain.RunSql_Para_Scalar(Sql, Vals))
-    End Function
-
     ''' <summary>A fresh database: SP1 (retail 12.5, member 10, 30 points to redeem) and member H1 (金卡).</summary>
     Private Shared Sub New_Db()
         Open_Dbs()
@@ -24,17 +20,13 @@ Public Class MemberSaleTests
 
     ''' <summary>The POS with member Hykh entered through 会员卡 (frmhyxx_GetHykh) and SP1 ×2 scanned.</summary>
     Private Shared Function Member_Sale(ByVal Hykh As String) As frmqt
-        Dim F As New frmqt(True)
-        F.Show()
-        Application.DoEvents()
+        Dim F As frmqt = Open_Qt()
         Using D As New Dialogs With {.Fill = Sub(w)
                                                  If TypeOf w Is frmhyxx_GetHykh Then CType(w, frmhyxx_GetHykh).txthykh.Text = Hykh : CType(w, frmhyxx_GetHykh).btnok.PerformClick()
                                              End Sub}
             F.btnhyk.PerformClick()
         End Using
-        F.txtsl.Text = "2"
-        F.txtbhtm.Text = "SP1"
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.txtbhtm, {New KeyEventArgs(Keys.Enter)})
+        Scan(F, "SP1", "2")
         Return F
     End Function
 
@@ -60,9 +52,7 @@ Public Class MemberSaleTests
                      End Sub
             F.BtnJs_Cash.PerformClick()
         End Using
-        Close_Window_Prompt_Flag = False
-        F.Close()
-        Close_Window_Prompt_Flag = True
+        Close_Qt(F)
     End Sub
 
     <Fact>

@@ -5,10 +5,6 @@ Option Compare Text
 ''' 累计金额 rounding), parking a sale and taking it back, and the whole-sale discount.
 ''' </summary>
 Public Class PosDialogTests
-    Private Shared Function Scalar(ByVal Sql As String) As Decimal
-        Return CDec(CNmain.RunSql_Para_Scalar(Sql))
-    End Function
-
     ''' <summary>A fresh database with SP1 at Lsj1 and SP2 at 8 (lowest retail price 7), the POS open and SP1 ×2, SP2 ×1 entered.</summary>
     Private Shared Function Open_Qt(ByVal Lsj1 As Decimal) As frmqt
         Open_Dbs()
@@ -17,41 +13,18 @@ Public Class PosDialogTests
             CNmain.RunSql_Para_Insert("新商品信息", "商品编号,商品名称,单位,零售价,零售折扣,最低零售价,成本单价,数量,删除,停用", Sp.Bh, Sp.Bh, "个", Sp.Lsj, 1D, Sp.Zd, 5D, 100D, False, False)
             CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", Sp.Bh, "主仓库", 100D)
         Next
-        Dim F As New frmqt(True)
-        F.Show()
-        Application.DoEvents()
-        For Each Line In {New With {.Bh = "SP1", .Sl = "2"}, New With {.Bh = "SP2", .Sl = "1"}}
-            F.txtsl.Text = Line.Sl
-            F.txtbhtm.Text = Line.Bh
-            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.txtbhtm, {New KeyEventArgs(Keys.Enter)})
-        Next
+        Dim F As frmqt = Test_Helpers.Open_Qt()
+        Scan(F, "SP1", "2")
+        Scan(F, "SP2", "1")
         Return F
     End Function
-
-    Private Shared Sub Close_Qt(ByVal F As frmqt)
-        Close_Window_Prompt_Flag = False
-        F.Close()
-        Close_Window_Prompt_Flag = True
-    End Sub
 
     ''' <summary>
     ''' Presses 结算 and pays Ssje in cash (clicked once the timer's turn is over, so that a refusal
     ''' can be answered); the settle dialog still open after that is cancelled, the others are answered OK.
     ''' </summary>
     Private Shared Function Settle(ByVal F As frmqt, ByVal Ssje As String) As List(Of String)
-        Dim Paid As Boolean = False
-        Using D As New Dialogs
-            D.Fill = Sub(w)
-                         D.Answer = DialogResult.OK
-                         If TypeOf w Is frmqt_jywc Then
-                             D.Answer = If(Paid, DialogResult.Cancel, DialogResult.None)
-                             If Not Paid Then CType(w, frmqt_jywc).txtje1.Text = Ssje : w.BeginInvoke(New MethodInvoker(AddressOf CType(w, frmqt_jywc).btnok.PerformClick))
-                             Paid = True
-                         End If
-                     End Sub
-            F.BtnJs_Cash.PerformClick()
-            Return D.Seen
-        End Using
+        Return Enter_Once(Of frmqt_jywc)(F.BtnJs_Cash, Sub(w) w.txtje1.Text = Ssje, Function(w) w.btnok)
     End Function
 
     <Fact>

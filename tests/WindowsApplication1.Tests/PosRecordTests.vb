@@ -10,39 +10,19 @@ Public Class PosRecordTests
         Return CNmain.RunSql_Para_Scalar(Sql, Vals)
     End Function
 
+    ''' <summary>A fresh database, the POS open.</summary>
     Private Shared Function Open_Qt() As frmqt
         Open_Dbs()
         OC_Curr_Gh = "0001"
-        Dim F As New frmqt(True)
-        F.Show()
-        Application.DoEvents()
-        Return F
+        Return Test_Helpers.Open_Qt()
     End Function
-
-    Private Shared Sub Close_Qt(ByVal F As frmqt)
-        Close_Window_Prompt_Flag = False
-        F.Close()
-        Close_Window_Prompt_Flag = True
-    End Sub
 
     ''' <summary>
     ''' Presses Btn and enters Je in the cash dialog (clicked once the timer's turn is over, so that
     ''' a refusal can be answered); the dialog still open after that is cancelled.
     ''' </summary>
     Private Shared Function Crj(ByVal Btn As Button, ByVal Je As String) As List(Of String)
-        Dim Entered As Boolean = False
-        Using D As New Dialogs
-            D.Fill = Sub(w)
-                         D.Answer = DialogResult.OK
-                         If TypeOf w Is frmqt_crj Then
-                             D.Answer = If(Entered, DialogResult.Cancel, DialogResult.None)
-                             If Not Entered Then CType(w, frmqt_crj).txtje.Text = Je : w.BeginInvoke(New MethodInvoker(AddressOf CType(w, frmqt_crj).btnok.PerformClick))
-                             Entered = True
-                         End If
-                     End Sub
-            Btn.PerformClick()
-            Return D.Seen
-        End Using
+        Return Enter_Once(Of frmqt_crj)(Btn, Sub(w) w.txtje.Text = Je, Function(w) w.btnok)
     End Function
 
     <Fact>
@@ -83,9 +63,7 @@ Public Class PosRecordTests
             OffLineSale.Set_OffLine_Info(True)
             Dim F As New frmqt(True)
             F.Show()
-            F.txtsl.Text = "2"
-            F.txtbhtm.Text = "SP1"
-            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.txtbhtm, {New KeyEventArgs(Keys.Enter)})
+            Scan(F, "SP1", "2")
             Using D As New Dialogs With {.Fill = Sub(w)
                                                      If TypeOf w Is frmqt_jywc Then
                                                          CType(w, frmqt_jywc).txtje1.Text = "30"

@@ -11,31 +11,12 @@ Public Class PosTests
         CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", Bh, "主仓库", Stock)
     End Sub
 
-    Private Shared Function Scalar(ByVal Sql As String) As Decimal
-        Return CDec(CNmain.RunSql_Para_Scalar(Sql))
-    End Function
-
     ''' <summary>A fresh database with two products, signed in as the administrator.</summary>
     Private Shared Sub New_Db()
         Open_Dbs()
         OC_Curr_Gh = "0001"
         Add_Sp("SP1", "690000000001", "苹果", 12.5D, 100)
         Add_Sp("SP2", "690000000002", "香蕉", 8D, 50)
-    End Sub
-
-    ''' <summary>The POS opened as the main window opens it.</summary>
-    Private Shared Function Open_Qt() As frmqt
-        Dim F As New frmqt(True)
-        F.Show()
-        Application.DoEvents()
-        Return F
-    End Function
-
-    ''' <summary>Types Code (quantity Sl) into the code box and presses Enter.</summary>
-    Private Shared Sub Scan(ByVal F As frmqt, ByVal Code As String, ByVal Sl As String)
-        F.txtsl.Text = Sl
-        F.txtbhtm.Text = Code
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.txtbhtm, {New KeyEventArgs(Keys.Enter)})
     End Sub
 
     ''' <summary>Presses 结算 and pays Ssje in cash in the settle dialog; returns the change the change dialog shows.</summary>
@@ -53,12 +34,6 @@ Public Class PosTests
         End Using
         Return Zl
     End Function
-
-    Private Shared Sub Close_Qt(ByVal F As frmqt)
-        Close_Window_Prompt_Flag = False
-        F.Close()
-        Close_Window_Prompt_Flag = True
-    End Sub
 
     <Fact>
     Public Sub Sale_by_code_and_barcode_settled_in_cash_is_saved_lowers_the_stock_and_gives_the_change()

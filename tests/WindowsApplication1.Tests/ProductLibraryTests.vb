@@ -26,7 +26,7 @@ Public Class ProductLibraryTests
             Dim Doc As FrmDOC = New Class_SP().OPEN_window_SP_Add(False, "", False)
             Application.DoEvents()
             Doc.TxtSpbh.Text = Txm
-            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Doc.TxtSpbh, {New KeyEventArgs(Keys.Enter)})
+            Press_Enter(Doc.TxtSpbh)
             Assert.Equal("红烧牛肉面", Doc.Txtspmc.Text)
             Assert.Equal("康师傅", Doc.cmbpp.Text)
             Doc.Close()

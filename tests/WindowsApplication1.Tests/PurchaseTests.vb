@@ -10,10 +10,6 @@ Public Class PurchaseTests
         CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", Bh, "主仓库", Stock)
     End Sub
 
-    Private Shared Function Scalar(ByVal Sql As String) As Decimal
-        Return CDec(CNmain.RunSql_Para_Scalar(Sql))
-    End Function
-
     ''' <summary>A fresh database with two products and supplier G001, and a purchase (or return) window opened as the main window does.</summary>
     Private Shared Function New_Jh(ByVal Th As Boolean) As Frmjh
         Open_Dbs()

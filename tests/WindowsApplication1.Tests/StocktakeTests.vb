@@ -7,10 +7,6 @@ Public Class StocktakeTests
         CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", Spbh, "主仓库", Kcsl)
     End Sub
 
-    Private Shared Function Scalar(ByVal Sql As String, ByVal ParamArray Values() As Object) As Decimal
-        Return CDec(CNmain.RunSql_Para_Scalar(Sql, Values))
-    End Function
-
     <Fact>
     Public Sub Stock_changed_in_the_archive_writes_a_stocktake_and_the_new_stock()
         Open_Dbs()

@@ -8,10 +8,6 @@ Public Class WholesaleTests
         CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", Bh, "主仓库", Stock)
     End Sub
 
-    Private Shared Function Scalar(ByVal Sql As String) As Decimal
-        Return CDec(CNmain.RunSql_Para_Scalar(Sql))
-    End Function
-
     ''' <summary>A fresh database with two products and customer K001, and a new wholesale window.</summary>
     Private Shared Function New_Pf() As frmpf
         Open_Dbs()
