@@ -24,7 +24,6 @@ Partial Public Class frmqt
         Dim O_Sku_size As Integer = -1
         Dim O_Sku_Array() As String = Nothing
 
-        OffLineSale.Mdl_断网销售.Cur_OfflineSale_UploadingOR_Downing_Flag = True
         Dim YHK_READ_Flag As Boolean = False
         Dim Has_Begin_Tran As Boolean = False
         If Not MyProg.Mdl_公共子程序.END_QCJZ(False) Then
@@ -50,6 +49,9 @@ Partial Public Class frmqt
         Dim Ls_jswc As New frmqt_jywc(Me, txthjje.Text, lbhykh.Text, WX_ZFB_skm, False)
         Ls_jswc.TH_Flag = TH_Flag
         Dim Ls_Zl_Jmb As New frmqt_zl(Me)
+        ' From here every return passes the Finally, which clears the flag and rolls back.
+        OffLineSale.Mdl_断网销售.Cur_OfflineSale_UploadingOR_Downing_Flag = True
+        Try
         Ls_Zl_Jmb.Allow_Close = False
 
 
@@ -275,7 +277,6 @@ Partial Public Class frmqt
 
         '**********************************
         '2、保存零售明细\保存库存动态
-        Try
             If Ls_Zl_Jmb.Visible Then Ls_Zl_Jmb.lbreadme.Text = "正在保存零售明细，请稍侯。。。"
             Dim Lsmx_Array() As MyDJ.Mdl_金额_收款单_付款单._DJStruct_Lsd_MX = Nothing
             Dim Lsmx_Array_Size As Integer = -1
