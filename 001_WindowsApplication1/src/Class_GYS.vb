@@ -152,22 +152,7 @@ Public Class Class_GYS
 
     ''' <summary>Every supplier's code and name, by code: the list SysVal_Gysinfo holds.</summary>
     Public Function Get_gysxx_To_structBhMc() As StructBhMc()
-        Dim Ret As New List(Of StructBhMc)
-        Dim Dr As OleDbDataReader = Nothing
-        Try
-            Dr = CNmain.RunSql_Para_Reader("select 供应商编号,供应商 from 供应商信息 order by 供应商编号")
-            Do While Dr.Read
-                Dim x As StructBhMc
-                x.Bh = OC_DbFiledVal_Ret_StrVal(Dr("供应商编号"))
-                x.Mc = OC_DbFiledVal_Ret_StrVal(Dr("供应商"))
-                Ret.Add(x)
-            Loop
-        Catch ex As Exception
-            MsgBox("读取供应商列表出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
-        Finally
-            If Not IsNothing(Dr) Then Dr.Close()
-        End Try
-        Return Ret.ToArray
+        Return Read_BhMc_List("select 供应商编号,供应商 from 供应商信息 order by 供应商编号", "读取供应商列表出错！")
     End Function
 
     ''' <summary>

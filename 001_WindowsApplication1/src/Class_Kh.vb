@@ -250,22 +250,7 @@ Public Class Class_Kh
 
     ''' <summary>Every customer's code and name, by code: the list SysVal_Khinfo holds.</summary>
     Public Function Get_Khxx_To_structBhMc() As StructBhMc()
-        Dim Ret As New List(Of StructBhMc)
-        Dim Dr As OleDbDataReader = Nothing
-        Try
-            Dr = CNmain.RunSql_Para_Reader("select 客户编号,客户 from 客户信息 order by 客户编号")
-            Do While Dr.Read
-                Dim x As StructBhMc
-                x.Bh = OC_DbFiledVal_Ret_StrVal(Dr("客户编号"))
-                x.Mc = OC_DbFiledVal_Ret_StrVal(Dr("客户"))
-                Ret.Add(x)
-            Loop
-        Catch ex As Exception
-            MsgBox("读取客户列表出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
-        Finally
-            If Not IsNothing(Dr) Then Dr.Close()
-        End Try
-        Return Ret.ToArray
+        Return Read_BhMc_List("select 客户编号,客户 from 客户信息 order by 客户编号", "读取客户列表出错！")
     End Function
 
     ''' <summary>

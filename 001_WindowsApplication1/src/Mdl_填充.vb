@@ -87,6 +87,24 @@ Module Mdl_填充
         Return Ret.ToArray
     End Function
 
+    ''' <summary>The codes and names a select gives (code first, name second), in order; on an error
+    ''' Err is shown and what was read so far returned.</summary>
+    Public Function Read_BhMc_List(ByVal SqlStr As String, ByVal Err As String) As StructBhMc()
+        Dim Ret As New List(Of StructBhMc)
+        Dim Dr As OleDbDataReader = Nothing
+        Try
+            Dr = CNmain.RunSql_Para_Reader(SqlStr)
+            Do While Dr.Read
+                Ret.Add(New StructBhMc With {.Bh = OC_DbFiledVal_Ret_StrVal(Dr(0)), .Mc = OC_DbFiledVal_Ret_StrVal(Dr(1))})
+            Loop
+        Catch ex As Exception
+            MsgBox(Err & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If Not IsNothing(Dr) Then Dr.Close()
+        End Try
+        Return Ret.ToArray
+    End Function
+
     ''' <summary>The items of one list kept in 类别 (项目 = Xm), in 顺序 order.</summary>
     Public Function Read_Lb_List(ByVal Xm As String) As String()
         Return Read_Str_List("select 类别 from 类别 where 项目=? order by 顺序", "类别", Xm)
