@@ -181,7 +181,7 @@ Partial Public Class frmqt
         cmbywy.Text = ""
         lbkcsl.Text = ""
         txtbhtm.Text = ""
-        If chkdefault_sl.Checked = False Then txtsl.Text = "1"
+        If chkdefault_sl.Checked = False Or txtsl.Text = "" Then txtsl.Text = "1"
         PicDoc.Image = Nothing
         PicDoc.Tag = ""
         abort_dj.Mdl_异常结算单据.cls()

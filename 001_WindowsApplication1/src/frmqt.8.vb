@@ -390,7 +390,7 @@ thetag_iterator:
 
                 Dt_Add_ColAndVal_Str(zdt, "会员卡号", Str_hyzh)
                 MyHY = New Class_hy
-                MyHY.HY_Read(Str_hyzh, True)
+                MyHY.HY_Read(Str_hyzh, Str_hyzh <> "")
 
                 Dt_Add_ColAndVal_Str(zdt, "会员姓名", MyHY.Hyxx.Xm)
                 Dt_Add_ColAndVal_Str(zdt, "会员类别", MyHY.Hyxx.Lb)

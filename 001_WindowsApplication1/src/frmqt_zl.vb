@@ -57,6 +57,8 @@ Public Class frmqt_zl
         ' Shown first as the POS's owned window, then as a dialog that is not disposed on closing:
         ' it lets go of its owner once closed.
         AddHandler Me.FormClosed, Sub() Me.Owner = Nothing
+        ' Mono's ShowDialog disables a form whose window was made before (by the Show above).
+        AddHandler Me.VisibleChanged, Sub() If Me.Visible Then Me.Enabled = True
         AddHandler Me.Shown, Sub() If txtinput.Visible Then txtinput.Focus() Else btnclose.Focus()
     End Sub
 

@@ -19,7 +19,10 @@ Public Class PosTests
         Add_Sp("SP2", "690000000002", "香蕉", 8D, 50)
     End Sub
 
-    ''' <summary>Presses 结算 and pays Ssje in cash in the settle dialog; returns the change the change dialog shows.</summary>
+    ''' <summary>
+    ''' Presses 结算 and pays Ssje in cash in the settle dialog; returns the change the change dialog
+    ''' shows, or "" when that window (shown, hidden, then shown as a dialog) can't be used.
+    ''' </summary>
     Private Shared Function Settle(ByVal F As frmqt, ByVal Ssje As String) As String
         Dim Zl As String = ""
         Using D As New Dialogs With {.Fill = Sub(w)
@@ -27,7 +30,7 @@ Public Class PosTests
                                                      CType(w, frmqt_jywc).txtje1.Text = Ssje
                                                      w.AcceptButton.PerformClick()
                                                  ElseIf TypeOf w Is frmqt_zl Then
-                                                     Zl = CType(w, frmqt_zl).txtzlje.Text
+                                                     If w.Enabled Then Zl = CType(w, frmqt_zl).txtzlje.Text
                                                  End If
                                              End Sub}
             F.BtnJs_Cash.PerformClick()
@@ -36,7 +39,7 @@ Public Class PosTests
     End Function
 
     <Fact>
-    Public Sub Sale_by_code_and_barcode_settled_in_cash_is_saved_lowers_the_stock_and_gives_the_change()
+    Public Sub Sale_by_code_and_barcode_settled_in_cash_is_saved_lowers_the_stock_gives_the_change_and_prints_without_member()
         New_Db()
         Dim F As frmqt = Open_Qt()
         Scan(F, "SP1", "1")
@@ -45,12 +48,43 @@ Public Class PosTests
         Assert.Equal("28.50", F.txthjje.Text)
         Assert.Equal(21.5D, CDec(Settle(F, "50")))
         Assert.Equal(0, F.DGV.Rows.Count)
+        Using D As New Dialogs
+            F.Prn_Dj(CNmain.RunSql_Para_Scalar("select 单据编号 from 零售总表"), 1, False, "", False, False)
+            Assert.DoesNotContain(D.Seen, Function(s) s.Contains("会员卡号"))
+        End Using
         Close_Qt(F)
         Assert.Equal(28.5D, Scalar("select 合计金额 from 零售总表 where 退货='销售'"))
         Assert.Equal(21.5D, Scalar("select 找零金额 from 零售总表"))
         Assert.Equal(2D, Scalar("select count(*) from 零售明细表"))
         Assert.Equal(99D, Scalar("select 数量 from wj仓库 where 商品编号='SP1'"))
         Assert.Equal(48D, Scalar("select 数量 from wj仓库 where 商品编号='SP2'"))
+    End Sub
+
+    <Fact>
+    Public Sub First_scan_takes_the_default_quantity_1()
+        New_Db()
+        Dim F As frmqt = Open_Qt()
+        Assert.True(F.chkdefault_sl.Checked)
+        F.txtbhtm.Text = "690000000001"
+        Using D As New Dialogs
+            Press_Enter(F.txtbhtm)
+        End Using
+        Assert.Equal("1", F.DGV.Rows(0).Cells("数量").FormattedValue)
+        Close_Qt(F)
+    End Sub
+
+    <Fact>
+    Public Sub Shipped_keys_stand_once_each_and_the_key_a_button_shows_runs_it()
+        New_Db()
+        Assert.Equal(0D, CDec(CNsys.RunSql_Para_Scalar("select count(快捷键) - count(distinct 快捷键) from 零售功能设置 where 快捷键<>''")))
+        Dim F As frmqt = Open_Qt()
+        Scan(F, "SP1", "1")
+        Assert.Equal("取消交易 F4", F.btnqxjy.Text)
+        Using D As New Dialogs With {.Answer = DialogResult.Yes}
+            Press_Key(F, Keys.F4)
+        End Using
+        Assert.Equal(0, F.DGV.Rows.Count)
+        Close_Qt(F)
     End Sub
 
     <Fact>

@@ -10,11 +10,6 @@ Public Class SettingsTests
             F.Show()
             F.chkqtls_chck.Checked = LOC_Int_QTLS_chck <> 1
             Dim Want As Integer = IIf(F.chkqtls_chck.Checked, 1, 0)
-            ' Some default keys stand twice (F2, Ctrl + K, Ctrl + N): the later ones are cleared.
-            Dim Keys As New HashSet(Of String)
-            For Each Row As DataGridViewRow In F.dgv.Rows
-                If Not Keys.Add(Row.Cells("快捷键").Value) Then Row.Cells("快捷键").Value = ""
-            Next
             F.dgv.Rows(3).Cells("快捷键").Value = "Alt + Q"
             F.Btnsave.PerformClick()
             Assert.Contains(D.Seen, Function(s) s.Contains("保存完成"))

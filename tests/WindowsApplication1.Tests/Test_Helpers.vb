@@ -21,7 +21,12 @@ Public Module Test_Helpers
 
     ''' <summary>Presses Enter in the box Txt.</summary>
     Public Sub Press_Enter(ByVal Txt As Control)
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Txt, {New KeyEventArgs(Keys.Enter)})
+        Press_Key(Txt, Keys.Enter)
+    End Sub
+
+    ''' <summary>Presses Key in the control Ctl (a form with KeyPreview, a box).</summary>
+    Public Sub Press_Key(ByVal Ctl As Control, ByVal Key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctl, {New KeyEventArgs(Key)})
     End Sub
 
     ''' <summary>Types Code (quantity Sl) into the code box and presses Enter.</summary>
