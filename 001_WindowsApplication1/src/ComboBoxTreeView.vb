@@ -60,6 +60,8 @@ Public Class ComboBoxTreeView
         Host.Size = New Size(Math.Max(Me.Width, 200), 260)
         OC_Treeview_Select_Text(Tv, Me.Text)
         Popup.Show(Me, 0, Me.Height)
+        ' Mono's host leaves the tree shifted up, its nodes out of view; it goes back to the popup's top.
+        Tv.Location = Point.Empty
         Tv.Focus()
     End Sub
 

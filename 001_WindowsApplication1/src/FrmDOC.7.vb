@@ -196,7 +196,7 @@ again:
             MsgBox("请先在表格中选中行！")
             Exit Sub
         End If
-        DGVkhjg.Rows.Remove(DGVkhjg.CurrentRow)
+        DGVkhjg.CurrentRow.DataBoundItem.Delete()
     End Sub
     Private Sub Btnkhjg_cls_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btnkhjg_cls.Click
         Dt = New DataTable
@@ -272,7 +272,7 @@ again:
             MsgBox("请先在表格中选中行！")
             Exit Sub
         End If
-        DGVgysjg.Rows.Remove(DGVgysjg.CurrentRow)
+        DGVgysjg.CurrentRow.DataBoundItem.Delete()
     End Sub
     Private Sub Btngysjg_cls_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btngysjg_cls.Click
         Dt = New DataTable

@@ -195,7 +195,7 @@ Partial Public Class FrmDOC
 
         End If
         ' The row is removed from the bound table. The remaining rows keep their 序号 values.
-        DGVXLH.Rows.Remove(DGVXLH.CurrentRow)
+        DGVXLH.CurrentRow.DataBoundItem.Delete()
 
     End Sub
 

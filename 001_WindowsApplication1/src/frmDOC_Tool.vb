@@ -388,7 +388,7 @@ Public Class frmDOC_Tool
         ' still to be visited.
         For I As Integer = DGV.Rows.Count - 1 To 0 Step -1
             If DGV.Rows(I).Selected = True Then
-                DGV.Rows.RemoveAt(I)
+                DGV.Rows(I).DataBoundItem.Delete()
             End If
         Next
 

@@ -77,7 +77,7 @@ Partial Public Class frmDoc_Find
         Dim DeletedIds() As String = {}
         Dim Ik As Integer = -1
 
-        ' Walk backwards so RemoveAt does not shift rows not yet visited; starting at Count - 2
+        ' Walk backwards so a removal does not shift rows not yet visited; starting at Count - 2
         ' always leaves the last row alone.
         For i = DGV.Rows.Count - 2 To 0 Step -1
 
@@ -86,7 +86,7 @@ Partial Public Class frmDoc_Find
                 Ik += 1
                 ReDim Preserve DeletedIds(Ik)
                 DeletedIds(Ik) = DGV.Rows(i).Cells("商品编号").Value.ToString
-                DGV.Rows.RemoveAt(i)
+                DGV.Rows(i).DataBoundItem.Delete()
                 IsDeleted = True
             End If
 
@@ -100,7 +100,7 @@ Partial Public Class frmDoc_Find
                 Ik += 1
                 ReDim Preserve DeletedIds(Ik)
                 DeletedIds(Ik) = DGV.CurrentRow.Cells("商品编号").Value.ToString
-                DGV.Rows.Remove(DGV.CurrentRow)
+                DGV.CurrentRow.DataBoundItem.Delete()
                 IsDeleted = True
             End If
 
@@ -383,7 +383,7 @@ Partial Public Class frmDoc_Find
         If res = 2 Then Return (False)
 
         If Check_Dgv_Last_Row_Is_SumRow_FLag() = True Then
-            DGV.Rows.RemoveAt(DGV.Rows.Count - 1)
+            DGV.Rows(DGV.Rows.Count - 1).DataBoundItem.Delete()
 
         End If
 
@@ -392,7 +392,7 @@ Partial Public Class frmDoc_Find
         End If
 
         For j = DGV.Rows.Count - 1 To 0 Step -1
-            If DGV.Rows(j).Cells("选取").Value = False Then DGV.Rows.RemoveAt(j)
+            If DGV.Rows(j).Cells("选取").Value = False Then DGV.Rows(j).DataBoundItem.Delete()
         Next
         ' The serial column is read-only, so it is unlocked only while the remaining rows are
         ' renumbered from 1, then locked again.

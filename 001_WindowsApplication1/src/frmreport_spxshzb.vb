@@ -65,6 +65,9 @@ Public Class frmreport_spxshzb
     End Sub
 
     Sub Find_sp()
+        ' Mono keeps a grid scrolled right at its old first column once the columns are gone, and
+        ' its next paint fails; moving to the first cell scrolls it back first.
+        If Me.DGV.RowCount > 0 Then Me.DGV.CurrentCell = Me.DGV(0, 0)
         Me.DGV.DataSource = Nothing
         Dim Dr As OleDb.OleDbDataReader = Nothing
         Dim SumBygroup_Col() As String = {"销售数量", "销售金额", "销售毛利"}

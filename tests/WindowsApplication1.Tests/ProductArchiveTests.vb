@@ -41,6 +41,11 @@ Public Class ProductArchiveTests
         Return Application.OpenForms.OfType(Of FrmDOC).Single
     End Function
 
+    ''' <summary>The first column of what Sql reads, joined by spaces.</summary>
+    Private Function Column(ByVal Sql As String) As String
+        Return String.Join(" ", CNmain.RunSql_Para_Table(Sql).Rows.Cast(Of DataRow).Select(Function(R) R(0).ToString))
+    End Function
+
     Private Function Field(ByVal Col As String, ByVal Spbh As String) As Object
         Return CNmain.RunSql_Para_Scalar("select [" & Col & "] from 新商品信息 where 商品编号=?", Spbh)
     End Function
@@ -116,8 +121,14 @@ Public Class ProductArchiveTests
         Added("P003")
         Dim Tool As New frmDOC_Tool("批量更改")
         Tool.Show()
-        Tool.批量增加行({"P001", "P002"}, Nothing)
+        Tool.批量增加行({"P003", "P001", "P002"}, Nothing)
         Using Answers As New Dialogs
+            ' P003 is taken off the list again (删除行 asks first).
+            Answers.Answer = DialogResult.Yes
+            Tool.DGV.ClearSelection()
+            Tool.DGV.Rows(0).Selected = True
+            Tool.btndel.PerformClick()
+            Answers.Answer = DialogResult.OK
             ' The change dialog is modal; its own message box is answered by a second timer.
             Answers.Fill = Sub(D)
                                If Not TypeOf D Is FrmDoc_Tool_Chg Then Return
@@ -132,5 +143,48 @@ Public Class ProductArchiveTests
         Assert.Equal("文具", Field("类别", "P001"))
         Assert.Equal("文具", Field("类别", "P002"))
         Assert.Equal("日用品", Field("类别", "P003"))
+    End Sub
+
+    <Fact>
+    Public Sub The_row_chosen_in_the_serial_and_price_grids_is_deleted_and_saved()
+        Start()
+        Added("P001")
+        LOA_Int_XLH_Use = 1
+        For Each K As String In {"A", "B", "C"}
+            CNmain.RunSql_Para_Insert("序列号", "商品编号,序列号", "P001", "SN-" & K)
+            CNmain.RunSql_Para_Insert("wj批发单价", "商品编号,客户编号,单价,数量", "P001", "K" & K, 9D, 0D)
+            CNmain.RunSql_Para_Insert("wj进货单价", "商品编号,供应商编号,单价,数量", "P001", "G" & K, 5D, 0D)
+            CNmain.RunSql_Para_Insert("客户信息", "客户编号,客户", "K" & K, "客户" & K)
+            CNmain.RunSql_Para_Insert("供应商信息", "供应商编号,供应商", "G" & K, "供应商" & K)
+        Next
+        Dim F As FrmDOC = Open_Look("P001")
+        For Each Grid As Tuple(Of TabPage, DataGridView, Button) In {Tuple.Create(F.TabPage_XLH, F.DGVXLH, F.BtnXLH_del), Tuple.Create(F.TabPage_khjg, F.DGVkhjg, F.Btnkhjg_del), Tuple.Create(F.TabPage_gysjg, F.DGVgysjg, F.Btngysjg_del)}
+            F.TabSP.SelectedTab = Grid.Item1
+            Grid.Item2.CurrentCell = Grid.Item2.Rows(0).Cells(1)
+            Grid.Item3.PerformClick()
+        Next
+        Using New Dialogs
+            F.BtnChg.PerformClick()
+        End Using
+        F.Close()
+        Assert.Equal("SN-B SN-C", Column("select 序列号 from 序列号 order by 序列号"))
+        Assert.Equal("KB KC", Column("select 客户编号 from wj批发单价 order by 客户编号"))
+        Assert.Equal("GB GC", Column("select 供应商编号 from wj进货单价 order by 供应商编号"))
+    End Sub
+
+    <Fact>
+    Public Sub Category_tree_drops_down_with_the_categories_and_a_click_chooses_one()
+        Start()
+        Dim F As FrmDOC = Open_Add()
+        F.CmbLb.DroppedDown = True
+        Application.DoEvents()
+        Dim Tv As TreeView = GetType(ComboBoxTreeView).GetProperty("Tv", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F.CmbLb)
+        Assert.True(Tv.Visible)
+        ' The first category shows inside the drop-down.
+        Assert.True(Tv.Parent.RectangleToScreen(Tv.Parent.ClientRectangle).Contains(Tv.PointToScreen(Tv.Nodes(0).Bounds.Location)))
+        Dim Node As TreeNode = Tv.Nodes(1)
+        GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Tv, {New TreeNodeMouseClickEventArgs(Node, MouseButtons.Left, 1, Node.Bounds.X, Node.Bounds.Y)})
+        Assert.Equal("文具", F.CmbLb.Text)
+        F.Close()
     End Sub
 End Class

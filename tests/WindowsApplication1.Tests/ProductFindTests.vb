@@ -107,6 +107,21 @@ Public Class ProductFindTests
     End Sub
 
     <Fact>
+    Public Sub A_tool_given_the_ticked_products_gets_those_alone()
+        Init()
+        Dim F As frmDoc_Find = Find("")
+        For Each R As DataGridViewRow In F.DGV.Rows
+            If {"P1", "P3"}.Contains(OC_DbFiledVal_Ret_StrVal(R.Cells("商品编号").Value)) Then R.Cells("选取").Value = True
+        Next
+        ' 选中的商品 answers Yes.
+        Using Answers As New Dialogs With {.Answer = DialogResult.Yes}
+            F.批量更改ToolStripMenuItem.PerformClick()
+        End Using
+        Assert.Equal({"P1", "P3"}, Codes(F.DGV))
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub Categories_added_in_the_editor_are_searched_with_their_sub_categories()
         Init()
         Dim Lb As New FrmLb With {.Set_Item_Type = "商品", .Allow_Edit = True}

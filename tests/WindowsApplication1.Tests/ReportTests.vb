@@ -144,6 +144,23 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Sales_summary_is_counted_again_after_scrolling_right()
+        Dim Paint_Failure As Exception = Nothing
+        Dim Catcher As Threading.ThreadExceptionEventHandler = Sub(s, e) Paint_Failure = e.Exception
+        AddHandler Application.ThreadException, Catcher
+        Using F = Open_Sales_Summary()
+            F.DGV.CurrentCell = F.DGV.Rows(0).Cells("平均售价")
+            Application.DoEvents()
+            Move(YwDj_Type.Lsd, "主仓库", "P2", -4, -40)
+            F.BtnFind.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(5D, Cell(F.DGV, "P2", "销售数量"))
+        End Using
+        RemoveHandler Application.ThreadException, Catcher
+        Assert.Null(Paint_Failure)
+    End Sub
+
+    <Fact>
     Public Sub Row_choice_menu_ticks_rows_and_hides_and_shows_them()
         Using F = Open_Sales_Summary()
             F.DGV.ClearSelection()
