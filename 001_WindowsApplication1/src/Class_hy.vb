@@ -358,41 +358,23 @@ Public Class Class_hy
         End Try
     End Function
 
-    ''' <summary>
-    ''' Adds a member from the retail screen. The member form is not part of this program yet, so
-    ''' this asks for the card number and the name in two input boxes; the rest takes HY_Init's
-    ''' defaults. False when cancelled or when the card exists.
-    ''' </summary>
+    ''' <summary>Adds a member in the member form (frmhyxx). False when cancelled.</summary>
     Public Function OPEN_window_HY_Add() As Boolean
-        Dim Kh As String = Trim(InputBox("请输入新会员的卡号:", "新增会员"))
-        If Kh = "" Then Return False
-        If is_Exist_hykh(Kh) Then
-            MessageBox.Show("会员卡号:" & Kh & " 已经存在！")
-            Return False
-        End If
-        Dim Xm As String = Trim(InputBox("请输入新会员的姓名:", "新增会员"))
-        HY_Init(Hyxx)
-        Hyxx.Hykh = Kh
-        Hyxx.Xm = Xm
-        Hyxx.StoreName = IIf(Nz(OC_Curr_StoreName) = "", All_StoreName, OC_Curr_StoreName)
-        Return HY_Add("新增会员")
+        Dim Frm As New frmhyxx("")
+        Dim Ok As Boolean = (Frm.ShowDialog() = DialogResult.OK)
+        Frm.Dispose()
+        Return Ok
     End Function
 
-    ''' <summary>
-    ''' Shows one member. The member form is not part of this program yet, so the record is shown
-    ''' as text in a message box. False for an unknown card.
-    ''' </summary>
+    ''' <summary>Shows one member in the member form (frmhyxx). False for an unknown card.</summary>
     Public Function OPEN_window_HY_LOOK(ByVal Hykh As String) As Boolean
-        If Not HY_Read(Hykh, True) Then Return False
-        With Hyxx
-            Dim s As String = "会员卡号: " & .Hykh & vbCrLf & "姓名: " & .Xm & vbCrLf & "会员类别: " & .Lb & vbCrLf &
-                "出生日期: " & .Sr_Disp & vbCrLf & "手机: " & .Sj & vbCrLf & "联系电话: " & .Dh & vbCrLf & "联系地址: " & .Dz & vbCrLf &
-                "卡内余额: " & .Knye.ToString(LOA_Str_dj_xsd) & vbCrLf & "可用积分: " & .Jfds.ToString(OC_format_Num) & vbCrLf &
-                "累计积分: " & .Ljjf.ToString(OC_format_Num) & vbCrLf & "消费累计金额: " & .SaleTotalJe.ToString(LOA_Str_dj_xsd) & vbCrLf &
-                "零售未付欠款: " & .JE_LsWfQk.ToString(LOA_Str_dj_xsd) & vbCrLf & "归属门店: " & .StoreName & vbCrLf &
-                "停用: " & IIf(.Stop_Flag, "是", "否") & vbCrLf & "备注: " & .Bz
-            MessageBox.Show(s, "查看会员")
-        End With
+        If Not is_Exist_hykh(Hykh) Then
+            MessageBox.Show("会员卡号:" & Hykh & " 不存在！")
+            Return False
+        End If
+        Dim Frm As New frmhyxx(Hykh)
+        Frm.ShowDialog()
+        Frm.Dispose()
         Return True
     End Function
 #End Region

@@ -17,22 +17,8 @@ Public Class frmkh
 
     Public Sub New(ByVal Khbh As String)
         Text = IIf(Khbh = "", "新增客户", "查看客户")
-        StartPosition = FormStartPosition.CenterScreen
-        ClientSize = New Size(420, 430)
         Dim Boxes() As TextBox = {Txtbh, TxtMc, TxtLb, TxtLxr1, TxtDh, TxtSj, TxtCz, TxtDz, TxtSh, TxtQkqx, TxtQksx, TxtBz}
-        Dim Names() As String = {"客户编号:", "客户名称:", "类别:", "联系人:", "电话:", "手机:", "传真:", "地址:", "税号:", "欠款期限(天):", "欠款上限:", "备注:"}
-        For i As Integer = 0 To Boxes.GetUpperBound(0)
-            Controls.Add(New Label With {.Text = Names(i), .Location = New Point(12, 15 + i * 28), .AutoSize = True})
-            Boxes(i).SetBounds(110, 12 + i * 28, 290, 22)
-            Controls.Add(Boxes(i))
-        Next
-        lbyszk.SetBounds(12, 352, 390, 20)
-        Controls.Add(lbyszk)
-        BtnSave.Text = "保存" : BtnSave.SetBounds(220, 385, 85, 30)
-        Btnclose.Text = "关闭" : Btnclose.SetBounds(315, 385, 85, 30)
-        Btnclose.DialogResult = DialogResult.Cancel
-        Controls.Add(BtnSave) : Controls.Add(Btnclose)
-        CancelButton = Btnclose
+        Lay_Out(Me, Boxes, {"客户编号:", "客户名称:", "类别:", "联系人:", "电话:", "手机:", "传真:", "地址:", "税号:", "欠款期限(天):", "欠款上限:", "备注:"}, lbyszk, BtnSave, Btnclose)
         TxtQkqx.Text = "0" : TxtQksx.Text = "0"
 
         Add_Flag = (Khbh = "")
@@ -50,6 +36,27 @@ Public Class frmkh
             B.ReadOnly = True
         Next
         BtnSave.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Lays a record form out (frmkh, frmhyxx): a label and a box a row, the line Lb under them, and
+    ''' Btn_Save and Btn_Close (which cancels) at the bottom right.
+    ''' </summary>
+    Friend Shared Sub Lay_Out(ByVal Frm As Form, ByVal Boxes() As Control, ByVal Names() As String, ByVal Lb As Label, ByVal Btn_Save As Button, ByVal Btn_Close As Button)
+        For i As Integer = 0 To Boxes.GetUpperBound(0)
+            Frm.Controls.Add(New Label With {.Text = Names(i), .Location = New Point(12, 15 + i * 28), .AutoSize = True})
+            Boxes(i).SetBounds(110, 12 + i * 28, 290, 22)
+            Frm.Controls.Add(Boxes(i))
+        Next
+        Dim Y As Integer = 12 + Boxes.Length * 28
+        Lb.SetBounds(12, Y, 390, 20)
+        Btn_Save.Text = "保存" : Btn_Save.SetBounds(220, Y + 33, 85, 30)
+        Btn_Close.Text = "关闭" : Btn_Close.SetBounds(315, Y + 33, 85, 30)
+        Btn_Close.DialogResult = DialogResult.Cancel
+        Frm.Controls.AddRange(New Control() {Lb, Btn_Save, Btn_Close})
+        Frm.CancelButton = Btn_Close
+        Frm.StartPosition = FormStartPosition.CenterScreen
+        Frm.ClientSize = New Size(420, Y + 75)
     End Sub
 
     ''' <summary>Puts the text boxes into Kh.Khxx as a new record (KH_Init defaults for the rest).</summary>

@@ -168,6 +168,8 @@ Partial Public Class frmqt
                         End Select
 
                 End Select
+                ' 满减: the reduction goes onto the lines' 交易折扣, so the lines and totals saved come to what is paid.
+                If Ls_jswc.lbhd_mjmc.Text <> "" Then MyHD.Mdl_零售活动.Set_MjHD_Dgv_Zk(Me, Ls_jswc.lbhd_mjmc.Text, CDec(Ls_jswc.lbhd_mjje.Text))
 
                 MyDevice.Mdl_硬件接口.Pd_Disp("找零", "", 0, 0, Ls_jswc.Lbzlje_Xj.Text)
                 ' These three names do not match what they hold. Zfb_Total gets the total change,

@@ -81,6 +81,8 @@ Public Class frmqt2
         If LOC_Int_Screen2_dgv_dispmode_jj = 0 Then Cols = {"序号", "商品名称", "规格型号", "单位", "数量", "单价", "折扣", "金额", "活动名称"}
         For Each Col As DataGridViewColumn In DGV.Columns
             Col.Visible = Cols.Contains(Col.Name)
+            ' Mono's Fill shares the width with the hidden columns too, unless they are left out of it.
+            If Not Col.Visible Then Col.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
         Next
     End Sub
 

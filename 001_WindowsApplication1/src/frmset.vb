@@ -46,11 +46,11 @@ Public Class frmset
         Text = "系统设置 - " & Btn.Text
     End Sub
 
-    ''' <summary>The device settings: the IC card reader and the customer's second screen, a tab each.</summary>
+    ''' <summary>The device settings: the IC card reader, the customer's second screen, and the scale, pole display and cash drawer, a tab each.</summary>
     Private Function Device_Settings() As Form
         Dim Frm As New Form
         Dim Tabs As New TabControl With {.Dock = DockStyle.Fill}
-        For Each Page As Form In {New frmset_ic With {.Text = "IC卡"}, New frmset_screen2 With {.Text = "客显副屏"}}
+        For Each Page As Form In {New frmset_ic With {.Text = "IC卡"}, New frmset_screen2 With {.Text = "客显副屏"}, New frmset_wjsb With {.Text = "称、客显、钱箱"}}
             Dim Tab As New TabPage(Page.Text)
             Page.TopLevel = False
             Page.FormBorderStyle = FormBorderStyle.None

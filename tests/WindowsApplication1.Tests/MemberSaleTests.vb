@@ -71,6 +71,34 @@ Public Class MemberSaleTests
     End Sub
 
     <Fact>
+    Public Sub Member_added_in_the_member_form_gets_its_category_price_and_is_shown_in_the_form()
+        New_Db()
+        LOA_Str_hyjjfs = "会员类别折扣"
+        CNmain.RunSql_Para_Insert("会员类别", "类别名称,折扣", "银卡", 0.8D)
+        Dim F As frmqt = Open_Qt()
+        Using D As New Dialogs With {.Fill = Sub(w)
+                                                 Dim H = CType(w, frmhyxx)
+                                                 H.TxtHykh.Text = "H2" : H.TxtXm.Text = "王五" : H.CmbLb.Text = "银卡"
+                                                 H.TxtSr.Text = "1990-5-1" : H.TxtSj.Text = "13900000000" : H.TxtPass.Text = "123"
+                                                 H.BtnSave.PerformClick()
+                                             End Sub}
+            F.BtnAddHy.PerformClick()
+        End Using
+        Close_Qt(F)
+        Assert.Equal("1990-05-01", CNmain.RunSql_Para_Scalar("select 出生日期 from 会员信息 where 会员卡号='H2' and 会员类别='银卡' and 卡密码='123'"))
+        F = Member_Sale("H2")
+        Assert.Equal("20.00", F.txthjje.Text)
+        Close_Qt(F)
+        Dim Shown As frmhyxx = Nothing
+        Using D As New Dialogs With {.Fill = Sub(w) Shown = CType(w, frmhyxx)}
+            Assert.True(New Class_hy().OPEN_window_HY_LOOK("H2"))
+        End Using
+        Assert.Equal("王五", Shown.TxtXm.Text)
+        Assert.Equal("银卡", Shown.CmbLb.Text)
+        Assert.False(Shown.BtnSave.Visible)
+    End Sub
+
+    <Fact>
     Public Sub Recharge_raises_the_balance_and_paying_by_member_card_lowers_it()
         New_Db()
         Dim Cz As New frmhyxx_hycz(True)

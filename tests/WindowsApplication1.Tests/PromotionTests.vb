@@ -85,8 +85,16 @@ Public Class PromotionTests
         Add_HD(LSHD.MJJE, AddressOf Mj100_10)
         Assert.Equal(":所有门店:", Scalar("select 活动范围 from 零售活动 where 活动名称='满100减10'"))
         Dim F As frmqt = Open_Qt()
-        Scan(F, "SP1", "10")
-        Assert.Equal(115D, Settle(F, "200"))
+        Scan(F, "SP1", "6")
+        Scan(F, "SP2", "5")
+        Assert.Equal(105D, Settle(F, "200"))
+        ' The 10 off is spread over both lines' discounts (75 and 40 of 115): the sale is saved as paid.
+        Dim Djbh As String = Scalar("select 单据编号 from 零售总表")
+        Assert.Equal(105D, CDec(Scalar("select 合计金额 from 零售总表")))
+        Assert.Equal(105D, CDec(Scalar("select sum(金额) from 出入金记录 where 单据类型_单据编号=?", Djbh)))
+        Assert.Equal(105D, CDec(Scalar("select sum(金额) from 零售明细表")))
+        Assert.Equal(68.48D, CDec(Scalar("select 金额 from 零售明细表 where 商品编号='SP1'")))
+        Assert.True(CDec(Scalar("select 折扣 from 零售明细表 where 商品编号='SP2'")) < 1)
         Scan(F, "SP1", "4")
         Assert.Equal(50D, Settle(F, "100"))
         Close_Qt(F)
@@ -139,6 +147,7 @@ Public Class PromotionTests
         Dim S As frmqt2 = Screen2.MdlScreen2.Fscreen2
         Assert.Equal("￥25.00", S.lbhjje.Text)
         Assert.Equal("苹果", S.DGV.Rows(0).Cells("商品名称").Value)
+        Assert.True(S.DGV.Columns("商品名称").Width > 50)
         S.Close()
         Close_Qt(F)
     End Sub
@@ -196,7 +205,14 @@ Public Class PromotionTests
                                                   End Using
                                               End Sub) With {.IsBackground = True}
             Scale.Start()
-            LOC_Int_TaiChen_DaHua_JJC_Use = 1 : LOC_Str_TaiChen_type = "大华acs系列" : LOC_Str_TaiChen_DaHua_PortName = Port
+            ' The scale is set on the settings window's device page (frmset_wjsb).
+            Using D As New Dialogs
+                Dim P As New frmset_wjsb
+                P.Show()
+                P.chkTc.Checked = True : P.cmbTc_type.Text = "大华acs系列" : P.cmbTc_port.Text = Port
+                P.Btnsave.PerformClick()
+                P.Close()
+            End Using
             Dim F As frmqt = Open_Qt()
             ' The POS waits for the scale with no time limit of its own.
             Dim Watchdog As New Threading.Timer(Sub() F.SerialPort_Dahua.Close(), Nothing, 15000, -1)

@@ -131,4 +131,27 @@ Public Class SettingsTests
         Read_sysinfo()
         Assert.Equal(3, LOA_Int_IC_PortNO)
     End Sub
+
+    <Fact>
+    Public Sub Device_page_keeps_the_scale_display_and_drawer_settings_after_a_restart()
+        Open_Dbs()
+        Using D As New Dialogs
+            Dim P As New frmset_wjsb
+            P.Show()
+            P.cmbTc_baud.Text = "4800" : P.chkPd.Checked = True : P.cmbPd_port.Text = "/dev/ttyUSB1"
+            P.chkQx.Checked = True : P.cmbKxzl.Text = "27,112,0,60,255" : P.cmbKxdk.Text = "/dev/usb/lp0"
+            P.Btnsave.PerformClick()
+            P.Close()
+            Assert.Contains(D.Seen, Function(s) s.Contains("保存完成"))
+        End Using
+        LOC_Int_pd_use = 0 : LOC_Str_pd_port = "" : LOC_Str_kxdk = ""
+        read_gsxx()
+        Assert.Equal(1, LOC_Int_pd_use)
+        Assert.Equal("/dev/usb/lp0", LOC_Str_kxdk)
+        Dim Again As New frmset_wjsb
+        Assert.Equal("/dev/ttyUSB1", Again.cmbPd_port.Text)
+        Assert.Equal("4800", Again.cmbTc_baud.Text)
+        Assert.True(Again.chkQx.Checked)
+        LOC_Int_pd_use = 0 : LOC_Int_useqx = 0
+    End Sub
 End Class

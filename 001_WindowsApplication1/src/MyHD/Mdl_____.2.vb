@@ -272,6 +272,29 @@ Partial Module Mdl_零售活动
         End Try
     End Function
     ''' <summary>
+    ''' Spreads the 满减 reduction Decje of promotion Hdmc over the 交易折扣 (折扣) of the lines it
+    ''' counts (those Get_Qt_Dgv_Allow_Mj_je adds up), in proportion to their 金额, so that the lines
+    ''' and totals saved come to what is paid: 满30减5 on lines of 30 and 20 takes 3 and 2 off
+    ''' (折扣 × 0.9). What rounding leaves goes on the last of them.
+    ''' </summary>
+    Public Sub Set_MjHD_Dgv_Zk(ByRef Fqt As frmqt, ByVal Hdmc As String, ByVal Decje As Decimal)
+        Dim Hd() As _HD_MJJE = HD_MJJE_Read_ALL(Hdmc, OC_Curr_StoreName, True, False)
+        If IsNothing(Hd) Then Exit Sub
+        Dim Splb_je As Decimal = Get_Qt_Dgv_Allow_Mj_je(Fqt, Hd(0).Salesplb, Hd(0).Salesp_fl_name)
+        If Splb_je = 0 Then Exit Sub
+        Dim Col As String = IIf(Hd(0).Salesp_fl_name = 0, "类别", "其它属性1")
+        Dim Rows As List(Of DataGridViewRow) = Fqt.DGV.Rows.Cast(Of DataGridViewRow).Where(Function(r) Check_Splb(Hd(0).Salesplb, r.Cells(Col).Value.ToString)).ToList
+        Dim Rest As Decimal = Decje
+        For Each dr As DataGridViewRow In Rows
+            Dim Je_Old As Decimal = CDec(dr.Cells("金额").Value)
+            Dim Je_New As Decimal = If(dr Is Rows.Last, Je_Old - Rest, MyDJ.Mdl_金额_收款单_付款单.je_to_zero(Je_Old * (1 - Decje / Splb_je)))
+            Rest -= Je_Old - Je_New
+            If Je_Old <> 0 Then dr.Cells("折扣").Value = CDec(dr.Cells("折扣").Value) * Je_New / Je_Old
+            dr.Cells("金额").Value = Je_New
+            Fqt.JE_Row_Chg(3, dr, CDec(dr.Cells("数量").Value), Je_Old)
+        Next
+    End Sub
+    ''' <summary>
     ''' Counts matching-category lines with a positive 金额. An error gives 0.
     ''' </summary>
     Public Function Get_Qt_Dgv_Allow_Mj_spzl(ByRef Fqt As frmqt, ByVal Hdsplb As String) As Integer
