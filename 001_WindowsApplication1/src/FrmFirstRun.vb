@@ -27,6 +27,6 @@ Public Class FrmFirstRun
     End Sub
 
     Private Sub FrmFirstRun_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        If Close_Exit_System_Flag Then Application.Exit()
+        If Close_Exit_System_Flag Then End
     End Sub
 End Class

@@ -512,7 +512,7 @@ Partial Public Class UC_input_key
                     Ret_Input_Val(i).Dj = Get_Dj()
                 End If
                 If Have_zk_Flag Then
-                    Ret_Input_Val(i).Zk = Ret_Input_Val_TempSave.Zk
+                    Ret_Input_Val(i).Zk = If(Ret_zk(i) = Con_NotVal, Ret_Input_Val_TempSave.Zk, Ret_zk(i))
                 Else
                     ' A kept, visible discount is clamped to 0..LOA_Sng_Zk_Max_Val; for example
                     ' -0.5 becomes 0. Non-numeric text leaves Zk at 0.

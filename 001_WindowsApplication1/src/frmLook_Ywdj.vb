@@ -94,6 +94,11 @@ Public Class frmLook_Ywdj
         End Try
     End Function
 
+    ''' <summary>The viewer is shown modeless, where a DialogResult does not close it.</summary>
+    Private Sub btnclose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnclose.Click
+        Close()
+    End Sub
+
     Private Sub btnup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnup.Click, btndown.Click
         Dim Bh As String = Get_Dj_UpORDown_Bh(Cur_DjType, Cur_Djbh, IIf(sender Is btnup, "up", "down"))
         If Bh = "" Then

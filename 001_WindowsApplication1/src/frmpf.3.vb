@@ -425,7 +425,7 @@ Partial Public Class frmpf
 					Sou_djbh = Txtdjbh.Text
 					Prn_Dj(Dj_Type, "", False, "")
 				End If
-			Else
+			ElseIf Sou_djbh <> "" Then
 				Sysrec_Add(Now, OC_Curr_Gh, "批发销售-单据审核为正式单-单号:" & newrd_zb.djbh & ",客户:" & Uc_kh1.Getmc() & ",删除原待审核单据:" & Sou_djbh)
 				Del_YWDJ(Sou_Dj_Type, {Sou_djbh}, True, False)
 			End If

@@ -115,9 +115,11 @@ Public Class PurchaseTests
         F.Txtdjbh.Text = Bh(0)
         F.btnnextdj.PerformClick()
         Assert.Contains(Bh(1), Application.OpenForms.OfType(Of frmLook_Ywdj).Last.Text)
-        For Each W As Form In Application.OpenForms.OfType(Of frmLook_Ywdj).ToList
-            W.Close()
+        ' The viewers are shown modeless: 关闭 closes them.
+        For Each W As frmLook_Ywdj In Application.OpenForms.OfType(Of frmLook_Ywdj).ToList
+            W.btnclose.PerformClick()
         Next
+        Assert.Empty(Application.OpenForms.OfType(Of frmLook_Ywdj))
         Find.Close()
         Close_Unsaved(F)
     End Sub

@@ -132,6 +132,23 @@ Public Class TransferTests
     End Sub
 
     <Fact>
+    Public Sub Administrators_menu_undoes_a_formal_transfer_to_a_temporary_one()
+        Init()
+        Enter_Zcd("分仓库", True, False, Now, "P1", 4D)
+        Dim F As frmkczc_admin = Admin("TabPage_all")
+        Assert.True(F.btnfun_all.Enabled)
+        Using Answers As New Dialogs With {.Answer = DialogResult.Yes}
+            F.btnfind_all.PerformClick()
+            Select_Row(F.dgv_all, "商品编号", "P1")
+            F.撤消为临时单据ToolStripMenuItem.PerformClick()
+        End Using
+        F.Close()
+        Assert.Equal(0, Count("转仓单"))
+        Assert.Equal(1, Count("转仓待审核单"))
+        Assert.Equal(10D, Kc("P1", "主仓库"))
+    End Sub
+
+    <Fact>
     Public Sub Transfer_is_found_by_date_and_product_and_copied_with_its_lines()
         Init()
         Enter_Zcd("分仓库", False, False, Now.AddDays(-50), "P1", 1D, "P2", 3D)

@@ -111,6 +111,44 @@ Public Class WholesaleTests
     End Sub
 
     <Fact>
+    Public Sub Discount_of_each_imported_text_line_is_saved()
+        Dim F As frmpf = New_Pf()
+        F.Uc_kh1.SetBh("K001")
+        Dim File As String = IO.Path.Combine(IO.Path.GetTempPath(), "wj_" & Guid.NewGuid.ToString("N") & ".txt")
+        IO.File.WriteAllLines(File, {"SP1,2,10,0.9", "SP2,1,5,0.5"})
+        Using D As New Dialogs With {.Fill = Sub(w) If TypeOf w Is FrmFrom_txt_in Then CType(w, FrmFrom_txt_in).BtnOk.PerformClick()}
+            F.UC_input_key1.Read_txt_In(YwDj_Type.Pf_zsd, File)
+        End Using
+        Using D As Dialogs = Save_Answers()
+            F.BtnSave.PerformClick()
+        End Using
+        Close_Pf(F)
+        Assert.Equal({0.9D, 0.5D}, CNmain.RunSql_Para_Table("select 折扣 from 批发明细表 order by 商品编号").Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub Receipt_and_advance_receipt_of_one_day_get_different_numbers()
+        Dim F As frmpf = New_Pf()
+        F.Uc_kh1.SetBh("K001")
+        Ret_Input_Val = {New _Ret_Input_Val With {.spbh = "SP1", .sl = 1, .Dj = 10, .Zk = 1}}
+        F.批量增加行(False)
+        F.txtysje.Text = "10"
+        Using D As Dialogs = Save_Answers()
+            F.BtnSave.PerformClick()
+        End Using
+        Close_Pf(F)
+        Dim Ys As New frmsk_ys(True)
+        Ys.Show()
+        Ys.Uc_kh1.SetBh("K001")
+        Ys.txtje.Text = "30"
+        Using D As New Dialogs
+            Ys.BtnSave.PerformClick()
+        End Using
+        Ys.Close()
+        Assert.Equal(2D, Scalar("select count(distinct 单据编号) from 收款单"))
+    End Sub
+
+    <Fact>
     Public Sub Alibaba_order_file_becomes_a_wholesale_document_of_a_new_customer()
         Close_Pf(New_Pf())
         Dim Dt As New DataTable
@@ -119,6 +157,7 @@ Public Class WholesaleTests
         Next
         Dt.Rows.Add("A100", "2026-12-01 10:00:00", "buyer1", "李记商行", "杭州", "0571-1", "139", "李四", "SP1", "10", "2", "苹果")
         Dt.Rows.Add("", "", "", "", "", "", "", "", "SP2", "5", "4", "香蕉")
+        Dt.Rows.Add("A200", "2026-12-02 10:00:00", "buyer1", "李记商行", "杭州", "0571-1", "139", "李四", "SP2", "5", "1", "香蕉")
         Dim File As String = IO.Path.Combine(IO.Path.GetTempPath(), "wj_" & Guid.NewGuid.ToString("N") & ".xlsx")
         ExcelProc.Mdl_npoi.ReadDataTableToExcel(Dt, File, "订单")
         Dim Frm As New FrmFrom_xls_albb_dd_in
@@ -128,10 +167,13 @@ Public Class WholesaleTests
         Using D As New Dialogs With {.Answer = DialogResult.No}
             Frm.BtnOk.PerformClick()
             Frm.Close()
+            ' A document saved without a source draft deletes none.
+            Assert.DoesNotContain(D.Seen, Function(s) s.Contains("不能直接删除"))
         End Using
         Assert.Equal("李记商行", New Class_Kh().Get_kh_Mc("buyer1"))
         Assert.Equal(40D, Scalar("select 合计金额 from 批发总表 where 客户编号='buyer1' and 单据备注 like '%A100'"))
-        Assert.Equal(0D, Scalar("select 应收款 from 批发总表 where 客户编号='buyer1'"))
+        Assert.Equal(5D, Scalar("select 合计金额 from 批发总表 where 客户编号='buyer1' and 单据备注 like '%A200'"))
+        Assert.Equal(0D, Scalar("select sum(应收款) from 批发总表 where 客户编号='buyer1'"))
         Assert.Equal(0D, New Class_Kh().Get_kh_yszk("buyer1"))
         Assert.Equal(98D, Scalar("select 数量 from wj仓库 where 商品编号='SP1'"))
     End Sub

@@ -20,6 +20,8 @@ Namespace MyDJBH
         ''' </summary>
         Public Function GetORSet_New_Djbh(ByVal DjType As String, ByVal Set_Flag As Boolean, ByVal Msg_Flag As Boolean) As String
             Dim Rd As OleDb.OleDbDataReader = Nothing
+            ' 预收款单 and 预付款单 are written into the 收款单 / 付款单 tables: they count on those tables' counters.
+            If DjType = YwDj_Type.Yskd Then DjType = YwDj_Type.Skd Else If DjType = YwDj_Type.Yfkd Then DjType = YwDj_Type.Fkd
             Try
                 ' A counter moved on by another machine between the read and the update is read again.
                 For Try_n As Integer = 1 To 10

@@ -5,7 +5,7 @@ Namespace MyYgxx
     ''' <summary>
     ''' Employees and their rights. An employee is a row of 员工信息 (工号, 姓名, 密码, 门店名称,
     ''' 查看门店, 管理员, 停用); each right he holds is a row of 员工权限 (工号, 权限). An administrator
-    ''' (管理员 true) holds every right and is barred by none of the 禁… rights.
+    ''' (管理员 true) holds every right and is barred by none of the 禁… and 只允许… rights.
     ''' </summary>
     Module Mdl_相关函数_员工
 
@@ -24,8 +24,8 @@ Namespace MyYgxx
                     If OC_DbFiledVal_Ret_BooleanVal(Rs("停用")) Then
                         Ret = False
                     ElseIf OC_DbFiledVal_Ret_BooleanVal(Rs("管理员")) Then
-                        ' A 禁… right forbids something; the administrator is forbidden nothing.
-                        Ret = Not Qx_Name.StartsWith("禁")
+                        ' A 禁… or 只允许… right restricts; the administrator is restricted by nothing.
+                        Ret = Not (Qx_Name.StartsWith("禁") OrElse Qx_Name.StartsWith("只允许"))
                     Else
                         Rs.Close()
                         Rs = CNmain.RunSql_Para_Reader("select 工号 from 员工权限 where 工号=? and 权限=?", Gh, Qx_Name & "")
