@@ -69,4 +69,32 @@ Public Class PrintSettingsTests
             Assert.Contains(D.Seen, Function(s) s.Contains("打印设置"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Every_default_template_ships_and_a_purchase_document_prints_its_figures_with_it()
+        Open_Dbs()
+        OC_Curr_Gh = "0001"
+        ' read_gsxx has set each template name to its default: each is laid beside the program from the shipped folder
+        For Each Fld As Reflection.FieldInfo In GetType(Mdl_全局变量).GetFields().Where(Function(F) F.Name.StartsWith("LOC_Str_PrnFile_"))
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Frx", Fld.GetValue(Nothing)), Path.Combine(Application.StartupPath, Fld.GetValue(Nothing)), True)
+        Next
+        CNmain.RunSql_Para_Insert("新商品信息", "商品编号,条形码,商品名称,单位,进货价,删除,停用", "SP1", "69SP1", "苹果", "个", 10D, False, False)
+        Dim Jh As Frmjh = MyProg.Creat_New_Windows_Cg_jh("")
+        With Jh.UC_input_key1
+            .TxtSpbh.Text = "SP1" : .Txtsl.Text = "3" : .txtdj.Text = "10" : .txtzk.Text = "1"
+            .Btnok.PerformClick()
+        End With
+        Dim Before As Date = Now.AddSeconds(-1)
+        Using New Dialogs
+            Jh.BtnPrn.PerformClick()
+            Close_Window_Prompt_Flag = False
+            Jh.Close()
+            Close_Window_Prompt_Flag = True
+        End Using
+        Dim Out As String = Directory.GetFiles(FastReport.Report.Print_Folder, "打印格式_进货单_A4_210x297_*.txt").Single(Function(F) File.GetLastWriteTime(F) >= Before)
+        Dim Text As String = File.ReadAllText(Out)
+        Assert.Contains("报表: 打印格式_进货单_A4_210x297.frx", Text)
+        Assert.Matches("合计金额\s*:\s*30\.00", Text)
+        Assert.Matches("SP1\s.*苹果", Text)
+    End Sub
 End Class
