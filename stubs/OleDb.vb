@@ -308,7 +308,7 @@ Namespace Global.System.Data.OleDb
     Friend Module JetSql
         Private ReadOnly Renamed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
             {"left", "jet_left"}, {"right", "jet_right"}, {"isnull", "jet_isnull"}, {"format", "jet_format"},
-            {"date", "jet_date"}}
+            {"date", "jet_date"}, {"sum", "jet_sum"}}
 
         ''' <summary>Splits the text into string literals, [names] and the rest, and translates the
         ''' rest: #date# literals, ? parameters, &amp; joining text, Jet's words and functions.</summary>
@@ -461,6 +461,19 @@ Namespace Global.System.Data.OleDb
         Public Overrides Function Invoke(ByVal args() As Object) As Object
             Dim c As Object = args(0)
             Return If(Not JetFunctions.IsNull(c) AndAlso CDbl(Val(c)) <> 0, args(1), args(2))
+        End Function
+    End Class
+
+    ''' <summary>Jet's Sum: the sum of a money or number column is a real number (SQLite's sum of whole
+    ''' numbers is whole, and the reader would type the column by it); Null over no values.</summary>
+    <SqliteFunction(Name:="jet_sum", Arguments:=1, FuncType:=FunctionType.Aggregate)>
+    Friend Class JetSum
+        Inherits SqliteFunction
+        Public Overrides Sub [Step](ByVal args() As Object, ByVal stepNumber As Integer, ByRef contextData As Object)
+            If Not JetFunctions.IsNull(args(0)) Then contextData = If(contextData, 0D) + CDec(Val(args(0)))
+        End Sub
+        Public Overrides Function Final(ByVal contextData As Object) As Object
+            Return If(contextData Is Nothing, DBNull.Value, CDbl(contextData))
         End Function
     End Class
 

@@ -72,6 +72,7 @@ Public Class FrmSet_OffLineSale
         LOC_Int_Offline_Down_info_pic = IIf(chkDown_pic.Checked, 1, 0)
         write_gsxx()
         Sysrec_Add(Now, OC_Curr_Gh, "断网销售设置-保存")
+        Set_OffLine_Info(OffLine_Due())
         MessageBox.Show("断网销售设置已保存！")
         Me.DialogResult = DialogResult.OK
     End Sub

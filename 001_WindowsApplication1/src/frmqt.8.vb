@@ -432,8 +432,9 @@ thetag_iterator:
 
             If Not IsNothing(rs) Then rs.Close()
             ' Payments are summed per method. Methods not in SysVal_Jsfs_name are ignored, and
-            ' names compare case-insensitively under Option Compare Text.
-            CNmain.RunSql("select 结算方式, sum(金额) as je from 出入金记录 where 单据类型_单据编号='" & Replace(djbh, "'", "''") & "' group by 结算方式", rs)
+            ' names compare case-insensitively under Option Compare Text. Only the sale's own type
+            ' counts: 入金 and 出金 records are numbered by counters of their own and may share the number.
+            CNmain.RunSql("select 结算方式, sum(金额) as je from 出入金记录 where 单据类型_单据编号='" & Replace(djbh, "'", "''") & "' and 单据类型='" & IIf(xs = 1, YwDj_Type.Lsd, YwDj_Type.Lsthd) & "' group by 结算方式", rs)
             While rs.Read()
 
                 For j = 0 To SysVal_Jsfs_name.GetUpperBound(0)

@@ -740,7 +740,7 @@ Partial Module Mdl_读系统表
 
             ' Reached only when every read above succeeded. Any exception jumps to Catch and skips
             ' this call.
-            If OffLineSale.Cur_OffLine_State_Flag = True Then
+            If OffLineSale.OffLine_Due() Then
                 OffLineSale.Set_OffLine_Info(True)
             Else
                 OffLineSale.Set_OffLine_Info(False)

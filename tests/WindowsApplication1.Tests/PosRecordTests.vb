@@ -2,8 +2,9 @@ Option Compare Text
 Imports System.IO
 
 ''' <summary>
-''' The till's records: cash put in and taken out through frmqt's 入金 / 出金 and frmqt_crj, and a
-''' sale made offline in the local copy that reaches the main database on upload.
+''' The till's records: cash put in and taken out through frmqt's 入金 / 出金 and frmqt_crj, the
+''' reprinted receipt's cash, the shift report's sums, going offline by the settings, and a sale
+''' made offline in the local copy that reaches the main database on upload.
 ''' </summary>
 Public Class PosRecordTests
     Private Shared Function Scalar(ByVal Sql As String, ByVal ParamArray Vals() As Object) As Object
@@ -24,6 +25,12 @@ Public Class PosRecordTests
     Private Shared Function Crj(ByVal Btn As Button, ByVal Je As String) As List(Of String)
         Return Enter_Once(Of frmqt_crj)(Btn, Sub(w) w.txtje.Text = Je, Function(w) w.btnok)
     End Function
+
+    ''' <summary>SP1 (12.5 yuan, 100 in stock) in the archive and the main warehouse.</summary>
+    Private Shared Sub Add_SP1()
+        CNmain.RunSql_Para_Insert("新商品信息", "商品编号,条形码,商品名称,单位,零售价,零售折扣,成本单价,数量,删除,停用", "SP1", "690000000001", "苹果", "个", 12.5D, 1D, 5D, 100, False, False)
+        CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", "SP1", "主仓库", 100)
+    End Sub
 
     <Fact>
     Public Sub Cash_in_and_cash_out_are_recorded_in_出入金记录()
@@ -48,11 +55,66 @@ Public Class PosRecordTests
     End Sub
 
     <Fact>
+    Public Sub Reprint_shows_the_cash_of_the_sale_only_beside_a_入金_of_the_same_number()
+        Dim F As frmqt = Open_Qt()
+        Add_SP1()
+        Scan(F, "SP1", "2")
+        Enter_Once(Of frmqt_jywc)(F.BtnJs_Cash, Sub(w) w.txtje1.Text = "30", Function(w) w.btnok)
+        Crj(F.BtnRj, "100")
+        Dim Djbh As String = CStr(Scalar("select 单据编号 from 零售总表"))
+        Assert.Equal(Djbh, Scalar("select 单据类型_单据编号 from 出入金记录 where 单据类型='入金'"))
+        Dim Frx As String = Path.GetTempFileName()
+        Using D As New Dialogs
+            F.Prn_Dj(Djbh, 1, True, Frx, True, False)
+        End Using
+        Close_Qt(F)
+        Dim Printed As String = Directory.GetFiles(FastReport.Report.Print_Folder, Path.GetFileNameWithoutExtension(Frx) & "_*").Single()
+        Assert.Matches("有结算金额的支付方式 +: 现金:25\.00\r?\n", File.ReadAllText(Printed))
+    End Sub
+
+    <Fact>
+    Public Sub Shift_report_sums_the_amounts_with_their_decimals()
+        Open_Dbs()
+        OC_Curr_Gh = "0001"
+        For Each R In {New With {.Lx = "入金", .Je = 200D}, New With {.Lx = "出金", .Je = -50D}, New With {.Lx = "零售单", .Je = 62.6D}, New With {.Lx = "零售退货单", .Je = -17.5D}}
+            CNmain.RunSql_Para_Insert("出入金记录", "单据类型,单据类型_单据编号,日期,工号,结算方式,金额,机器编号", R.Lx, "1", Today, "0001", "现金", R.Je, OC_Curr_jqbh)
+        Next
+        Using F As New frmreport_jbbb(True)
+            F.Show()
+            Assert.Contains("应交现金: 195.10", F.lbhz.Text)
+            Assert.Equal({200D, -50D, 62.6D, -17.5D}, F.DGV.Rows.Cast(Of DataGridViewRow).Take(4).Select(Function(R) CDec(R.Cells("金额").Value)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Offline_by_the_force_flag_at_the_start_and_online_again_when_it_is_saved_off()
+        Open_Dbs()
+        OC_Curr_Gh = "0001"
+        Dim Main_Path As String = LOC_Str_dbpath
+        OffLineSale.LOC_Int_OffLineSale_Use = 1 : OffLineSale.LOC_Int_OffLineSale_Must = 1
+        write_gsxx()
+        File.Copy(Path.Combine(Main_Path, MyVal.Mdl_全局常量.Main_Mdb_Filename), Path.Combine(Application.StartupPath, MyVal.Mdl_全局常量.Main_Mdb_EMP_Filename), True)
+        Try
+            read_gsxx()
+            Assert.True(OffLineSale.Cur_OffLine_State_Flag)
+            Assert.Equal(Application.StartupPath & "\OffLine", LOC_Str_dbpath)
+            Using F As New FrmSet_OffLineSale, D As New Dialogs
+                F.Show()
+                F.chkMust.Checked = False
+                F.btnsave.PerformClick()
+            End Using
+            Assert.False(OffLineSale.Cur_OffLine_State_Flag)
+            Assert.Equal(Main_Path, LOC_Str_dbpath)
+        Finally
+            OffLineSale.Set_OffLine_Info(False)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Sale_made_offline_reaches_the_main_database_on_upload()
         Open_Dbs()
         OC_Curr_Gh = "0001"
-        CNmain.RunSql_Para_Insert("新商品信息", "商品编号,条形码,商品名称,单位,零售价,零售折扣,成本单价,数量,删除,停用", "SP1", "690000000001", "苹果", "个", 12.5D, 1D, 5D, 100, False, False)
-        CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", "SP1", "主仓库", 100)
+        Add_SP1()
         Dim Local_File As String = Path.Combine(Application.StartupPath, "OffLine", MyVal.Mdl_全局常量.Main_Mdb_Filename)
         If File.Exists(Local_File) Then File.Delete(Local_File)
         Dim Emp As String = Path.Combine(Path.GetTempPath(), "wj_" & Guid.NewGuid.ToString("N"))

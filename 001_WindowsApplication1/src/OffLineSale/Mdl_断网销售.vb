@@ -14,17 +14,19 @@ Namespace OffLineSale
         Public LOC_Int_Offline_Down_info_kcsl As Integer = 0, LOC_Int_Offline_Down_info_pic As Integer = 1
         Public LOC_Str_Offline_Down_Mode As String = "增量", LOC_Str_Offline_Down_Date As String = ""
 
-        ''' <summary>True when the database server named in the settings answers.</summary>
+        ''' <summary>True when the main database named in the settings (server or Access file) answers.</summary>
         Public Function Check_Link_Dbsys_Server() As Boolean
-            Dim Test_Db As New MyDB
             Try
-                Test_Db.OpenDb(LOC_Str_DbType, LOC_Str_SQLDBname, LOC_Str_SQLUsername, LOC_Str_SQLPassword, LOC_Str_SQLServerName)
+                Open_Server_Db().Close()
                 Return True
             Catch ex As Exception
                 Return False
-            Finally
-                Test_Db.Close()
             End Try
+        End Function
+
+        ''' <summary>True when this till sells offline: 启用断网销售, and 强制进行断网销售 or the server out of reach.</summary>
+        Public Function OffLine_Due() As Boolean
+            Return LOC_Int_OffLineSale_Use = 1 AndAlso (LOC_Int_OffLineSale_Must = 1 OrElse Not Check_Link_Dbsys_Server())
         End Function
 
         ''' <summary>
