@@ -1,7 +1,7 @@
 Option Compare Text
 ''' <summary>
 ''' The start: the system database and its settings, the main database and its shared settings,
-''' the schema upgrade, an employee's sign-in, then the main window.
+''' the schema upgrade (not of the local copy while selling offline), an employee's sign-in, then the main window.
 ''' </summary>
 Module Mdl_启动
     Sub Main()
@@ -10,7 +10,7 @@ Module Mdl_启动
         DbUpdate_Sys()
         read_gsxx()
         If Not DbMain_open() Then Return
-        DbUpdate_Main(LOC_Str_DbType)
+        If Not OffLineSale.Cur_OffLine_State_Flag Then DbUpdate_Main(LOC_Str_DbType)
         Read_sysinfo()
         System_Init_Val()
         If Not Sign_In(New frmenter("")) Then Return

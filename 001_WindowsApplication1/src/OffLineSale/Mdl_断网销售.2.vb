@@ -11,11 +11,11 @@ Namespace OffLineSale
 
         Private ReadOnly Offline_Db_Path As String = Application.StartupPath & "\OffLine"
 
-        ''' <summary>The main-database tables the till reads while selling, copied whole by Down_Info.</summary>
+        ''' <summary>The main-database tables the till (and the start: 客户信息, 供应商信息) reads while selling, copied whole by Down_Info.</summary>
         Private ReadOnly Offline_Down_Tables() As String = {"新商品信息", "分店价格表", "sp会员折扣", "关联商品", "序列号", "类别", "仓库信息", "默认机器信息",
             "结算方式", "会员信息", "会员类别", "类别积分设置表", "会员限购商品", "零售活动", "零售活动_捆绑销售", "hdtime",
             "商品促销单总表", "商品促销单明细表", "新系统设置", "单据编号定义", "员工信息", "员工权限", "门店信息", "常用类",
-            "代金券", "IC卡", "结帐表_商品"}
+            "代金券", "IC卡", "结帐表_商品", "客户信息", "供应商信息"}
 
         ''' <summary>
         ''' The tables a sale writes (and wj仓库 新商品图片 when they are not downloaded): the local copy
@@ -125,6 +125,10 @@ Namespace OffLineSale
                         Copy_Rows(Local_Db, Server_Db, "库存动态表", False, "单据编号=? and (业务=? or 业务=?)", Djbh, YwDj_Type.Lsd, YwDj_Type.Lsthd)
                         Add_Kc_To_Server(Local_Db, Server_Db, Djbh)
                     End If
+                    ' The main database's counter moves up to the local one, so that a later download
+                    ' does not give the local copy the numbers of sales already uploaded again.
+                    Dim Lsh As Object = Local_Db.RunSql_Para_Scalar("select 当前流水号 from 单据编号定义 where 单据类型=?", YwDj_Type.Lsd)
+                    Server_Db.RunSql_Para("update 单据编号定义 set 当前流水号=? where 单据类型=? and 当前流水号<?", Lsh, YwDj_Type.Lsd, Lsh)
                     Server_Db.Commit()
 
                     Local_Db.BeginTransaction()
