@@ -82,7 +82,7 @@ Public Class MemberSaleTests
                                                  H.TxtSr.Text = "1990-5-1" : H.TxtSj.Text = "13900000000" : H.TxtPass.Text = "123"
                                                  H.BtnSave.PerformClick()
                                              End Sub}
-            F.BtnAddHy.PerformClick()
+            F.MnuAddHy.PerformClick()
         End Using
         Close_Qt(F)
         Assert.Equal("1990-05-01", CNmain.RunSql_Para_Scalar("select 出生日期 from 会员信息 where 会员卡号='H2' and 会员类别='银卡' and 卡密码='123'"))

@@ -55,7 +55,7 @@ Public Class PosRecordTests
     End Sub
 
     <Fact>
-    Public Sub Reprint_shows_the_cash_of_the_sale_only_beside_a_入金_of_the_same_number()
+    Public Sub Reprint_counts_its_prints_and_shows_the_cash_of_the_sale_only_beside_a_入金_of_the_same_number()
         Dim F As frmqt = Open_Qt()
         Add_SP1()
         Scan(F, "SP1", "2")
@@ -66,10 +66,12 @@ Public Class PosRecordTests
         Dim Frx As String = Path.GetTempFileName()
         Using D As New Dialogs
             F.Prn_Dj(Djbh, 1, True, Frx, True, False)
+            F.Prn_Dj(Djbh, 1, True, Frx, True, False)
         End Using
         Close_Qt(F)
-        Dim Printed As String = Directory.GetFiles(FastReport.Report.Print_Folder, Path.GetFileNameWithoutExtension(Frx) & "_*").Single()
+        Dim Printed As String = Directory.GetFiles(FastReport.Report.Print_Folder, Path.GetFileNameWithoutExtension(Frx) & "_*").OrderBy(Function(P) P).Last()
         Assert.Matches("有结算金额的支付方式 +: 现金:25\.00\r?\n", File.ReadAllText(Printed))
+        Assert.Matches("打印次数 +: 2\r?\n", File.ReadAllText(Printed))
     End Sub
 
     <Fact>

@@ -52,8 +52,10 @@ Namespace MyProg
 
         Private Const Prn_Czlx As String = "打印单据"
 
-        ''' <summary>Records that the document was printed once more (a 打印单据 step of its history).</summary>
+        ''' <summary>Records that the document was printed once more (a 打印单据 step of its history);
+        ''' a retail sale also counts it in 零售总表.打印, which its receipt reads.</summary>
         Public Function Ywdj_Prn_Flag_Set(ByVal DjType As String, ByVal Djbh As String) As Boolean
+            If DjType = YwDj_Type.Lsd Then CNmain.RunSql_Para("update 零售总表 set 打印=打印+1,打印时间=? where 单据编号=?", Now.ToString(OC_format_DateTime), Djbh & "")
             Return Dj_Operation_History_Add(DjType, Djbh, Prn_Czlx, "")
         End Function
 
