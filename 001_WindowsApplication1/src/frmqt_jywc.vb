@@ -214,9 +214,10 @@ Public Class frmqt_jywc
         Me.DialogResult = DialogResult.No
     End Sub
 
-    ''' <summary>A return against sale SouDjbh pays back by the methods (and cards) that sale was paid with.</summary>
+    ''' <summary>A return against sale SouDjbh pays back by the methods (and cards) that sale was paid with
+    ''' (its own records: 入金 and 出金 may share its number).</summary>
     Public Sub Set_TH_Soudjbh(ByVal SouDjbh As String)
-        Dim T As DataTable = CNmain.RunSql_Para_Table("select 结算方式,会员卡号,sum(金额) as je from 出入金记录 where 单据类型_单据编号=? group by 结算方式,会员卡号 order by min(id)", SouDjbh)
+        Dim T As DataTable = CNmain.RunSql_Para_Table("select 结算方式,会员卡号,sum(金额) as je from 出入金记录 where 单据类型_单据编号=? and 单据类型=? group by 结算方式,会员卡号 order by min(id)", SouDjbh, YwDj_Type.Lsd)
         If T.Rows.Count = 0 Then Exit Sub
         For i As Integer = 0 To Math.Min(T.Rows.Count, 3) - 1
             Set_Jsfs(i, OC_DbFiledVal_Ret_StrVal(T.Rows(i)("结算方式")), OC_DbFiledVal_Ret_StrVal(T.Rows(i)("会员卡号")))
