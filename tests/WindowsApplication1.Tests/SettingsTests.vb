@@ -128,6 +128,13 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub Drawer_opens_with_the_default_command_ESC_p()
+        Dim Port As String = IO.Path.GetTempFileName()
+        MyDevice.Mdl_硬件接口.Qx_Open("指令1_适用接POS小票打印机", Port)
+        Assert.Equal(New Byte() {27, 112, 0, 60, 255}, IO.File.ReadAllBytes(Port))
+    End Sub
+
+    <Fact>
     Public Sub Device_page_keeps_the_scale_display_and_drawer_settings_after_a_restart()
         Open_Dbs()
         Using D As New Dialogs

@@ -82,10 +82,12 @@ Namespace MyDevice
         ''' <summary>
         ''' Opens the cash drawer: Kxzl is its command as byte values (e.g. "27,112,0,60,255", ESC p),
         ''' written to port Kxdk (a serial port such as com1, or a device such as lpt1 or /dev/usb/lp0).
+        ''' The settings' default 指令1_适用接POS小票打印机 is ESC p for a drawer on the receipt printer.
         ''' With no drawer attached nothing happens.
         ''' </summary>
         Public Sub Qx_Open(ByVal Kxzl As String, ByVal Kxdk As String)
             Try
+                If Kxzl.StartsWith("指令1") Then Kxzl = "27,112,0,60,255"
                 Dim Data() As Byte = Kxzl.Split({","c, " "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) CByte(Val(s))).ToArray
                 If Data.Length = 0 Then Exit Sub
                 If Kxdk.ToUpper.StartsWith("COM") Then
