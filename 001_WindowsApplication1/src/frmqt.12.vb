@@ -314,6 +314,7 @@ Partial Public Class frmqt
         Dim Frm As New FrmSet_OffLineSale
         Frm.FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable
         Frm.ShowDialog()
+        Timer_GD_disp_Tick(Me, Nothing) ' the title shows the state the settings left at once
     End Sub
 #End Region
     Private Property Str_Up_Dj_Info() As String
