@@ -253,12 +253,6 @@ Public Class Class_SQLRD_DT_DGV
             Next
         End If
 
-        If T_Add_Select AndAlso T_Dgv.Columns.Contains(Con_Select_ColName) Then
-            T_Dgv.ReadOnly = False
-            For Each Col As DataGridViewColumn In T_Dgv.Columns
-                Col.ReadOnly = (Col.Name <> Con_Select_ColName)
-            Next
-        End If
         Return True
     End Function
 

@@ -28,6 +28,15 @@ Public Class ProductFindTests
         Return Dgv.Rows.Cast(Of DataGridViewRow).Select(Function(R) OC_DbFiledVal_Ret_StrVal(R.Cells("商品编号").Value)).Where(Function(S) S <> "").ToList
     End Function
 
+    ''' <summary>A left click on the tick of row Row, as the mouse gives it: down, up, click.</summary>
+    Private Sub Click_Tick(ByVal Dgv As DataGridView, ByVal Row As Integer)
+        Dim Cell As Drawing.Rectangle = Dgv.GetCellDisplayRectangle(Dgv.Columns("选取").Index, Row, False)
+        Dim E As New MouseEventArgs(MouseButtons.Left, 1, Cell.X + Cell.Width \ 2, Cell.Y + Cell.Height \ 2, 0)
+        For Each Name As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Dgv, {E})
+        Next
+    End Sub
+
     <Fact>
     Public Sub Part_of_a_name_finds_the_products_that_have_it()
         Init()
@@ -110,8 +119,13 @@ Public Class ProductFindTests
     Public Sub A_tool_given_the_ticked_products_gets_those_alone()
         Init()
         Dim F As frmDoc_Find = Find("")
+        ' One click on the sum row's tick ticks every row, a second clears them all; then one click
+        ' each ticks P1 and P3.
+        Click_Tick(F.DGV, 3)
+        Assert.All(F.DGV.Rows.Cast(Of DataGridViewRow), Sub(R) Assert.True(R.Cells("选取").Value))
+        Click_Tick(F.DGV, 3)
         For Each R As DataGridViewRow In F.DGV.Rows
-            If {"P1", "P3"}.Contains(OC_DbFiledVal_Ret_StrVal(R.Cells("商品编号").Value)) Then R.Cells("选取").Value = True
+            If {"P1", "P3"}.Contains(OC_DbFiledVal_Ret_StrVal(R.Cells("商品编号").Value)) Then Click_Tick(F.DGV, R.Index)
         Next
         ' 选中的商品 answers Yes.
         Using Answers As New Dialogs With {.Answer = DialogResult.Yes}
