@@ -368,10 +368,7 @@ Public Class Class_hy
 
     ''' <summary>Shows one member in the member form (frmhyxx). False for an unknown card.</summary>
     Public Function OPEN_window_HY_LOOK(ByVal Hykh As String) As Boolean
-        If Not is_Exist_hykh(Hykh) Then
-            MessageBox.Show("会员卡号:" & Hykh & " 不存在！")
-            Return False
-        End If
+        If Not HY_Read(Hykh, True) Then Return False
         Dim Frm As New frmhyxx(Hykh)
         Frm.ShowDialog()
         Frm.Dispose()

@@ -26,12 +26,6 @@ Public Class PosRecordTests
         Return Enter_Once(Of frmqt_crj)(Btn, Sub(w) w.txtje.Text = Je, Function(w) w.btnok)
     End Function
 
-    ''' <summary>SP1 (12.5 yuan, 100 in stock) in the archive and the main warehouse.</summary>
-    Private Shared Sub Add_SP1()
-        CNmain.RunSql_Para_Insert("新商品信息", "商品编号,条形码,商品名称,单位,零售价,零售折扣,成本单价,数量,删除,停用", "SP1", "690000000001", "苹果", "个", 12.5D, 1D, 5D, 100, False, False)
-        CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", "SP1", "主仓库", 100)
-    End Sub
-
     <Fact>
     Public Sub Cash_in_and_cash_out_are_recorded_in_出入金记录()
         Dim F As frmqt = Open_Qt()
@@ -57,7 +51,7 @@ Public Class PosRecordTests
     <Fact>
     Public Sub Reprint_counts_its_prints_and_shows_the_cash_of_the_sale_only_beside_a_入金_of_the_same_number()
         Dim F As frmqt = Open_Qt()
-        Add_SP1()
+        Add_Sp("SP1", "690000000001", "苹果", 12.5D, 100)
         Scan(F, "SP1", "2")
         Enter_Once(Of frmqt_jywc)(F.BtnJs_Cash, Sub(w) w.txtje1.Text = "30", Function(w) w.btnok)
         Crj(F.BtnRj, "100")
@@ -116,7 +110,7 @@ Public Class PosRecordTests
     Public Sub Sale_made_offline_reaches_the_main_database_on_upload()
         Open_Dbs()
         OC_Curr_Gh = "0001"
-        Add_SP1()
+        Add_Sp("SP1", "690000000001", "苹果", 12.5D, 100)
         Dim Local_File As String = Path.Combine(Application.StartupPath, "OffLine", MyVal.Mdl_全局常量.Main_Mdb_Filename)
         If File.Exists(Local_File) Then File.Delete(Local_File)
         Dim Emp As String = Path.Combine(Path.GetTempPath(), "wj_" & Guid.NewGuid.ToString("N"))

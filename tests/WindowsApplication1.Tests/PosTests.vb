@@ -6,11 +6,6 @@ Option Compare Text
 ''' rights the employee lacks).
 ''' </summary>
 Public Class PosTests
-    Private Shared Sub Add_Sp(ByVal Bh As String, ByVal Txm As String, ByVal Mc As String, ByVal Lsj As Decimal, ByVal Stock As Decimal)
-        CNmain.RunSql_Para_Insert("新商品信息", "商品编号,条形码,商品名称,单位,零售价,零售折扣,成本单价,数量,删除,停用", Bh, Txm, Mc, "个", Lsj, 1D, 5D, Stock, False, False)
-        CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", Bh, "主仓库", Stock)
-    End Sub
-
     ''' <summary>A fresh database with two products, signed in as the administrator.</summary>
     Private Shared Sub New_Db()
         Open_Dbs()

@@ -18,19 +18,6 @@ Public Class PromotionTests
         Next
     End Sub
 
-    Private Shared Function Open_Qt() As frmqt
-        Dim F As New frmqt(True)
-        F.Show()
-        Application.DoEvents()
-        Return F
-    End Function
-
-    Private Shared Sub Scan(ByVal F As frmqt, ByVal Code As String, ByVal Sl As String)
-        F.txtsl.Text = Sl
-        F.txtbhtm.Text = Code
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.txtbhtm, {New KeyEventArgs(Keys.Enter)})
-    End Sub
-
     ''' <summary>Settles the sale in cash paying Ssje; returns the amount the settle dialog asked for.</summary>
     Private Shared Function Settle(ByVal F As frmqt, ByVal Ssje As String) As Decimal
         Dim Due As Decimal = -1
@@ -45,12 +32,6 @@ Public Class PromotionTests
         End Using
         Return Due
     End Function
-
-    Private Shared Sub Close_Qt(ByVal F As frmqt)
-        Close_Window_Prompt_Flag = False
-        F.Close()
-        Close_Window_Prompt_Flag = True
-    End Sub
 
     ''' <summary>Opens the promotion list, presses 新增 for Hdtype and fills the editor with Fill before 保存.</summary>
     Private Shared Sub Add_HD(ByVal Hdtype As String, ByVal Fill As Action(Of frmqt_hd_input))

@@ -11,6 +11,12 @@ Public Module Test_Helpers
         Return CDec(CNmain.RunSql_Para_Scalar(Sql, Vals))
     End Function
 
+    ''' <summary>A product (cost 5) with Stock in the archive and the main warehouse.</summary>
+    Public Sub Add_Sp(ByVal Bh As String, ByVal Txm As String, ByVal Mc As String, ByVal Lsj As Decimal, ByVal Stock As Decimal)
+        CNmain.RunSql_Para_Insert("新商品信息", "商品编号,条形码,商品名称,单位,零售价,零售折扣,成本单价,数量,删除,停用", Bh, Txm, Mc, "个", Lsj, 1D, 5D, Stock, False, False)
+        CNmain.RunSql_Para_Insert("wj仓库", "商品编号,仓库,数量", Bh, "主仓库", Stock)
+    End Sub
+
     ''' <summary>The POS opened as the main window opens it.</summary>
     Public Function Open_Qt() As frmqt
         Dim F As New frmqt(True)
