@@ -23,6 +23,10 @@ Public Module TestDb
 
     ''' <summary>The start's steps up to the sign-in, with 数据库路径 set to the folder.</summary>
     Public Function Open_Dbs() As String
+        ' The last tests' fonts and statements are finalized here, while no window draws and no
+        ' command runs: libgdiplus and SQLite can corrupt the heap finalizing them beside that work.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "wj_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Folder)
         Mdl_全局常量.Sys_Mdb_PathFilename = Make_Db("wjsys", Folder)
