@@ -141,6 +141,7 @@ Public Class PosRecordTests
         Assert.Equal(2D, CDec(Scalar("select 数量 from 零售明细表 where 商品编号='SP1'")))
         Assert.Equal(25D, CDec(Scalar("select sum(金额) from 出入金记录 where 单据类型='零售单'")))
         Assert.Equal(98D, CDec(Scalar("select 数量 from wj仓库 where 商品编号='SP1'")))
+        Assert.Equal({98D, 2D}, {CDec(Scalar("select 数量 from 新商品信息 where 商品编号='SP1'")), CDec(Scalar("select 总销售数量 from 新商品信息 where 商品编号='SP1'"))})
         Assert.Equal(1L, CLng(Scalar("select 当前流水号 from 单据编号定义 where 单据类型='零售单'")))
         Assert.True(OffLineSale.Upload_Data(False, False))
         Assert.Equal(1L, CLng(Scalar("select count(*) from 零售总表")))

@@ -265,7 +265,11 @@ Namespace OffLineSale
             End Try
         End Function
 
-        ''' <summary>Puts the stock change of an offline sale (its 库存动态表 quantities) onto the main database's wj仓库.</summary>
+        ''' <summary>
+        ''' Puts the stock change of an offline sale (its 库存动态表 quantities) onto the main database's
+        ''' wj仓库 and, as an online sale's SPKC_Add does, onto 新商品信息's 数量 and 总销售数量, and a sale
+        ''' (not a return) sets 最后销售时间.
+        ''' </summary>
         Private Sub Add_Kc_To_Server(ByVal Local_Db As MyDB, ByVal Server_Db As MyDB, ByVal Djbh As String)
             Dim Rd As OleDbDataReader = Nothing
             Dim Kc As New List(Of Object())
@@ -277,10 +281,13 @@ Namespace OffLineSale
             Finally
                 If Rd IsNot Nothing Then Rd.Close()
             End Try
+            Dim Rq As Object = Local_Db.RunSql_Para_Scalar("select 日期 from 零售总表 where 单据编号=? and 退货=?", Djbh, "销售")
             For Each R As Object() In Kc
                 If Server_Db.RunSql_Para("update [wj仓库] set 数量=数量+? where 商品编号=? and 仓库=?", R(0), R(1), R(2)) = 0 Then
                     Server_Db.RunSql_Para("insert into [wj仓库] (商品编号,仓库,数量) values (?,?,?)", R(1), R(2), R(0))
                 End If
+                Server_Db.RunSql_Para("update [新商品信息] set 数量=数量+?,总销售数量=总销售数量-? where 商品编号=?", R(0), R(0), R(1))
+                If IsDate(Rq) Then Server_Db.RunSql_Para("update [新商品信息] set 最后销售时间=? where 商品编号=?", CDate(Rq).ToString(OC_format_DateTime), R(1))
             Next
         End Sub
 
