@@ -9,7 +9,7 @@ Public Class ComboBoxTreeView
 
     Private WithEvents Tv As New TreeView
     Private ReadOnly Host As ToolStripControlHost
-    Private ReadOnly Popup As New ToolStripDropDown
+    Private ReadOnly Popup As New Tree_Popup
     Private Allow_New As Boolean = True
 
     Public Sub New()
@@ -65,10 +65,18 @@ Public Class ComboBoxTreeView
         Tv.Focus()
     End Sub
 
+    ''' <summary>The drop-down. Under Mono one that Close hides keeps the keyboard from the form; Dismiss closes it as Escape does, which hands the keyboard back.</summary>
+    Private Class Tree_Popup
+        Inherits ToolStripDropDown
+        Public Sub Dismiss()
+            ProcessDialogKey(Keys.Escape)
+        End Sub
+    End Class
+
     Private Sub Pick(ByVal Node As TreeNode)
         If Node Is Nothing Then Exit Sub
         Me.Text = Node.Text
-        Popup.Close()
+        Popup.Dismiss()
         Me.Focus()
     End Sub
 
@@ -78,7 +86,7 @@ Public Class ComboBoxTreeView
 
     Private Sub Tv_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Tv.KeyDown
         If e.KeyCode = Keys.Enter Then Pick(Tv.SelectedNode)
-        If e.KeyCode = Keys.Escape Then Popup.Close()
+        If e.KeyCode = Keys.Escape Then Popup.Dismiss()
     End Sub
 
     Protected Overrides Sub OnValidating(ByVal e As System.ComponentModel.CancelEventArgs)

@@ -297,7 +297,7 @@ Partial Public Class Frmjh
             Case "商品生产日期", "商品到期日期"
                 Editor = MaskTxt_Scrq_Dqrq
                 Dim D As Date
-                MaskTxt_Scrq_Dqrq.Text = IIf(Date.TryParse(DGV.CurrentCell.Value.ToString, D), D, Today).ToString("yyyy年MM月dd日")
+                MaskTxt_Scrq_Dqrq.Text = If(Date.TryParse(DGV.CurrentCell.Value.ToString, D), D, Today).ToString("yyyy年MM月dd日")
             Case Else
                 Exit Sub
         End Select
@@ -305,6 +305,11 @@ Partial Public Class Frmjh
         Editor.Bounds = DGV.GetCellDisplayRectangle(DGV.CurrentCell.ColumnIndex, DGV.CurrentCell.RowIndex, False)
         Editor.Visible = True
         Editor.Focus()
+    End Sub
+
+    ''' <summary>Those cells don't open the grid's own editor (EditOnEnter), which would take the focus from theirs.</summary>
+    Private Sub DGV_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles DGV.CellBeginEdit
+        If {"存放货架号", "商品保质期单位", "商品生产日期", "商品到期日期"}.Contains(DGV.Columns(e.ColumnIndex).Name) Then e.Cancel = True
     End Sub
 
     Private Sub DGV_Scroll(sender As Object, e As ScrollEventArgs) Handles DGV.Scroll

@@ -384,6 +384,10 @@ Public Class frmDOC_Tool
     Private Sub btndel_Click(sender As System.Object, e As System.EventArgs) Handles btndel.Click
         If MsgBox("您确认要去除这些选中的商品吗？", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
 
+        ' The open cell editor is closed first, and none opens while rows go: under Mono the row that
+        ' moved up took the removed row's text, or an empty one.
+        DGV.EndEdit()
+        DGV.EditMode = DataGridViewEditMode.EditProgrammatically
         ' Rows are removed from the end backwards so that removing one does not shift the indexes
         ' still to be visited.
         For I As Integer = DGV.Rows.Count - 1 To 0 Step -1
@@ -392,6 +396,7 @@ Public Class frmDOC_Tool
             End If
         Next
 
+        DGV.EditMode = DataGridViewEditMode.EditOnEnter
         ' 序号 is renumbered so that it stays continuous after the removals.
         Class_Dgv.OC_Dgv_XH_rewrite()
         MsgBox("操作完成！", MsgBoxStyle.Information)

@@ -22,7 +22,7 @@ Public Class frmFrom_Report
         LB1.SetBounds(12, 36, 600, 18)
         lb2.SetBounds(12, 56, 600, 18)
         PanTop.Controls.AddRange({LBmain, LB1, lb2})
-        Dim PanBottom As New Panel With {.Dock = DockStyle.Bottom, .Height = 44}
+        Dim PanBottom As New Panel With {.Dock = DockStyle.Bottom, .Height = 44, .Width = Me.ClientSize.Width}
         BtnClose.Text = "&X 关闭"
         BtnClose.SetBounds(530, 8, 95, 28)
         BtnClose.Anchor = AnchorStyles.Top Or AnchorStyles.Right

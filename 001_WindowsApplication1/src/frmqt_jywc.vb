@@ -146,7 +146,7 @@ Public Class frmqt_jywc
     Private Sub Cmp_Zl()
         Dim Zl As Decimal = Row_Je(0) + Row_Je(1) + Row_Je(2) - Due()
         lbhjje.Text = Due().ToString("0.00")
-        Lbzlje_HJ.Text = IIf(Zl > 0, Zl, 0).ToString("0.00")
+        Lbzlje_HJ.Text = If(Zl > 0, Zl, 0D).ToString("0.00")
     End Sub
 
     Private Sub btnok_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnok.Click

@@ -556,7 +556,8 @@ Partial Public Class frmset_prn
 
     Private Sub Btnclose_Click(sender As Object, e As EventArgs) Handles Btnclose.Click
         ' Cancel leaves all the stored settings untouched. Edits in the text boxes are lost unless
-        ' Btnok was clicked first.
-        DialogResult = DialogResult.Cancel
+        ' Btnok was clicked first. Closing also gives the dialog DialogResult.Cancel, and closes the
+        ' page inside the settings window.
+        Close()
     End Sub
 End Class

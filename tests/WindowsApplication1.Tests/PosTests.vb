@@ -14,6 +14,9 @@ Public Class PosTests
         Add_Sp("SP2", "690000000002", "香蕉", 8D, 50)
     End Sub
 
+    ''' <summary>The change the settle dialog showed as the amount was typed.</summary>
+    Private Shared Dialog_Zl As String
+
     ''' <summary>
     ''' Presses 结算 and pays Ssje in cash in the settle dialog; returns the change the change dialog
     ''' shows, or "" when that window (shown, hidden, then shown as a dialog) can't be used.
@@ -23,6 +26,7 @@ Public Class PosTests
         Using D As New Dialogs With {.Fill = Sub(w)
                                                  If TypeOf w Is frmqt_jywc Then
                                                      CType(w, frmqt_jywc).txtje1.Text = Ssje
+                                                     Dialog_Zl = CType(w, frmqt_jywc).Lbzlje_HJ.Text
                                                      w.AcceptButton.PerformClick()
                                                  ElseIf TypeOf w Is frmqt_zl Then
                                                      If w.Enabled Then Zl = CType(w, frmqt_zl).txtzlje.Text
@@ -42,6 +46,7 @@ Public Class PosTests
         Assert.Equal(2, F.DGV.Rows.Count)
         Assert.Equal("28.50", F.txthjje.Text)
         Assert.Equal(21.5D, CDec(Settle(F, "50")))
+        Assert.Equal("21.50", Dialog_Zl)
         Assert.Equal(0, F.DGV.Rows.Count)
         Using D As New Dialogs
             F.Prn_Dj(CNmain.RunSql_Para_Scalar("select 单据编号 from 零售总表"), 1, False, "", False, False)

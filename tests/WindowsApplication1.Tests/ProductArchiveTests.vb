@@ -123,11 +123,14 @@ Public Class ProductArchiveTests
         Tool.Show()
         Tool.批量增加行({"P003", "P001", "P002"}, Nothing)
         Using Answers As New Dialogs
-            ' P003 is taken off the list again (删除行 asks first).
+            ' P003 is taken off the list again (删除行 asks first), while its name cell is being edited.
             Answers.Answer = DialogResult.Yes
+            Tool.DGV.CurrentCell = Tool.DGV.Rows(0).Cells("商品名称")
             Tool.DGV.ClearSelection()
             Tool.DGV.Rows(0).Selected = True
             Tool.btndel.PerformClick()
+            Tool.DGV.CurrentCell = Tool.DGV.Rows(1).Cells("商品名称")
+            Assert.Equal({"毛巾P001", "毛巾P002"}, Tool.DGV.Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("商品名称").Value))
             Answers.Answer = DialogResult.OK
             ' The change dialog is modal; its own message box is answered by a second timer.
             Answers.Fill = Sub(D)
@@ -185,6 +188,8 @@ Public Class ProductArchiveTests
         Dim Node As TreeNode = Tv.Nodes(1)
         GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Tv, {New TreeNodeMouseClickEventArgs(Node, MouseButtons.Left, 1, Node.Bounds.X, Node.Bounds.Y)})
         Assert.Equal("文具", F.CmbLb.Text)
+        ' The keyboard is the form's again: Mono sends no key to it while a drop-down holds the keyboard.
+        Assert.Null(GetType(Application).GetProperty("KeyboardCapture", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing))
         F.Close()
     End Sub
 End Class

@@ -83,6 +83,29 @@ Public Class PromotionTests
     End Sub
 
     <Fact>
+    Public Sub Mj_promotion_leaves_a_given_away_line_at_nothing()
+        New_Db()
+        Add_Sp("SP3", "", "梨", 6D, 100D)
+        Add_Sp("SP4", "", "纸巾", 2D, 100D)
+        Add_HD(LSHD.MJJE, AddressOf Mj100_10)
+        Dim F As frmqt = Open_Qt()
+        Scan(F, "SP1", "6")
+        Scan(F, "SP2", "5")
+        Scan(F, "SP3", "1")
+        Scan(F, "SP4", "1")
+        F.DGV.ClearSelection()
+        F.DGV.Rows(3).Selected = True
+        Using D As New Dialogs With {.Answer = DialogResult.Yes}
+            F.BtnZsSp.PerformClick()
+        End Using
+        ' Rounding the 10 off over 75, 40 and 6 leaves a cent, which goes on the last paid line.
+        Assert.Equal(111D, Settle(F, "200"))
+        Close_Qt(F)
+        Assert.Equal(0D, CDec(Scalar("select 金额 from 零售明细表 where 商品编号='SP4'")))
+        Assert.Equal(111D, CDec(Scalar("select sum(金额) from 零售明细表")))
+    End Sub
+
+    <Fact>
     Public Sub Mz_promotion_makes_the_gift_line_free_and_records_the_gift()
         New_Db()
         Add_HD(LSHD.GSPZSP, Sub(E)

@@ -182,4 +182,19 @@ Public Class PurchaseTests
         Assert.Equal(0D, Scalar("select count(*) from 进货总表"))
         Assert.Equal(100D, Scalar("select 数量 from wj仓库 where 商品编号='SP1'"))
     End Sub
+
+    <Fact>
+    Public Sub Date_cell_opens_its_editor_with_the_date_and_keeps_what_is_typed()
+        Dim F As Frmjh = New_Jh(False)
+        Key_In(F, "SP1", "2", "5", "1")
+        ' The next cell first, so that the grid has scrolled when the date cell is chosen.
+        F.DGV.CurrentCell = F.DGV.Rows(0).Cells("商品到期日期")
+        F.DGV.CurrentCell = F.DGV.Rows(0).Cells("商品生产日期")
+        Dim Editor As MaskedTextBox = F.DGV.Controls.OfType(Of MaskedTextBox).Single
+        Assert.True(Editor.Visible And Editor.Focused)
+        Assert.Equal(Today.ToString("yyyy年MM月dd日"), Editor.Text)
+        Editor.Text = "2025年03月01日"
+        Assert.Equal("2025-03-01", F.DGV.CurrentCell.Value)
+        Close_Unsaved(F)
+    End Sub
 End Class

@@ -273,7 +273,7 @@ Partial Module Mdl_零售活动
     End Function
     ''' <summary>
     ''' Spreads the 满减 reduction Decje of promotion Hdmc over the 交易折扣 (折扣) of the lines it
-    ''' counts (those Get_Qt_Dgv_Allow_Mj_je adds up), in proportion to their 金额, so that the lines
+    ''' counts with a positive 金额 (a gift line stays at 0), in proportion to their 金额, so that the lines
     ''' and totals saved come to what is paid: 满30减5 on lines of 30 and 20 takes 3 and 2 off
     ''' (折扣 × 0.9). What rounding leaves goes on the last of them.
     ''' </summary>
@@ -283,7 +283,7 @@ Partial Module Mdl_零售活动
         Dim Splb_je As Decimal = Get_Qt_Dgv_Allow_Mj_je(Fqt, Hd(0).Salesplb, Hd(0).Salesp_fl_name)
         If Splb_je = 0 Then Exit Sub
         Dim Col As String = IIf(Hd(0).Salesp_fl_name = 0, "类别", "其它属性1")
-        Dim Rows As List(Of DataGridViewRow) = Fqt.DGV.Rows.Cast(Of DataGridViewRow).Where(Function(r) Check_Splb(Hd(0).Salesplb, r.Cells(Col).Value.ToString)).ToList
+        Dim Rows As List(Of DataGridViewRow) = Fqt.DGV.Rows.Cast(Of DataGridViewRow).Where(Function(r) CDec(r.Cells("金额").Value) > 0 AndAlso Check_Splb(Hd(0).Salesplb, r.Cells(Col).Value.ToString)).ToList
         Dim Rest As Decimal = Decje
         For Each dr As DataGridViewRow In Rows
             Dim Je_Old As Decimal = CDec(dr.Cells("金额").Value)
