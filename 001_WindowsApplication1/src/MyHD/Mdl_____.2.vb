@@ -289,7 +289,7 @@ Partial Module Mdl_零售活动
             Dim Je_Old As Decimal = CDec(dr.Cells("金额").Value)
             Dim Je_New As Decimal = If(dr Is Rows.Last, Je_Old - Rest, MyDJ.Mdl_金额_收款单_付款单.je_to_zero(Je_Old * (1 - Decje / Splb_je)))
             Rest -= Je_Old - Je_New
-            If Je_Old <> 0 Then dr.Cells("折扣").Value = CDec(dr.Cells("折扣").Value) * Je_New / Je_Old
+            dr.Cells("折扣").Value = CDec(dr.Cells("折扣").Value) * Je_New / Je_Old
             dr.Cells("金额").Value = Je_New
             Fqt.JE_Row_Chg(3, dr, CDec(dr.Cells("数量").Value), Je_Old)
         Next
