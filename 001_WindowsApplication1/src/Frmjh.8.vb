@@ -298,6 +298,7 @@ Partial Public Class Frmjh
                 Editor = MaskTxt_Scrq_Dqrq
                 Dim D As Date
                 MaskTxt_Scrq_Dqrq.Text = If(Date.TryParse(DGV.CurrentCell.Value.ToString, D), D, Today).ToString("yyyy年MM月dd日")
+                MaskTxt_Scrq_Dqrq.Select(0, 0)
             Case Else
                 Exit Sub
         End Select

@@ -183,6 +183,13 @@ Public Class PurchaseTests
         Assert.Equal(100D, Scalar("select 数量 from wj仓库 where 商品编号='SP1'"))
     End Sub
 
+    ''' <summary>Types Keys into the box Txt, a key at a time.</summary>
+    Private Shared Sub Type_Keys(ByVal Txt As Control, ByVal Keys As String)
+        For Each Ch As Char In Keys
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Txt, {New KeyPressEventArgs(Ch)})
+        Next
+    End Sub
+
     <Fact>
     Public Sub Date_cell_opens_its_editor_with_the_date_and_keeps_what_is_typed()
         Dim F As Frmjh = New_Jh(False)
@@ -193,8 +200,14 @@ Public Class PurchaseTests
         Dim Editor As MaskedTextBox = F.DGV.Controls.OfType(Of MaskedTextBox).Single
         Assert.True(Editor.Visible And Editor.Focused)
         Assert.Equal(Today.ToString("yyyy年MM月dd日"), Editor.Text)
-        Editor.Text = "2025年03月01日"
+        Type_Keys(Editor, "20250301")
         Assert.Equal("2025-03-01", F.DGV.CurrentCell.Value)
+        ' A second date cell: typing starts again at the first character.
+        F.DGV.CurrentCell = F.DGV.Rows(0).Cells("商品到期日期")
+        Type_Keys(Editor, "20260401")
+        Assert.Equal("2026-04-01", F.DGV.CurrentCell.Value)
+        Save(F)
         Close_Unsaved(F)
+        Assert.Equal(#4/1/2026#, CDate(CNmain.RunSql_Para_Scalar("select 到期日期 from 新商品信息 where 商品编号='SP1'")))
     End Sub
 End Class
