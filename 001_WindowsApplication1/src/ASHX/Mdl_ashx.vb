@@ -27,7 +27,7 @@ Module mdl_ashx
             ' Option Compare Text makes this match regardless of case. The folder embeds SOFTID,
             ' giving "img_lcj/".
             Case "lcj" '特殊
-                LOA_Str_IMGlist_url_look_first = "https://www.partnerimg.example/img_" & Class_ocean.SOFTID & "/"
+                LOA_Str_IMGlist_url_look_first = "https://www.partnerimg.example/img_" & LCase(Class_ocean.SOFTID) & "/"
                 LOA_Str_IMGlist_url_upload = "https://www.partnerimg.example/sjbxcx/wximg.ashx" '上传图片
             Case Else
                 LOA_Str_IMGlist_url_look_first = "https://www.retailcloud.example/xcx_img/"
