@@ -93,7 +93,7 @@ Partial Public Class Class_SP
             CNmain.RunSql(SqlStr.ToString)
             ' With the rows gone, Khdj_Save takes the insert path, so Sl is written as the
             ' carried-over quantity rather than added to it.
-            Khdj_Save(NewAdd_Pfjg)
+            If Not Khdj_Save(NewAdd_Pfjg) Then Return False
             Return True
         Catch ex As Exception
             MsgBox("更新客户价格表失败！" & vbCrLf & vbCrLf & ex.Message, vbCritical)
@@ -179,7 +179,7 @@ Partial Public Class Class_SP
             Loop
             SqlStr = "delete * from [wj进货单价] where [商品编号]='" & Sql_Esc(Sou_Spbh) & "'"
             CNmain.RunSql(SqlStr.ToString)
-            Gysdj_Save(NewAdd_jhjg)
+            If Not Gysdj_Save(NewAdd_jhjg) Then Return False
             Return True
         Catch ex As Exception
             MsgBox("更新供应商价格表失败！" & vbCrLf & vbCrLf & ex.Message, vbCritical)
@@ -320,10 +320,10 @@ Partial Public Class Class_SP
                 If Check_Cj_Flag Then
                     Dim qty_ys(10) As Decimal
                     Dim pos_ys(10) As String
-                    ' A result above -1 accepts the shortfall and returns True at once, without
-                    ' checking the remaining products.
+                    ' A result above -1 accepts the shortfall for this product and moves on to
+                    ' the remaining products.
                     If SP_cmp_spcj(Spbh(I), CK, qty_ys, pos_ys, True, SL(I) + ZKuc) > -1 Then
-                        Return True
+                        Continue For
                     End If
                 End If
                 If LOA_Int_xskcbztx = 1 Or LOA_Int_xskcbztx = 2 Then
@@ -359,6 +359,7 @@ Partial Public Class Class_SP
             ' The stock check and the deletion run per product in one loop, so when a later
             ' product still has stock, earlier ones are already deleted.
             For I = 0 To Spbh.GetUpperBound(0)
+                If Not IsNothing(vReader) Then vReader.Close()
                 SqlStr = "select [数量] from [wj仓库] where [商品编号]='" & Sql_Esc(Spbh(I)) & "' and [数量]<>0"
                 CNmain.RunSql(SqlStr.ToString, vReader)
                 If vReader.HasRows Then
