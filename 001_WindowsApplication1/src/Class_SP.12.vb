@@ -351,6 +351,7 @@ Partial Public Class Class_SP
             For i As Integer = 0 To cj_cnt
                 If SP_KCSL_cj_to_PDD(CK, cj_sp(i).Ret_cmp_pds, cj_sp(i).pdspbh, cj_sp(i).pdsl) = "" Then
                     '一个为空，全部为空
+                    CNmain.Rollback()
                     SP_KCSL_cj_proc = False
                     Exit Function
                 End If
@@ -516,8 +517,9 @@ Partial Public Class Class_SP
 
     Public Function SP_KCSL_Chg(ByVal Spbh As String, ByVal CK As String, ByVal NewSL As Decimal) As Boolean
 
+        Dim frmPD As frmkcpd = Nothing
         Try
-            Dim frmPD As New frmkcpd(True)
+            frmPD = New frmkcpd(True)
             If frmPD.Set_Window_Work_State("新增", True) = False Then
                 frmPD.Dispose()
                 SP_KCSL_Chg = False
@@ -527,6 +529,7 @@ Partial Public Class Class_SP
             frmPD.Show()
             '新增盘点单编号
             If frmPD.Cread_New_dj_ToChgSL(CK, Spbh, NewSL) = "" Then
+                frmPD.Dispose()
                 SP_KCSL_Chg = False
                 Exit Function
             End If
@@ -534,6 +537,7 @@ Partial Public Class Class_SP
 
             SP_KCSL_Chg = True
         Catch ex As Exception
+            If Not IsNothing(frmPD) Then frmPD.Dispose()
             MessageBox.Show("使用盘点方式更改数量失败SP_KCSL_Chg！" & vbNewLine & ex.Message)
             SP_KCSL_Chg = False
         End Try
