@@ -26,7 +26,7 @@ Partial Public Class Class_SP
             Get_SpJh_ALLGys_Mc_Jhj_Text = Ret_String
         Catch ex As Exception
             MsgBox("读取商品的供应商名称时出错！" & vbCrLf & vbCrLf & ex.Message, vbCritical)
-            Get_SpJh_ALLGys_Mc_Jhj_Text = 0
+            Get_SpJh_ALLGys_Mc_Jhj_Text = ""
         Finally
             If IsNothing(fhzt) = False Then fhzt.Close()
         End Try
@@ -324,6 +324,10 @@ Partial Public Class Class_SP
                         MessageBox.Show("商品:" & spbh & " 的序列号:" & Xlharray(XLH_index) & " 已经有进货记录，操作失败！" & vbCrLf & "您可以在商品档案的序列号表格里先删除序列号或清空进货信息")
                         Return False
                     End If
+                    Dim Class_GYS_upd As Class_GYS = New Class_GYS()
+                    SqlStr = "update [序列号] set 进货日期='" & Replace(Jhrq, "'", "''") & "',进货单号='" & Replace(Jhdh, "'", "''") & "',供应商编号='" & Replace(Gysbh, "'", "''") & "',供应商='" & Replace(Class_GYS_upd.Get_Gys_Mc(Gysbh), "'", "''") & "' where 商品编号='" & Replace(spbh, "'", "''") & "' and 序列号='" & Replace(Xlharray(XLH_index), "'", "''") & "'"
+                    CNmain.RunSql(SqlStr.ToString)
+                    Continue For
                 End If
                 Dim Class_GYS_samp As Class_GYS = New Class_GYS()
                 SqlStr = "insert into [序列号] (商品编号,序列号,进货日期,进货单号,供应商编号,供应商,销售日期,销售单号,客户编号,客户,销售类型) values ("
