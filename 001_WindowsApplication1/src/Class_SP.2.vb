@@ -136,7 +136,6 @@ Partial Public Class Class_SP
 
                 '调出进货单价信息。
                 SqlStr = "select * from [wj进货单价] where [商品编号]='" & SpbhSql & "' order by [id]"
-                If Dbdr.HasRows = False Then Return (False)
                 CNmain.RunSql(SqlStr.ToString, Dbdr)  '连接到数据库。
                 If Dbdr.HasRows = False Then
                     ReDim Jhdj(0)
@@ -157,7 +156,6 @@ Partial Public Class Class_SP
 
                 '读取库存信息。
                 SqlStr = "select * from [wj仓库] where [商品编号]='" & SpbhSql & "'"
-                If Dbdr.HasRows = False Then Return (False)
                 CNmain.RunSql(SqlStr.ToString, Dbdr)  '连接到数据库。
                 If Dbdr.HasRows = False Then
                     ReDim KcTable(0)
@@ -168,13 +166,12 @@ Partial Public Class Class_SP
                         ReDim Preserve KcTable(N)
                         KcTable(N).Spbh = Spbh
                         KcTable(N).Ckname = CStr(Dbdr("仓库"))
-                        KcTable(N).Sl = CDec(IIf(IsDBNull(Dbdr("数量")), 0, CDec(Dbdr("数量"))))
+                        KcTable(N).Sl = CDec(If(IsDBNull(Dbdr("数量")), 0D, CDec(Dbdr("数量"))))
                         N = N + 1
                     End While
                 End If
 
                 SqlStr = "select * from [分店价格表] where [商品编号]='" & SpbhSql & "'"
-                If Dbdr.HasRows = False Then Return (False)
                 CNmain.RunSql(SqlStr.ToString, Dbdr)  '连接到数据库。
                 If Dbdr.HasRows = False Then
                     ReDim Storenamejg(0)
@@ -202,7 +199,6 @@ Partial Public Class Class_SP
                 End If
 
                 SqlStr = "select * from [sp会员折扣] where [商品编号]='" & SpbhSql & "'"
-                If Dbdr.HasRows = False Then Return (False)
                 CNmain.RunSql(SqlStr.ToString, Dbdr)  '连接到数据库。
                 If Dbdr.HasRows = False Then
                     ReDim Hyzk(0)
@@ -213,13 +209,12 @@ Partial Public Class Class_SP
                         ReDim Preserve Hyzk(N)
                         Hyzk(N).Spbh = Spbh
                         Hyzk(N).Hylb = CStr(Dbdr("会员类别"))
-                        Hyzk(N).Zk = CDec(IIf(IsDBNull(Dbdr("折扣")), 0, CDec(Dbdr("折扣"))))
+                        Hyzk(N).Zk = CDec(If(IsDBNull(Dbdr("折扣")), 0D, CDec(Dbdr("折扣"))))
                         N = N + 1
                     End While
                 End If
 
                 SqlStr = "select * from [序列号] where [商品编号]='" & SpbhSql & "' order by id"
-                If Dbdr.HasRows = False Then Return (False)
                 CNmain.RunSql(SqlStr.ToString, Dbdr)  '连接到数据库。
                 If Dbdr.HasRows = False Then
                     ReDim XLH(0)
