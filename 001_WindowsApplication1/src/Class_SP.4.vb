@@ -175,7 +175,10 @@ Partial Public Class Class_SP
                             If Me.KcTable(N).Spbh = "" OrElse Me.KcTable(N).Sl = 0 Then
                                 Continue For
                             Else
-                                SP_Set_QCSL(Me.Spxx.Spbh, Me.KcTable(N).Ckname, Me.KcTable(N).Sl)
+                                If Not SP_Set_QCSL(Me.Spxx.Spbh, Me.KcTable(N).Ckname, Me.KcTable(N).Sl) Then
+                                    If Add_Type <> "表格式录入增加商品" And Add_Type <> "导入商品" Then CNmain.Rollback()
+                                    Return False
+                                End If
                             End If
                         Next
                     End If

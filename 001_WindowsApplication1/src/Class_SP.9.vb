@@ -199,7 +199,10 @@ Partial Public Class Class_SP
 
                         For N = 0 To KcTable.GetUpperBound(0)
                             If KcTable(N).Spbh <> "" Then
-                                SP_Set_QCSL(Spxx.Spbh, KcTable(N).Ckname, KcTable(N).Sl)
+                                If Not SP_Set_QCSL(Spxx.Spbh, KcTable(N).Ckname, KcTable(N).Sl) Then
+                                    If Chg_Type <> "表格式录入更改商品" Then CNmain.Rollback()
+                                    Return False
+                                End If
                             End If
                         Next
                     End If
