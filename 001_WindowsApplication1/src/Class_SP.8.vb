@@ -14,6 +14,7 @@ Partial Public Class Class_SP
         Dim yy As Integer = 0
         Dim CN_conn_Select As System.Data.OleDb.OleDbDataReader = Nothing
         Dim CN_conn As System.Data.OleDb.OleDbDataReader = Nothing
+        Dim process1 As frmproc_in = Nothing
 
         ' The readers fill this class-level array, so it is reset first to keep rows from an
         ' earlier import out of the count and loop.
@@ -58,7 +59,7 @@ Partial Public Class Class_SP
             End If
 
 
-            Dim process1 As New frmproc_in(1, (Spxx_From_In_Struct.GetUpperBound(0) + 1))
+            process1 = New frmproc_in(1, (Spxx_From_In_Struct.GetUpperBound(0) + 1))
             process1.Show()
             ' Stops early if the progress form reports an end. DoEvents lets that form handle
             ' clicks between rows.
@@ -192,6 +193,7 @@ Partial Public Class Class_SP
         Finally
             If IsNothing(CN_conn_Select) = False Then CN_conn_Select.Close()
             If IsNothing(CN_conn) = False Then CN_conn.Close()
+            If IsNothing(process1) = False Then process1.Dispose()
         End Try
 
     End Function
