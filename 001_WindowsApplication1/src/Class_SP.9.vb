@@ -66,7 +66,7 @@ Partial Public Class Class_SP
         Try
 
             If Spxx.Pic_Path_Filename.ToUpper.Trim.ToString.ToUpper.Trim = "" Then
-                CNmain.RunSql("delete * from [新商品图片] where [商品编号]='" & Sql_Quote(Spxx.Spbh) & "'")
+                CNmain.RunSql("delete * from [新商品图片] where [商品编号]='" & Sql_Quote(Sou_Spbh) & "'")
             Else
                 picFilenameold = SP_Read_Val(Spxx.Spbh, "图片路径")
                 If Spxx.Pic_Path_Filename.ToUpper.Trim = picFilenameold.ToUpper.Trim Then
