@@ -115,8 +115,8 @@ Module MdlDaHua
                 bytes(0) = b
 
                 ' The bound is read once, after the first byte is taken, so this reads the rest of
-                ' what was waiting.
-                For i As Integer = 1 To SerialPort_Dahua.BytesToRead
+                ' what was waiting, up to the last slot of the array.
+                For i As Integer = 1 To Math.Min(SerialPort_Dahua.BytesToRead, bytes.GetUpperBound(0))
                     b = SerialPort_Dahua.ReadByte
                     bytes(i) = b
                 Next
