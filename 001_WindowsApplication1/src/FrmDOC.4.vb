@@ -276,9 +276,11 @@ Partial Public Class FrmDOC
     End Sub
 
     Private Sub cmbStoreName_hjh_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbStoreName_hjh.TextChanged
-        ' Every text change is written straight into the current cell, so the shelf number in the
-        ' grid always matches what the combo shows.
-        DGVStoreNamejg.CurrentCell.Value = cmbStoreName_hjh.Text
+        ' Every text change is written straight into the current cell, when there is one, so the
+        ' shelf number in the grid always matches what the combo shows.
+        If Not (IsNothing(DGVStoreNamejg.CurrentCell)) Then
+            DGVStoreNamejg.CurrentCell.Value = cmbStoreName_hjh.Text
+        End If
     End Sub
 
     Private Sub Load_Spxx_dgvkhjg(ByVal Spbh As String)
