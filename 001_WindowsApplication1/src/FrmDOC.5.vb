@@ -373,7 +373,11 @@ Partial Public Class FrmDOC
     End Property
 
     Private Sub Txtbzq_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Txtbzq.LostFocus
-        Spdqrq_from_Bzq = CType(Txtbzq.Text, Int32)
+        Try
+            Spdqrq_from_Bzq = CType(Txtbzq.Text, Int32)
+        Catch ex As Exception
+            ' Left as typed: Txtbzq_Validated reports text that is not a whole number.
+        End Try
     End Sub
 
     Private Sub cmbbzq_dw_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CmbBzq_dw.LostFocus
