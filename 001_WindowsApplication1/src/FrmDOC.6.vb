@@ -387,6 +387,9 @@ Partial Public Class FrmDOC
         Save_Add(True)
     End Sub
     Private Function Save_Add(Optional ByVal Clear_Windows As Boolean = True) As Boolean
+        If UC_imglist1.check_allow_user_flag() = False Then
+            Return False
+        End If
         Me.Cursor = Cursors.WaitCursor
         Write_xx_To_SP(SP)
         ' The category is captured before Clear_Val so it can be put back for the next item.
@@ -431,6 +434,9 @@ Partial Public Class FrmDOC
                     TxtSpbh.Focus()
                     Exit Sub
                 End If
+            End If
+            If UC_imglist1.check_allow_user_flag() = False Then
+                Exit Sub
             End If
             Me.Cursor = Cursors.WaitCursor
             Write_xx_To_SP(SP)
