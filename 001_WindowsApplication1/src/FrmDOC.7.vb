@@ -138,6 +138,7 @@ again_show:
             ' A duplicate customer shows the same dialog again, so the entries are kept for
             ' correction.
             If Not DgvKhdj_add_row(ahy1.Uc_kh1.GetBh, ahy1.Uc_kh1.Getmc, CDec(ahy1.Txtdj.Text)) Then GoTo again_show
+            ahy1.Dispose()
             GoTo again
         End If
         ahy1.Dispose()
@@ -215,6 +216,7 @@ again:
 again_show:
         If ahy1.ShowDialog = Windows.Forms.DialogResult.OK Then
             If Not Dgvgysdj_add_row(ahy1.Uc_Gys1.GetBh, ahy1.Uc_Gys1.Getmc, CDec(ahy1.Txtdj.Text)) Then GoTo again_show
+            ahy1.Dispose()
             GoTo again
         End If
         ahy1.Dispose()
