@@ -30,6 +30,7 @@ Partial Public Class FrmDOC
             Txtcbj.Text = Frmkc.Txtcbj.Text
 
         End If
+        Frmkc.Dispose()
     End Sub
 
 
@@ -56,7 +57,7 @@ Partial Public Class FrmDOC
     Private Sub Btnxlh_add_Click(sender As Object, e As EventArgs) Handles BtnXLH_add.Click
         Dim frmxlhadd As frmdoc_xlh
         ' Each pass makes a fresh entry dialog so several serial numbers can be added in a row.
-        ' Cancel leaves the loop, and only the last dialog is disposed below.
+        ' Cancel leaves the loop, and the dialog still open then is disposed below.
         While True
             frmxlhadd = New frmdoc_xlh
             If frmxlhadd Is Nothing OrElse frmxlhadd.IsDisposed Then
@@ -75,6 +76,7 @@ Partial Public Class FrmDOC
 
                         ' The row was added, so a new empty dialog opens for the next serial
                         ' number.
+                        frmxlhadd.Dispose()
                         Continue While
                     End If
 
@@ -332,7 +334,7 @@ Partial Public Class FrmDOC
         IN_SL(0) = LOC_sl
         ReDim IN_DJ(0)
         ' A purchase price that is empty or not numeric goes in as 0.
-        IN_DJ(0) = IIf(IsNumeric(Txtjhj.Text) = True, CDec(Txtjhj.Text), 0)
+        IN_DJ(0) = If(IsNumeric(Txtjhj.Text) = True, CDec(Txtjhj.Text), 0D)
         ReDim IN_ZK(0)
         IN_ZK(0) = 1
 
@@ -398,7 +400,7 @@ Partial Public Class FrmDOC
         IN_SL(0) = LOC_sl
         ReDim IN_DJ(0)
         ' A sale price that is not numeric becomes 0.
-        IN_DJ(0) = IIf(IsNumeric(Txtpfj1.Text) = True, CDec(Txtpfj1.Text), 0)
+        IN_DJ(0) = If(IsNumeric(Txtpfj1.Text) = True, CDec(Txtpfj1.Text), 0D)
         ReDim IN_ZK(0)
         IN_ZK(0) = 1
 
@@ -528,6 +530,7 @@ Partial Public Class FrmDOC
             Exit Sub
         End If
         Frm_Set_Spdw.ShowDialog()
+        Frm_Set_Spdw.Dispose()
 
 
     End Sub
