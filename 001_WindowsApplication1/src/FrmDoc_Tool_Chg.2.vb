@@ -158,7 +158,7 @@ Partial Public Class FrmDoc_Tool_Chg
                     Continue For
                 End If
                 dt.Read()
-                BH = dt.Item("货架号")
+                BH = Convert.ToString(dt.Item("货架号"))
 
                 ' The target is picked independently of the source, so shelf numbers can be copied
                 ' between the master and any branch in either direction.
