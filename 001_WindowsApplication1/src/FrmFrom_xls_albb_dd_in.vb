@@ -312,6 +312,7 @@ Public Class FrmFrom_xls_albb_dd_in
                 Albb_DD_xls_info(Rec_num).bz = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(r.Item("货品标题")))
             Next
         Catch ex As Exception
+            Rec_num = -1
             Me.Cursor = Cursors.Default
             MsgBox("读取失败！", MsgBoxStyle.Critical)
             Exit Sub
