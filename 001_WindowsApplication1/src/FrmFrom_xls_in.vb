@@ -273,7 +273,7 @@ Public Class FrmFrom_xls_in
                 Exit Sub
             End If
 
-            If dt.Columns.Count < 2 Then
+            If dt.Columns.Count < 2 AndAlso Cmbstyle.Text <> "编号" AndAlso Cmbstyle.Text <> "条形码" Then
                 Me.Cursor = Cursors.Default
                 MsgBox("导入失败！" _
                        & vbCrLf _
