@@ -256,6 +256,7 @@ Partial Public Class FrmSet_In_old_mdb
             Me.Cursor = Cursors.Default
             MessageBox.Show("导入操作失败！" & vbNewLine & ex.Message)
         Finally
+            Me.Cursor = Cursors.Default
             If Not IsNothing(rd) Then rd.Close()
             If Not IsNothing(CNold) Then CNold.Close()
         End Try

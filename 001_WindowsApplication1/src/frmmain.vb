@@ -29,7 +29,7 @@ Public Class frmmain
         Add_Entry("商品销售", "批发退货", Sub() Creat_New_Windows_pf_th(""))
         Add_Entry("采购进货", "采购进货", Sub() Creat_New_Windows_Cg_jh(""))
         Add_Entry("采购进货", "采购退货", Sub() Creat_New_Windows_Cg_th(""))
-        Add_Entry("库存管理", "库存转仓", Sub() Call New frmkczc_admin().Show())
+        Add_Entry("库存管理", "库存转仓", Sub() Open_Form(New frmkczc_admin()))
         Add_Entry("库存管理", "库存盘点", Sub()
                                           Dim Frm As New frmkcpd(True)
                                           If Frm.Set_Window_Work_State("新增") Then Frm.Show() Else Frm.Dispose()
@@ -49,8 +49,14 @@ Public Class frmmain
         Add_Entry("报表", "商品库存汇总表", Sub() Open_Form(New frmreport_spkchzb))
         Add_Entry("报表", "商品销售汇总表", Sub() Open_Form(New frmreport_spxshzb))
         Add_Entry("系统工具", "系统设置", Sub() Call New frmset().Show())
-        Add_Entry("系统工具", "导入旧版数据", Sub() Call New FrmSet_In_old_mdb().ShowDialog())
-        Add_Entry("系统工具", "从销售管理系统导入", Sub() Call New Frmset_in_old_jxcsoft_mdb().ShowDialog())
+        Add_Entry("系统工具", "导入旧版数据", Sub()
+                                            Dim Frm As New FrmSet_In_old_mdb
+                                            If Not Frm.IsDisposed Then Frm.ShowDialog()
+                                        End Sub)
+        Add_Entry("系统工具", "从销售管理系统导入", Sub()
+                                                 Dim Frm As New Frmset_in_old_jxcsoft_mdb
+                                                 If Not Frm.IsDisposed Then Frm.ShowDialog()
+                                             End Sub)
         Add_Entry("系统工具", "设置主数据库", Sub() Mdb_Db_Select(False, False, "access"))
         Dim Btn_Exit As New Uc_Btn_Mid With {.Text = "退出", .Image = My.Resources.主窗口左边_退出, .Size = New Size(120, 40), .Name = "btnexit"}
         AddHandler Btn_Exit.Click, Sub() Close()
