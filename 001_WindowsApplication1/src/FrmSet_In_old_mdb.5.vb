@@ -87,7 +87,7 @@ Partial Public Class FrmSet_In_old_mdb
 
                     .Hyxx.Bz = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(drold("备注")))
                     .Hyxx.Creat_Rq = OC_DbFiledVal_Ret_DateVal(drold("建卡日期"))
-                    .Hyxx.Xfcs_AlreadyUse = IIf(OC_DbFiledVal_Ret_DecimalVal(drold("消费次数")) = 1, True, False)
+                    .Hyxx.Xfcs_AlreadyUse = OC_DbFiledVal_Ret_IntegetVal(drold("消费次数"))
                     .Hyxx.NewSale_Rq = OC_DbFiledVal_Ret_DateVal(drold("最新消费日期"))
                     .Hyxx.SaleTotalJe = OC_DbFiledVal_Ret_DecimalVal(drold("消费累计金额"))
                     .Hyxx.MaxJe = OC_DbFiledVal_Ret_DecimalVal(drold("最高消费金额"))
@@ -201,6 +201,7 @@ Partial Public Class FrmSet_In_old_mdb
 
             '*************************************************************************************************************************
             '导入单位信息
+            If Not IsNothing(drold) Then drold.Close()
             olddb.RunSql("select count(*) as spnum from 单位信息 ", drold)
             Call drold.Read()
             dr = dt.NewRow
@@ -229,6 +230,7 @@ Partial Public Class FrmSet_In_old_mdb
 
             '*************************************************************************************************************************
             '导入产地信息
+            If Not IsNothing(drold) Then drold.Close()
             olddb.RunSql("select count(*) as spnum from 产地信息 ", drold)
             Call drold.Read()
             dr = dt.NewRow
@@ -254,6 +256,7 @@ Partial Public Class FrmSet_In_old_mdb
 
             '*************************************************************************************************************************
             '导入货架号信息
+            If Not IsNothing(drold) Then drold.Close()
             olddb.RunSql("select count(*) as spnum from 货架号信息 ", drold)
             Call drold.Read()
             dr = dt.NewRow
@@ -279,6 +282,7 @@ Partial Public Class FrmSet_In_old_mdb
 
             '*************************************************************************************************************************
             '导入备注信息
+            If Not IsNothing(drold) Then drold.Close()
             olddb.RunSql("select count(*) as spnum from 备注信息 ", drold)
             Call drold.Read()
             dr = dt.NewRow
