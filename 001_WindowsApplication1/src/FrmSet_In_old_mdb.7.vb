@@ -76,9 +76,9 @@ Partial Public Class FrmSet_In_old_mdb
                 With b
                     .djbh = dr_sum.Item("付款单编号").ToString
                     .Xh = dr_sum.Item("序号")
-                    .Rq = IIf(IsDate(dr_sum.Item("日期").ToString), CDate(dr_sum.Item("日期").ToString), OC_Min_Date)
+                    .Rq = If(IsDate(dr_sum.Item("日期").ToString), CDate(dr_sum.Item("日期").ToString), OC_Min_Date)
 
-                    .Fkqx = IIf(IsDate(dr_sum.Item("付款期限").ToString), CDate(dr_sum.Item("付款期限").ToString), OC_Min_Date)
+                    .Fkqx = If(IsDate(dr_sum.Item("付款期限").ToString), CDate(dr_sum.Item("付款期限").ToString), OC_Min_Date)
 
                     .Zje = OC_DbFiledVal_Ret_DecimalVal(dr_sum.Item("总金额"))
                     .Sou_Qkje = OC_DbFiledVal_Ret_DecimalVal(dr_sum.Item("原欠款金额"))
@@ -245,8 +245,8 @@ Partial Public Class FrmSet_In_old_mdb
                 With b
                     .djbh = dr_sum.Item("收款单编号").ToString
                     .Xh = dr_sum.Item("序号")
-                    .Rq = IIf(IsDate(dr_sum.Item("日期").ToString), CDate(dr_sum.Item("日期").ToString), OC_Min_Date)
-                    .Skqx = IIf(IsDate(dr_sum.Item("收款期限").ToString), CDate(dr_sum.Item("收款期限").ToString), OC_Min_Date)
+                    .Rq = If(IsDate(dr_sum.Item("日期").ToString), CDate(dr_sum.Item("日期").ToString), OC_Min_Date)
+                    .Skqx = If(IsDate(dr_sum.Item("收款期限").ToString), CDate(dr_sum.Item("收款期限").ToString), OC_Min_Date)
                     .Zje = OC_DbFiledVal_Ret_DecimalVal(dr_sum.Item("总金额"))
                     .Sou_Qkje = OC_DbFiledVal_Ret_DecimalVal(dr_sum.Item("原欠款金额"))
                     .Bcskje = OC_DbFiledVal_Ret_DecimalVal(dr_sum.Item("本次收款"))
