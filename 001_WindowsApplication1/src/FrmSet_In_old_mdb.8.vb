@@ -197,7 +197,7 @@ Partial Public Class FrmSet_In_old_mdb
                         olddb.RunSql("select sum(数量小计) as hj from 进货明细表 where 进货单编号=" & .djbh, olddr)
                         If olddr.HasRows = True Then
                             olddr.Read()
-                            .hjsl = olddr!hj
+                            .hjsl = OC_DbFiledVal_Ret_DecimalVal(olddr!hj)
                         End If
                         .hjyfje = OC_DbFiledVal_Ret_DecimalVal(olddr_total!已付款)
                         .hjyfzk = OC_DbFiledVal_Ret_DecimalVal(olddr_total!应付款)

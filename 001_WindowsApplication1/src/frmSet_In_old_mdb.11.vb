@@ -455,7 +455,7 @@ Partial Public Class FrmSet_In_old_mdb
                 drTmp.Read()
                 ' The total comes from 商品促销单明细表 in the current database, so IN_CXDMX must have
                 ' written this bill's detail rows first. This overwrites the 0 set above.
-                pdj.Hj_Already_Sale_SL = drTmp("Hj_Already_Sale_SL")  '违法方法
+                pdj.Hj_Already_Sale_SL = OC_DbFiledVal_Ret_DecimalVal(drTmp("Hj_Already_Sale_SL"))  '违法方法
 
                 Call MyDJ.Mdl_金额_收款单_付款单.CXD_ADD_ZB(pdj)
             End While
