@@ -98,7 +98,7 @@ Partial Public Class FrmSet_In_old_mdb
                     olddb.RunSql("select sum(数量小计) as hj from 进货预订单明细表 where 进货单编号=" & ToSqlNumber(Jhd.djbh), rs_mxb)
                     If rs_mxb.HasRows Then
                         rs_mxb.Read()
-                        Jhd.hjsl = rs_mxb("hj")
+                        Jhd.hjsl = OC_DbFiledVal_Ret_DecimalVal(rs_mxb("hj"))
                     End If
 
                     Jhd.hjyfje = OC_DbFiledVal_Ret_DecimalVal(rs_zmb("已付款"))
