@@ -176,19 +176,20 @@ Partial Public Class Frmjh
             myreport.PrintSettings.ShowDialog = False
 
             If _PrinterName = "" Then
-                Dim FRM As New frmprndj(DGV, IIf(Cur_Dj_Type = YwDj_Type.Jh_cjtzd, LOC_Str_PrnFile_jhtk, IIf(TH_Flag, LOC_Str_PrnFile_jhth, LOC_Str_PrnFile_jh)), Cur_Dj_Type)
-                ' Cancelling the dialog leaves without printing or counting.
-                If FRM.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+                Using FRM As New frmprndj(DGV, IIf(Cur_Dj_Type = YwDj_Type.Jh_cjtzd, LOC_Str_PrnFile_jhtk, IIf(TH_Flag, LOC_Str_PrnFile_jhth, LOC_Str_PrnFile_jh)), Cur_Dj_Type)
+                    ' Cancelling the dialog leaves without printing or counting.
+                    If FRM.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
 
-                ' The template picked in the dialog replaces the default loaded above.
-                myreport.Load(Application.StartupPath & "\" & FRM.cmbprnfilename.Text)
-                myreport.PrintSettings.Printer = FRM.CmbPrinter.Text
-                myreport.PrintSettings.Copies = FRM.NUDcopierNum.Value
-                If FRM.Pre_Flag Then
-                    myreport.Show(True)
-                    ' Preview exits before the print flag is set, so previews are not counted.
-                    Exit Sub
-                End If
+                    ' The template picked in the dialog replaces the default loaded above.
+                    myreport.Load(Application.StartupPath & "\" & FRM.cmbprnfilename.Text)
+                    myreport.PrintSettings.Printer = FRM.CmbPrinter.Text
+                    myreport.PrintSettings.Copies = FRM.NUDcopierNum.Value
+                    If FRM.Pre_Flag Then
+                        myreport.Show(True)
+                        ' Preview exits before the print flag is set, so previews are not counted.
+                        Exit Sub
+                    End If
+                End Using
             Else
                 ' When a printer is named, no dialog is shown and the default template is printed.
                 myreport.PrintSettings.Printer = _PrinterName

@@ -114,15 +114,16 @@ Module Mdl_Dj_Window
         End If
         myreport.Load(Application.StartupPath & "\" & Prn_File)
         If _PrinterName = "" Then
-            Dim FRM As New frmprndj(Dgv, Prn_File, Djtype)
-            If FRM.ShowDialog <> DialogResult.OK Then Exit Sub
-            myreport.Load(Application.StartupPath & "\" & FRM.cmbprnfilename.Text)
-            myreport.PrintSettings.Printer = FRM.CmbPrinter.Text
-            myreport.PrintSettings.Copies = FRM.NUDcopierNum.Value
-            If FRM.Pre_Flag Then
-                myreport.Show(True)
-                Exit Sub
-            End If
+            Using FRM As New frmprndj(Dgv, Prn_File, Djtype)
+                If FRM.ShowDialog <> DialogResult.OK Then Exit Sub
+                myreport.Load(Application.StartupPath & "\" & FRM.cmbprnfilename.Text)
+                myreport.PrintSettings.Printer = FRM.CmbPrinter.Text
+                myreport.PrintSettings.Copies = FRM.NUDcopierNum.Value
+                If FRM.Pre_Flag Then
+                    myreport.Show(True)
+                    Exit Sub
+                End If
+            End Using
         Else
             myreport.PrintSettings.Printer = _PrinterName
         End If
