@@ -379,9 +379,9 @@ Partial Public Class Frmjh
 
     Private Sub 显示进货历史ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 显示进货历史ToolStripMenuItem.Click
         显示进货历史ToolStripMenuItem.Checked = Not 显示进货历史ToolStripMenuItem.Checked
-        ' Only visibility changes here; the history is not reloaded until the next item change or
-        ' forced reload.
+        ' Turning the display back on reloads the history for the item already recorded.
         dgvjhjr.Visible = 显示进货历史ToolStripMenuItem.Checked
+        If 显示进货历史ToolStripMenuItem.Checked Then Dgvjhjr_Load(Cur_Spbh, True)
     End Sub
 
     Private Sub 进货历史_所有供应商ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 进货历史_所有供应商ToolStripMenuItem.Click
