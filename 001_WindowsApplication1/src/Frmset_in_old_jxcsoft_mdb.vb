@@ -223,6 +223,8 @@ Public Class Frmset_In_old_jxcsoft_mdb
         Finally
             ' An Exit Sub inside the Try still runs this Finally, so the old database is closed on
             ' every early return too.
+            Me.Cursor = Cursors.Default
+            btnStartIn.Enabled = True
             If Not IsNothing(dr) Then
                 dr.Close()
             End If
@@ -249,218 +251,230 @@ Public Class Frmset_In_old_jxcsoft_mdb
         Dim j As Integer
 
         Dim st_sp As New Class_SP
-        olddb.RunSql("select count(*) as spnum from 商品信息  where  删除<>1 ", dr1)
-        dr1.Read()
-        dr = dt.NewRow()
-        dr.Item("项目") = "导入商品"
-        dr.Item("总数") = dr1!spnum
-        dr.Item("进度") = 0
-        dt.Rows.Add(dr)
-        dgv.CurrentCell = dgv.Rows(dgv.Rows.Count - 1).Cells(0)
+        Try
+            olddb.RunSql("select count(*) as spnum from 商品信息  where  删除<>1 ", dr1)
+            dr1.Read()
+            dr = dt.NewRow()
+            dr.Item("项目") = "导入商品"
+            dr.Item("总数") = dr1!spnum
+            dr.Item("进度") = 0
+            dt.Rows.Add(dr)
+            dgv.CurrentCell = dgv.Rows(dgv.Rows.Count - 1).Cells(0)
 
-        If Not IsNothing(dr1) Then
-            dr1.Close()
-        End If
+            If Not IsNothing(dr1) Then
+                dr1.Close()
+            End If
 
-        mxsql = "select 类别编号,类别 from 类别 where 项目='商品'"
+            mxsql = "select 类别编号,类别 from 类别 where 项目='商品'"
 
-        ' The left join adds the category name. A product whose category number has no 商品 category
-        ' row still comes through, just without a name.
-        olddb.RunSql("select  sp.*,lb.类别 as 类别名称 from 商品信息 sp left join (" & mxsql & ") lb on sp.类别=lb.类别编号 where sp.删除<>1", dr1)
+            ' The left join adds the category name. A product whose category number has no 商品 category
+            ' row still comes through, just without a name.
+            olddb.RunSql("select  sp.*,lb.类别 as 类别名称 from 商品信息 sp left join (" & mxsql & ") lb on sp.类别=lb.类别编号 where sp.删除<>1", dr1)
 
-        Do While dr1.Read
-            Try
-                spnum = spnum + 1
-                ' Progress always goes to the last grid row, which is the row added for the
-                ' current step.
-                dgv.Rows(dgv.Rows.Count - 1).Cells("进度").Value = spnum
-                ' "/" gives a Double, so this is true on every 50th row: 50, 100, 150 and so on.
-                ' DoEvents then lets the grid repaint without slowing every row.
-                If spnum / 50 = Int(spnum / 50) Then
-                    Application.DoEvents()
-                End If
-                If Not IsNothing(dr_kc) Then
-                    dr_kc.Close()
-                End If
-                olddb.RunSql("select * from 商品数量 where 商品编号='" & SqlStr(dr1!商品编号) & "'", dr_kc)
-                ' Products with no 商品数量 row are skipped. They are still counted in 进度, so 进度 can
-                ' reach 总数 even though fewer products were added.
-                If Not dr_kc.HasRows Then
-                    Continue Do
-                End If
-                dr_kc.Read()
+            Do While dr1.Read
+                Try
+                    spnum = spnum + 1
+                    ' Progress always goes to the last grid row, which is the row added for the
+                    ' current step.
+                    dgv.Rows(dgv.Rows.Count - 1).Cells("进度").Value = spnum
+                    ' "/" gives a Double, so this is true on every 50th row: 50, 100, 150 and so on.
+                    ' DoEvents then lets the grid repaint without slowing every row.
+                    If spnum / 50 = Int(spnum / 50) Then
+                        Application.DoEvents()
+                    End If
+                    If Not IsNothing(dr_kc) Then
+                        dr_kc.Close()
+                    End If
+                    olddb.RunSql("select * from 商品数量 where 商品编号='" & SqlStr(dr1!商品编号) & "'", dr_kc)
+                    ' Products with no 商品数量 row are skipped. They are still counted in 进度, so 进度 can
+                    ' reach 总数 even though fewer products were added.
+                    If Not dr_kc.HasRows Then
+                        Continue Do
+                    End If
+                    dr_kc.Read()
 
-                st_sp.SP_Init(st_sp.Spxx)
-                st_sp.Spxx.Spbh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!商品编号))
-                st_sp.Spxx.Spmc = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!商品名称))
-                st_sp.Spxx.Txm = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!条形码))
-                st_sp.Spxx.Lb = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!类别名称))
-                st_sp.Spxx.Ggxh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!规格型号))
-                ' Unit, prices and stock limits come from the first 商品数量 row only.
-                st_sp.Spxx.Dw = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_kc!单位1))
+                    st_sp.SP_Init(st_sp.Spxx)
+                    st_sp.Spxx.Spbh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!商品编号))
+                    st_sp.Spxx.Spmc = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!商品名称))
+                    st_sp.Spxx.Txm = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!条形码))
+                    st_sp.Spxx.Lb = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!类别名称))
+                    st_sp.Spxx.Ggxh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!规格型号))
+                    ' Unit, prices and stock limits come from the first 商品数量 row only.
+                    st_sp.Spxx.Dw = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_kc!单位1))
 
-                st_sp.Spxx.Cd = ""
-                st_sp.Spxx.Pp = ""
-                st_sp.Spxx.Hjh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!货架号))
-                st_sp.Spxx.Lsj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!零售价1)
-                st_sp.Spxx.Hyj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!零售价1)
-                st_sp.Spxx.Pfj1 = OC_DbFiledVal_Ret_DecimalVal(dr_kc!批发价1)
-                st_sp.Spxx.Pfj2 = OC_DbFiledVal_Ret_DecimalVal(dr_kc!批发价2)
-                st_sp.Spxx.Pfj3 = OC_DbFiledVal_Ret_DecimalVal(dr_kc!批发价3)
-                st_sp.Spxx.Jhj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!进货价1)
-                st_sp.Spxx.Cxj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!零售价1)
-                st_sp.Spxx.Jfj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!零售价1)
-                st_sp.Spxx.Lszk = decimal.One
-                st_sp.Spxx.Zdlsj = 0
-                st_sp.Spxx.Fdl = 0
-                st_sp.Spxx.Dxds = 0
-                st_sp.Spxx.Cxsp_Flag = False
+                    st_sp.Spxx.Cd = ""
+                    st_sp.Spxx.Pp = ""
+                    st_sp.Spxx.Hjh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr1!货架号))
+                    st_sp.Spxx.Lsj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!零售价1)
+                    st_sp.Spxx.Hyj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!零售价1)
+                    st_sp.Spxx.Pfj1 = OC_DbFiledVal_Ret_DecimalVal(dr_kc!批发价1)
+                    st_sp.Spxx.Pfj2 = OC_DbFiledVal_Ret_DecimalVal(dr_kc!批发价2)
+                    st_sp.Spxx.Pfj3 = OC_DbFiledVal_Ret_DecimalVal(dr_kc!批发价3)
+                    st_sp.Spxx.Jhj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!进货价1)
+                    st_sp.Spxx.Cxj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!零售价1)
+                    st_sp.Spxx.Jfj = OC_DbFiledVal_Ret_DecimalVal(dr_kc!零售价1)
+                    st_sp.Spxx.Lszk = decimal.One
+                    st_sp.Spxx.Zdlsj = 0
+                    st_sp.Spxx.Fdl = 0
+                    st_sp.Spxx.Dxds = 0
+                    st_sp.Spxx.Cxsp_Flag = False
 
-                st_sp.Spxx.Jfsp_Flag = True
+                    st_sp.Spxx.Jfsp_Flag = True
 
-                st_sp.Spxx.Stop_Flag = False
-                st_sp.Spxx.Fdsp_Flag = True
-                st_sp.Spxx.Tjsp_Flag = False
-                st_sp.Spxx.Dxsp_Flag = False
-                st_sp.Spxx.Bzq_day = 0
-                st_sp.Spxx.Bzq_Dw = "天"
-                st_sp.Spxx.Xzsl = decimal.One
-                st_sp.Spxx.Kczxspbh = ""
-                st_sp.Spxx.KcXx = OC_DbFiledVal_Ret_DecimalVal(dr_kc!最低库存1)
-                st_sp.Spxx.KcSx = OC_DbFiledVal_Ret_DecimalVal(dr_kc!最高库存1)
-                st_sp.Spxx.Cbj = OC_DbFiledVal_Ret_DecimalVal(dr1!加权平均价)
-                st_sp.Spxx.Zhjhj = OC_DbFiledVal_Ret_DecimalVal(dr1!最后进货价)
-                st_sp.Spxx.Zhjhsj = ""
-                st_sp.Spxx.Zhsalesj = ""
+                    st_sp.Spxx.Stop_Flag = False
+                    st_sp.Spxx.Fdsp_Flag = True
+                    st_sp.Spxx.Tjsp_Flag = False
+                    st_sp.Spxx.Dxsp_Flag = False
+                    st_sp.Spxx.Bzq_day = 0
+                    st_sp.Spxx.Bzq_Dw = "天"
+                    st_sp.Spxx.Xzsl = decimal.One
+                    st_sp.Spxx.Kczxspbh = ""
+                    st_sp.Spxx.KcXx = OC_DbFiledVal_Ret_DecimalVal(dr_kc!最低库存1)
+                    st_sp.Spxx.KcSx = OC_DbFiledVal_Ret_DecimalVal(dr_kc!最高库存1)
+                    st_sp.Spxx.Cbj = OC_DbFiledVal_Ret_DecimalVal(dr1!加权平均价)
+                    st_sp.Spxx.Zhjhj = OC_DbFiledVal_Ret_DecimalVal(dr1!最后进货价)
+                    st_sp.Spxx.Zhjhsj = ""
+                    st_sp.Spxx.Zhsalesj = ""
 
-                st_sp.Spxx.TotalSaleSL = 0
-                st_sp.Spxx.TotalJhSL = 0
+                    st_sp.Spxx.TotalSaleSL = 0
+                    st_sp.Spxx.TotalJhSL = 0
 
 
-                st_sp.Spxx.Pic_Path_Filename = ""
-                st_sp.Spxx.SPjj = ""
+                    st_sp.Spxx.Pic_Path_Filename = ""
+                    st_sp.Spxx.SPjj = ""
 
-                st_sp.Spxx.Xgsp_Flag = False
-                st_sp.Spxx.Xgsl = 0
+                    st_sp.Spxx.Xgsp_Flag = False
+                    st_sp.Spxx.Xgsl = 0
 
-                st_sp.Spxx.Czsp_Flag = False
+                    st_sp.Spxx.Czsp_Flag = False
 
-                st_sp.Spxx.online_Flag = False
-                st_sp.Spxx.online_no = 0
-                st_sp.Spxx.Kcsl = OC_DbFiledVal_Ret_DecimalVal(dr_kc!数量1)
-                st_sp.Spxx.Qtsx1 = ""
-                st_sp.Spxx.Qtsx2 = ""
+                    st_sp.Spxx.online_Flag = False
+                    st_sp.Spxx.online_no = 0
+                    st_sp.Spxx.Kcsl = OC_DbFiledVal_Ret_DecimalVal(dr_kc!数量1)
+                    st_sp.Spxx.Qtsx1 = ""
+                    st_sp.Spxx.Qtsx2 = ""
 
-                If Not IsNothing(dr_ck) Then
-                    dr_ck.Close()
-                End If
-                olddb.RunSql("select * from wj仓库 where 商品编号='" & SqlStr(dr1!商品编号) & "'", dr_ck)
+                    If Not IsNothing(dr_ck) Then
+                        dr_ck.Close()
+                    End If
+                    olddb.RunSql("select * from wj仓库 where 商品编号='" & SqlStr(dr1!商品编号) & "'", dr_ck)
 
-                ' No array passed to SP_Add is left empty. When the old data has no rows, the
-                ' array gets one entry with an empty Spbh.
-                If Not dr_ck.HasRows Then
-                    ReDim st_sp.KcTable(0)
-                    st_sp.KcTable(0).Spbh = ""
-                Else
-                    i = -1
-                    Do While dr_ck.Read()
-                        i = i + 1
-                        ReDim Preserve st_sp.KcTable(i)
-                        st_sp.KcTable(i).Spbh = st_sp.Spxx.Spbh
-                        st_sp.KcTable(i).Ckname = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_ck!仓库))
-                        st_sp.KcTable(i).Sl = OC_DbFiledVal_Ret_DecimalVal(dr_ck!数量1)
-                    Loop
-
-                    ' Every warehouse in SysVal_Ck_Info that the old data does not list for this
-                    ' product is appended with quantity 0. For example, old rows for A and B, with
-                    ' warehouses A, B and C, give A, B and C = 0. Option Compare Text makes the
-                    ' name comparison ignore case.
-                    Dim xx As Integer
-                    For k As Integer = 0 To SysVal_Ck_Info.GetUpperBound(0)
-                        Dim ck_Flag As Boolean = False
-                        For xx = 0 To i
-                            If SysVal_Ck_Info(k).CkName = st_sp.KcTable(xx).Ckname Then
-                                ck_Flag = True
-                                Exit For
-                            End If
-                        Next
-
-                        If Not ck_Flag Then
-                            '没有就加0
+                    ' No array passed to SP_Add is left empty. When the old data has no rows, the
+                    ' array gets one entry with an empty Spbh.
+                    If Not dr_ck.HasRows Then
+                        ReDim st_sp.KcTable(0)
+                        st_sp.KcTable(0).Spbh = ""
+                    Else
+                        i = -1
+                        Do While dr_ck.Read()
                             i = i + 1
                             ReDim Preserve st_sp.KcTable(i)
                             st_sp.KcTable(i).Spbh = st_sp.Spxx.Spbh
+                            st_sp.KcTable(i).Ckname = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_ck!仓库))
+                            st_sp.KcTable(i).Sl = OC_DbFiledVal_Ret_DecimalVal(dr_ck!数量1)
+                        Loop
 
-                            st_sp.KcTable(i).Ckname = SysVal_Ck_Info(k).CkName
-                            st_sp.KcTable(i).Sl = 0
-                        End If
-                    Next
-                End If
+                        ' Every warehouse in SysVal_Ck_Info that the old data does not list for this
+                        ' product is appended with quantity 0. For example, old rows for A and B, with
+                        ' warehouses A, B and C, give A, B and C = 0. Option Compare Text makes the
+                        ' name comparison ignore case.
+                        Dim xx As Integer
+                        For k As Integer = 0 To SysVal_Ck_Info.GetUpperBound(0)
+                            Dim ck_Flag As Boolean = False
+                            For xx = 0 To i
+                                If SysVal_Ck_Info(k).CkName = st_sp.KcTable(xx).Ckname Then
+                                    ck_Flag = True
+                                    Exit For
+                                End If
+                            Next
+
+                            If Not ck_Flag Then
+                                '没有就加0
+                                i = i + 1
+                                ReDim Preserve st_sp.KcTable(i)
+                                st_sp.KcTable(i).Spbh = st_sp.Spxx.Spbh
+
+                                st_sp.KcTable(i).Ckname = SysVal_Ck_Info(k).CkName
+                                st_sp.KcTable(i).Sl = 0
+                            End If
+                        Next
+                    End If
 
 
-                If Not IsNothing(dr_ck) Then
-                    dr_ck.Close()
-                End If
+                    If Not IsNothing(dr_ck) Then
+                        dr_ck.Close()
+                    End If
 
-                '批发单价表
-                olddb.RunSql("select * from wj批发单价 where 商品编号='" & SqlStr(dr1!商品编号) & "'", dr_ck)
+                    '批发单价表
+                    olddb.RunSql("select * from wj批发单价 where 商品编号='" & SqlStr(dr1!商品编号) & "'", dr_ck)
 
-                If Not dr_ck.HasRows Then
-                    ReDim st_sp.Pfdj(0)
-                    st_sp.Pfdj(0).Spbh = ""
-                Else
-                    j = -1
-                    Do While dr_ck.Read()
-                        j = j + 1
-                        ReDim Preserve st_sp.Pfdj(j)
-                        st_sp.Pfdj(j).Spbh = st_sp.Spxx.Spbh
-                        st_sp.Pfdj(j).Khbh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_ck!客户编号))
-                        st_sp.Pfdj(j).Khspbh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_ck!客户商品编号))
-                        st_sp.Pfdj(j).Dj = OC_DbFiledVal_Ret_DecimalVal(dr_ck!单价)
-                        st_sp.Pfdj(j).Sl = 0
+                    If Not dr_ck.HasRows Then
+                        ReDim st_sp.Pfdj(0)
+                        st_sp.Pfdj(0).Spbh = ""
+                    Else
+                        j = -1
+                        Do While dr_ck.Read()
+                            j = j + 1
+                            ReDim Preserve st_sp.Pfdj(j)
+                            st_sp.Pfdj(j).Spbh = st_sp.Spxx.Spbh
+                            st_sp.Pfdj(j).Khbh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_ck!客户编号))
+                            st_sp.Pfdj(j).Khspbh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_ck!客户商品编号))
+                            st_sp.Pfdj(j).Dj = OC_DbFiledVal_Ret_DecimalVal(dr_ck!单价)
+                            st_sp.Pfdj(j).Sl = 0
 
-                    Loop
-                End If
+                        Loop
+                    End If
 
-                If Not IsNothing(dr_ck) Then
-                    dr_ck.Close()
-                End If
+                    If Not IsNothing(dr_ck) Then
+                        dr_ck.Close()
+                    End If
 
-                '进货单价表
-                olddb.RunSql("select * from wj进货单价 where 商品编号='" & SqlStr(dr1!商品编号) & "'", dr_ck)
+                    '进货单价表
+                    olddb.RunSql("select * from wj进货单价 where 商品编号='" & SqlStr(dr1!商品编号) & "'", dr_ck)
 
-                If Not dr_ck.HasRows Then
-                    ReDim st_sp.Jhdj(0)
-                    st_sp.Jhdj(0).Spbh = ""
-                Else
-                    j = -1
-                    Do While dr_ck.Read()
-                        j = j + 1
-                        ReDim Preserve st_sp.Jhdj(j)
-                        st_sp.Jhdj(j).Spbh = st_sp.Spxx.Spbh
-                        st_sp.Jhdj(j).Gysbh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_ck!供应商编号))
-                        st_sp.Jhdj(j).Dj = OC_DbFiledVal_Ret_DecimalVal(dr_ck!单价)
-                        st_sp.Jhdj(j).Sl = 0
+                    If Not dr_ck.HasRows Then
+                        ReDim st_sp.Jhdj(0)
+                        st_sp.Jhdj(0).Spbh = ""
+                    Else
+                        j = -1
+                        Do While dr_ck.Read()
+                            j = j + 1
+                            ReDim Preserve st_sp.Jhdj(j)
+                            st_sp.Jhdj(j).Spbh = st_sp.Spxx.Spbh
+                            st_sp.Jhdj(j).Gysbh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr_ck!供应商编号))
+                            st_sp.Jhdj(j).Dj = OC_DbFiledVal_Ret_DecimalVal(dr_ck!单价)
+                            st_sp.Jhdj(j).Sl = 0
 
-                    Loop
-                End If
+                        Loop
+                    End If
 
-                ' Member discounts and per-store prices are not imported. Each gets a single entry
-                ' with an empty Spbh.
-                ReDim st_sp.Hyzk(0)
-                st_sp.Hyzk(0).Spbh = ""
+                    ' Member discounts and per-store prices are not imported. Each gets a single entry
+                    ' with an empty Spbh.
+                    ReDim st_sp.Hyzk(0)
+                    st_sp.Hyzk(0).Spbh = ""
 
-                ReDim st_sp.Storenamejg(0)
-                st_sp.Storenamejg(0).Spbh = ""
+                    ReDim st_sp.Storenamejg(0)
+                    st_sp.Storenamejg(0).Spbh = ""
 
-                st_sp.SP_Add("旧版导入", False)
+                    st_sp.SP_Add("旧版导入", False)
 
-            Catch ex As Exception
-                MessageBox.Show("导入商品信息失败！" & vbCrLf & ex.Message)
-            End Try
+                Catch ex As Exception
+                    MessageBox.Show("导入商品信息失败！" & vbCrLf & ex.Message)
+                End Try
 
-        Loop
-        IN_sp = True
+            Loop
+            IN_sp = True
+        Finally
+            If Not IsNothing(dr1) Then
+                dr1.Close()
+            End If
+            If Not IsNothing(dr_kc) Then
+                dr_kc.Close()
+            End If
+            If Not IsNothing(dr_ck) Then
+                dr_ck.Close()
+            End If
+        End Try
 
     End Function
 
@@ -506,7 +520,7 @@ Public Class Frmset_In_old_jxcsoft_mdb
                 st_kh.KH_Init(st_kh.Khxx)
                 st_kh.Khxx.Khbh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr!客户编号))
                 st_kh.Khxx.Khmc = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr!客户))
-                st_kh.Khxx.Lb = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr!类别))
+                st_kh.Khxx.Lb = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr!类别名称))
                 st_kh.Khxx.Lxr(0).Xm = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr!客户联系人))
                 st_kh.Khxx.Dh = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr!客户电话))
                 st_kh.Khxx.Sj = OC_Str_Rules(OC_DbFiledVal_Ret_StrVal(dr!客户手机))
@@ -706,6 +720,9 @@ Public Class Frmset_In_old_jxcsoft_mdb
                 End If
             Loop
             '有货架号的，加货架号
+            If Not IsNothing(dr) Then
+                dr.Close()
+            End If
             olddb.RunSql("select count(*) as spnum from 货架号信息 ", dr)
             dr.Read()
             Me.dr = dt.NewRow()
@@ -1108,7 +1125,7 @@ Public Class Frmset_In_old_jxcsoft_mdb
                     olddb.RunSql("select sum(数量小计) as hj from 进货明细表 where 进货单编号=" & SqlNum(mxst.djbh), dr_ck)
                     If dr_ck.HasRows Then
                         dr_ck.Read()
-                        mxst.hjsl = dr_ck!hj
+                        mxst.hjsl = OC_DbFiledVal_Ret_DecimalVal(dr_ck!hj)
                     End If
 
                     mxst.hjyfje = OC_DbFiledVal_Ret_DecimalVal(dr1!已付款)
