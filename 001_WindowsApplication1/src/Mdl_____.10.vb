@@ -113,13 +113,13 @@ Module Mdl_软件更新
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "停用"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "帐号永久有效"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
 
                 intCells = intCells + 1
@@ -157,7 +157,7 @@ Module Mdl_软件更新
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "客户允许查看批销单"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
@@ -170,7 +170,7 @@ Module Mdl_软件更新
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "客户允许录入批销单"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
@@ -244,13 +244,13 @@ Module Mdl_软件更新
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "停用"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "帐号永久有效"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
@@ -275,33 +275,33 @@ Module Mdl_软件更新
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "查看消费记录"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "查看余额变化记录"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "查看积分变化记录"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "查看店内商品"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
                 objThisCells(intCells) = "查看商品零售价"
                 ReDim Preserve objThisAddCells(intCells)
-                objThisAddCells(intCells) = "bit DEFAULT false"
+                objThisAddCells(intCells) = "bit DEFAULT 0"
 
                 intCells = intCells + 1
                 ReDim Preserve objThisCells(intCells)
@@ -726,18 +726,36 @@ Module Mdl_软件更新
             If IsNothing(rs) = False Then rs.Close()
             If IsNothing(DR1) = False Then DR1.Close()
 
-            ' One guard covers seven columns. If a run stops between them, the columns after the
-            ' failure are not added on the next run, because 书单单据编号 already exists.
+            ' Each of the seven columns has its own guard, so a run that stops between them adds
+            ' the remaining columns on the next run.
+            ' Existing orders are unlocked (锁单=0) and get empty text in the new columns.
             If UpDB.DB_Field_Check_exist("微商城_订单总表", "书单单据编号") = False Then
                 UpDB.DB_field_add("微商城_订单总表", "书单单据编号", "nvarchar(255) NULL")
+                UpDB.RunSql("update 微商城_订单总表 set 书单单据编号=''")
+            End If
+            If UpDB.DB_Field_Check_exist("微商城_订单总表", "学生年级") = False Then
                 UpDB.DB_field_add("微商城_订单总表", "学生年级", "nvarchar(255) NULL")
+                UpDB.RunSql("update 微商城_订单总表 set 学生年级=''")
+            End If
+            If UpDB.DB_Field_Check_exist("微商城_订单总表", "学生班级") = False Then
                 UpDB.DB_field_add("微商城_订单总表", "学生班级", "nvarchar(255) NULL")
+                UpDB.RunSql("update 微商城_订单总表 set 学生班级=''")
+            End If
+            If UpDB.DB_Field_Check_exist("微商城_订单总表", "学生姓名") = False Then
                 UpDB.DB_field_add("微商城_订单总表", "学生姓名", "nvarchar(255) NULL")
+                UpDB.RunSql("update 微商城_订单总表 set 学生姓名=''")
+            End If
+            If UpDB.DB_Field_Check_exist("微商城_订单总表", "学生电话") = False Then
                 UpDB.DB_field_add("微商城_订单总表", "学生电话", "nvarchar(255) NULL")
+                UpDB.RunSql("update 微商城_订单总表 set 学生电话=''")
+            End If
+            If UpDB.DB_Field_Check_exist("微商城_订单总表", "锁单") = False Then
                 UpDB.DB_field_add("微商城_订单总表", "锁单", "int default 0")
+                UpDB.RunSql("update 微商城_订单总表 set 锁单=0")
+            End If
+            If UpDB.DB_Field_Check_exist("微商城_订单总表", "锁单时间") = False Then
                 UpDB.DB_field_add("微商城_订单总表", "锁单时间", "nvarchar(255) NULL")
-                ' Existing orders are unlocked (锁单=0) and get empty text in the new columns.
-                UpDB.RunSql("update 微商城_订单总表 set 书单单据编号='',学生年级='',学生班级='',学生姓名='',学生电话='',锁单=0,锁单时间=''")
+                UpDB.RunSql("update 微商城_订单总表 set 锁单时间=''")
             End If
 
             ' A second, separate guard, so databases that already had the first group still get
@@ -801,9 +819,9 @@ Module Mdl_软件更新
             ' gets the column here. The update sets existing rows explicitly instead of relying on
             ' the column default.
             If UpDB.DB_Field_Check_exist("微信小程序客户供应商登录", "批销显示单价") = False Then
-                UpDB.DB_field_add("微信小程序客户供应商登录", "批销显示单价", "bit DEFAULT false")
-                ' The literal false is used here, as in the bit defaults above.
-                UpDB.RunSql("update 微信小程序客户供应商登录 set 批销显示单价=false ")
+                UpDB.DB_field_add("微信小程序客户供应商登录", "批销显示单价", "bit DEFAULT 0")
+                ' The literal 0 is used here, as in the bit defaults above.
+                UpDB.RunSql("update 微信小程序客户供应商登录 set 批销显示单价=0 ")
 
             End If
 
@@ -1070,17 +1088,20 @@ Module Mdl_软件更新
             If IO.File.Exists(sCn_file) Then
                 CN_ut = New MyDB
                 If CN_ut.OpenDb("access", sCn_file, "admin", WindowsApplication1.MyRunTimes.Mdl_加密.Mdb_Pass, "") = True Then
-                    ' The column-order file is upgraded first, and only if it exists on disk. A
-                    ' missing file is skipped silently.
-                    If CN_ut.DB_Field_Check_exist("列顺序表", "列名称") = False Then
-                        '增加
-                        CN_ut.DB_field_add("列顺序表", "列名称", "ntext ''")
-                        '赋值
-                        CN_ut.RunSql("update 列顺序表 set 列名称='' ")
-                    End If
-                    ' Closed only when OpenDb succeeded. When OpenDb returns False, nothing here
-                    ' touches the file.
-                    CN_ut.Close()
+                    Try
+                        ' The column-order file is upgraded first, and only if it exists on disk. A
+                        ' missing file is skipped silently.
+                        If CN_ut.DB_Field_Check_exist("列顺序表", "列名称") = False Then
+                            '增加
+                            CN_ut.DB_field_add("列顺序表", "列名称", "ntext ''")
+                            '赋值
+                            CN_ut.RunSql("update 列顺序表 set 列名称='' ")
+                        End If
+                    Finally
+                        ' Closed only when OpenDb succeeded. When OpenDb returns False, nothing here
+                        ' touches the file.
+                        CN_ut.Close()
+                    End Try
                 End If
             End If
 
@@ -1144,15 +1165,18 @@ Module Mdl_软件更新
                             CN_col = New MyDB
                             sCn_file = WindowsApplication1.MyVal.Mdl_全局常量.Col_Order_Fn
                             If CN_col.OpenDb("access", sCn_file, "admin", WindowsApplication1.MyRunTimes.Mdl_加密.Mdb_Pass, "") = True Then
-                                ' Adds the alignment column to 列顺序表 once, then fills existing rows
-                                ' with ''.
-                                If CN_col.DB_Field_Check_exist("列顺序表", "列对齐") = False Then
-                                    '增加
-                                    CN_col.DB_field_add("列顺序表", "列对齐", "nvarchar(255) NULL")
-                                    '赋值
-                                    CN_col.RunSql("update 列顺序表 set 列对齐='' ")
-                                End If
-                                CN_col.Close()
+                                Try
+                                    ' Adds the alignment column to 列顺序表 once, then fills existing rows
+                                    ' with ''.
+                                    If CN_col.DB_Field_Check_exist("列顺序表", "列对齐") = False Then
+                                        '增加
+                                        CN_col.DB_field_add("列顺序表", "列对齐", "nvarchar(255) NULL")
+                                        '赋值
+                                        CN_col.RunSql("update 列顺序表 set 列对齐='' ")
+                                    End If
+                                Finally
+                                    CN_col.Close()
+                                End Try
                             End If
                         End If
 
@@ -1353,16 +1377,16 @@ Module Mdl_软件更新
                         ' runs again on every later start for as long as that test still holds.
                         If bln_do_Zk_field_file Then
                             rsFrom_Zk = Nothing
+                            UpDB_Zk = Nothing
                             Try
                                 '由于表格格式字段太多超过220字节，所以更新用系统信息；服务端格式+备份再更新
                                 '如果再变化就增加版本检查比较
-                                CN_ut.RunSql("update 新系统信息 set 值='0'  where 参数名='前台零售出货仓库'")
-
                                 ' The refresh source is a fixed file name in the application
-                                ' folder. When it is absent, only the warehouse reset above takes
-                                ' effect.
+                                ' folder. When it is absent, the warehouse setting is left as it
+                                ' is.
                                 sCn_file = Application.StartupPath & "\upsys1117.mdb"
                                 If IO.File.Exists(sCn_file) Then
+                                    CN_ut.RunSql("update 新系统信息 set 值='0'  where 参数名='前台零售出货仓库'")
 
                                     UpDB_Zk = New MyDB
                                     ' Opened with the same user and password as the system
@@ -1403,6 +1427,8 @@ Module Mdl_软件更新
                                         ' Reached only after both tables were copied without an
                                         ' exception, since any failure jumps to the Catch below.
                                         Col_Order.Del_All_table()
+                                    Else
+                                        UpDB_Zk = Nothing
                                     End If
                                 End If
 
@@ -1413,6 +1439,7 @@ Module Mdl_软件更新
                                 MessageBox.Show("更新upsys1117 失败" & vbCrLf & ex.Message)
                             Finally
                                 If IsNothing(rsFrom_Zk) = False Then rsFrom_Zk.Close()
+                                If IsNothing(UpDB_Zk) = False Then UpDB_Zk.Close()
                             End Try
                         End If
 
@@ -1967,9 +1994,8 @@ Module Mdl_软件更新
                         End If
                     Catch ex As Exception
                         ' Any failure in this block skips all the seed steps after it. CN_ut is
-                        ' still closed below. By this point sCn_file may hold the column-order
-                        ' file or upsys1117.mdb path rather than the system database path.
-                        MessageBox.Show("更新" & sCn_file & "失败！" & vbCrLf & ex.Message)
+                        ' still closed below. The message names the system database path.
+                        MessageBox.Show("更新" & WindowsApplication1.MyVal.Mdl_全局常量.Sys_Mdb_PathFilename & "失败！" & vbCrLf & ex.Message)
                     Finally
                         ' Closes whatever reader the last step left open, including after an
                         ' exception.
