@@ -20,7 +20,7 @@ Partial Module Mdl_读系统表
                 Return ""
             End If
         Catch ex As Exception
-            Return ""
+            Throw
         Finally
             ' Runs on every return path, including errors; the check covers a reader never
             ' assigned.
