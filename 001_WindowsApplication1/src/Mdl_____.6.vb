@@ -18,7 +18,7 @@ Partial Module Mdl_读系统表
                 Return ""
             End If
             DR.Read()
-            Return DR("值")
+            Return OC_DbFiledVal_Ret_StrVal(DR("值"))
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return ""

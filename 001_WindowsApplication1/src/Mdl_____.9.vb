@@ -52,7 +52,7 @@ Partial Module Mdl_读系统表
             Else
                 ' Other names take the first row's value as it stands.
                 myreader.Read()
-                Return (CStr(myreader("值")))
+                Return (OC_DbFiledVal_Ret_StrVal(myreader("值")))
             End If
             Return ""
         Catch ex As Exception
