@@ -276,6 +276,7 @@ Add_Other_Condition:
                 SQLrd.Read()
                 ReDim selectCPbh(0)
                 selectCPbh(0) = OC_DbFiledVal_Ret_StrVal(SQLrd("商品编号"))
+                SQLrd.Close()
                 Return selectCPbh
             End If
 
@@ -297,6 +298,7 @@ Add_Other_Condition:
                 ReDim selectCPbh(0)
                 selectCPbh(0) = OC_DbFiledVal_Ret_StrVal(SQLrd("商品编号"))
             End While
+            SQLrd.Close()
             If I = 1 Then
                 Return selectCPbh
             End If
@@ -308,7 +310,9 @@ Add_Other_Condition:
         SQLstrBuilder.Append("select [商品编号]   from [新商品信息] where ")
 
         If Compare_mode = "like" Then
-            SQLstrBuilder.Append(OC_Get_find_sqlstr(spbh))
+            Dim Find_Cond As String = OC_Get_find_sqlstr(spbh)
+            If Find_Cond = "" Then Return Nothing
+            SQLstrBuilder.Append(Find_Cond)
         Else
             SQLstrBuilder.Append(" [商品编号]='").Append(Replace(spbh, "'", "''")).Append("'")
         End If
@@ -339,6 +343,7 @@ Add_Other_Condition:
 
         '数据库没有相符的记录
         If SQLrd.HasRows = False Then
+            SQLrd.Close()
             Return Nothing
         End If
 
@@ -349,6 +354,7 @@ Add_Other_Condition:
             ReDim selectCPbh2(0)
             selectCPbh2(0) = OC_DbFiledVal_Ret_StrVal(SQLrd("商品编号"))
         End While
+        SQLrd.Close()
 
         If K = 1 Then
             Return selectCPbh2
@@ -402,8 +408,11 @@ Add_Other_Condition:
             SelectSpForm.WindowState = FormWindowState.Normal
 
             If (SelectSpForm.ShowDialog() = DialogResult.OK) Then
-                Return SelectSpForm.Select_SP_2
+                Dim Select_Result() As String = SelectSpForm.Select_SP_2
+                SelectSpForm.Dispose()
+                Return Select_Result
             Else
+                SelectSpForm.Dispose()
                 Dim result(0) As String
                 result(0) = "无选择"
                 Return result
