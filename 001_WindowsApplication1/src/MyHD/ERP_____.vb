@@ -8,8 +8,8 @@ Namespace MyHD
 #Region "不分ERP还是零售"
         Public Function Check_Qt_Save_QTHD_Only_HY(ByRef FQt As frmqt) As Boolean
             'check是否存在 要求会员才可以参加参加的活动,不存在则返回true,存在则返回false 禁止保存本次小票,提示删除此活动商品
-            If FQt.lbhykh.Text <> "" Then Return True
-            ' Only reached with no member card shown, since a non-empty card number returned True
+            If FQt.DGV.Rows.Count = 0 Then Return True
+            ' Reached with or without a member card shown; an empty item grid returned True
             ' above.
             Dim SProNum As Integer = -1
             Dim SHDType() As String = Nothing
@@ -248,6 +248,8 @@ Namespace MyHD
             Catch ex As Exception
                 MessageBox.Show("获取赠品清单的数量、金额失败！" & vbCrLf & ex.Message)
                 Return False
+            Finally
+                If Not IsNothing(MyReader) Then MyReader.Close()
             End Try
         End Function
 
