@@ -274,6 +274,7 @@ Partial Module Mdl_零售活动
                         kk = spbhkey(ii)
                         spbhkey(ii) = spbhkey(j)
                         spbhkey(j) = kk
+                        SPDJ1 = SPDJ2
                     End If
                 Next
             Next
