@@ -233,7 +233,7 @@ Partial Module Mdl_零售活动
                 Strsql &= " and 停止=false"
             End If
             If storename <> "" Then
-                Strsql &= " and (活动范围 like '%所有门店%' or 活动范围 like '%" & Replace(OC_Curr_StoreName, "'", "''") & "%')"
+                Strsql &= " and (活动范围 like '%所有门店%' or 活动范围 like '%" & Replace(storename, "'", "''") & "%')"
             End If
 
             ' The returned array follows 参加顺序, then id.
@@ -328,6 +328,9 @@ Partial Module Mdl_零售活动
             If mc <> "" Then
                 Strsql &= " and 活动名称='" & Replace(mc, "'", "''") & "'"
             End If
+            If storename <> "" Then
+                Strsql &= " and (活动范围 like '%所有门店%' or 活动范围 like '%" & Replace(storename, "'", "''") & "%')"
+            End If
 
             Strsql &= " order by 参加顺序,id"
             CNmain.RunSql(Strsql, dr1)
@@ -385,6 +388,7 @@ Partial Module Mdl_零售活动
             ' Unlike HD_KBXS_Read_ALL, the array is returned even when no promotion has items.
             Return HdGDZHXS
         Catch ex As Exception
+            MessageBox.Show("读取活动失败！" & vbCrLf & ex.Message)
             Return Nothing
         Finally
             If Not IsNothing(dr1) Then dr1.Close()
