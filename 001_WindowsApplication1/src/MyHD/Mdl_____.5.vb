@@ -89,6 +89,7 @@ Partial Module Mdl_零售活动
             If sign_flag = False Then HD_array = Nothing
             Return HD_array
         Catch ex As Exception
+            MessageBox.Show("读取活动失败！" + vbCrLf + ex.Message)
             Return Nothing
         Finally
             If IsNothing(mydr) = False Then mydr.Close()
@@ -145,9 +146,9 @@ Partial Module Mdl_零售活动
                     Dim mydt As DateTime
 
                     mydt = hdtime.month_cxrq_end
-                    ' This widens the end to the last day of its month. For example, an end of 10
-                    ' March plus one month is 10 April, and minus 10 days is 31 March.
-                    mydt = mydt.AddMonths(1).AddDays(-hdtime.month_cxrq_end.Day)
+                    ' This widens the end to the last day of its month. For example, an end of 31
+                    ' January moves to 1 January, plus one month is 1 February, and minus one day is 31 January.
+                    mydt = mydt.AddDays(1 - mydt.Day).AddMonths(1).AddDays(-1)
                     mydt = CDate(mydt.ToString(OC_format_Date) + " 23:59:59")
                     Dim mydt1 As DateTime
                     ' The start moves back to the first day of its month at 00:00:01, so month
@@ -268,6 +269,7 @@ Partial Module Mdl_零售活动
             If sign_flag = False Then HD_array = Nothing
             Return HD_array
         Catch ex As Exception
+            MessageBox.Show("读取活动失败！" + vbCrLf + ex.Message)
             Return Nothing
         Finally
             If IsNothing(mydr) = False Then mydr.Close()
