@@ -462,7 +462,7 @@ Partial Module Mdl_零售活动
         Catch ex As Exception
             MessageBox.Show("根据活动名称，返回活动类型失败！" & vbCrLf & ex.Message)
 
-            Return False
+            Return ""
         Finally
             If Not IsNothing(OleDbDataReader) Then OleDbDataReader.Close()
         End Try
