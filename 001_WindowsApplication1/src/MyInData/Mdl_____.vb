@@ -26,21 +26,23 @@ Module Mdl_导入数据
 
     '以下是保存、读取的临时数据单
     Public Function Temp_DJ_Save(ByVal SaveFileName As String, ByRef dgv As System.Windows.Forms.DataGridView, Save_ColName() As String) As Boolean
+        Dim TextWriter As System.IO.StreamWriter = Nothing
         Try
             If dgv.Rows.Count = 0 Then MsgBox("没有记录需要保存！") : Return False
             '将目前的记录保存到文本文件中
             Dim File_Name As String = Application.StartupPath & "\" & SaveFileName
             ' False overwrites any earlier file of the same name rather than appending.
-            Dim TextWriter As New System.IO.StreamWriter(File_Name, False)
+            TextWriter = New System.IO.StreamWriter(File_Name, False)
 
             Dim ColwriteSting As String = ""
 
             For ii As Integer = 0 To dgv.Rows.Count - 1
+                If dgv.Rows(ii).IsNewRow Then Continue For
                 ColwriteSting = ""
                 For j As Integer = 0 To Save_ColName.GetUpperBound(0)
                     ' One line per grid row, the Save_ColName values joined by commas in that
                     ' order, which is the layout Temp_DJ_read expects.
-                    ColwriteSting += dgv.Rows(ii).Cells(Save_ColName(j)).Value.ToString()
+                    ColwriteSting += Convert.ToString(dgv.Rows(ii).Cells(Save_ColName(j)).Value)
                     If j < Save_ColName.GetUpperBound(0) Then ColwriteSting += ","
                 Next
                 TextWriter.WriteLine(ColwriteSting)
@@ -51,6 +53,7 @@ Module Mdl_导入数据
             MsgBox("保存操作成功！" & vbCrLf & vbCr & "保存为文件:" & File_Name)
             Return True
         Catch ex As Exception
+            If TextWriter IsNot Nothing Then TextWriter.Close()
             MsgBox("保存失败！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             Return False
         End Try
@@ -75,6 +78,7 @@ Module Mdl_导入数据
             IN_SL = DB_new.SL
             IN_DJ = DB_new.Dj
             IN_ZK = DB_new.ZK
+            DB_new.Dispose()
             Return True
         End If
         DB_new.Dispose()
@@ -95,6 +99,7 @@ Module Mdl_导入数据
             IN_DJ = DB_new.Dj
             IN_ZK = DB_new.ZK
             IN_Sou_Text = DB_new.Sou_Text
+            DB_new.Dispose()
 
             ' The dialog can close with OK yet read no rows; that still counts as a failed import.
             If IN_Rec_num = -1 Then Return False
@@ -126,6 +131,7 @@ Module Mdl_导入数据
             IN_DJ = DB_new.Dj
             IN_ZK = DB_new.ZK
             IN_Sou_Text = DB_new.Sou_Text
+            DB_new.Dispose()
 
             If IN_Rec_num = -1 Then Return False
             Return True
@@ -148,6 +154,7 @@ Module Mdl_导入数据
             IN_DJ = DB_new.Dj
             IN_ZK = DB_new.ZK
             IN_Sou_Text = DB_new.Sou_Text
+            DB_new.Dispose()
 
             If IN_Rec_num = -1 Then Return False
             Return True
@@ -261,8 +268,10 @@ Module Mdl_导入数据
         Dim DB_new As New frmselect_djbh '实例化数据库操作窗体
         DB_new.Set_DjType = DjType
         If DB_new.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            DB_new.Dispose()
             Return True
         End If
+        DB_new.Dispose()
         Return False
     End Function
 
