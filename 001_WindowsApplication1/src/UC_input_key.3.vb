@@ -129,7 +129,9 @@ Partial Public Class UC_input_key
         ' On OK the dialog is expected to leave the line in Ret_Input_Val(0). An empty spbh there
         ' means it was abandoned.
         Open_Form = New frmdoc_yw_newadd(DjType, Dwbh, TxtSpbh.Text, CkName, Pandj.Visible, PanZk.Visible, Panbz.Visible)
-        If Open_Form.ShowDialog <> Windows.Forms.DialogResult.OK Then
+        Dim Dlg_Ret As Windows.Forms.DialogResult = Open_Form.ShowDialog
+        Open_Form.Dispose()
+        If Dlg_Ret <> Windows.Forms.DialogResult.OK Then
             Exit Sub '放弃了
         Else
             If Ret_Input_Val(0).spbh = "" Then Exit Sub '放弃
