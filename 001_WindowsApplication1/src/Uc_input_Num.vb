@@ -23,6 +23,7 @@ Public Class Uc_input_Num
                 DirectCast(_Input_Box, ComboBox).Text = val
             Case "NumericUpDown".ToUpper
                 DirectCast(_Input_Box, NumericUpDown).Value = OC_DbFiledVal_Ret_DecimalVal(val)
+                DirectCast(_Input_Box, NumericUpDown).Tag = DirectCast(_Input_Box, NumericUpDown).Value.ToString
         End Select
     End Sub
     Public Function Input_Box_GetVal() As String
@@ -112,7 +113,12 @@ Public Class Uc_input_Num
                             ' a trailing "." or "0" survives between key presses even though Value
                             ' would drop it; Value is then re-parsed from the whole Tag string.
                             .Tag &= TmpCmd.Text
-                            DirectCast(_Input_Box, NumericUpDown).Value = OC_DbFiledVal_Ret_DecimalVal(DirectCast(_Input_Box, NumericUpDown).Tag)
+                            LDblSetval = OC_DbFiledVal_Ret_DecimalVal(DirectCast(_Input_Box, NumericUpDown).Tag)
+                            If LDblSetval > .Maximum Then
+                                LDblSetval = .Maximum
+                                .Tag = .Maximum.ToString
+                            End If
+                            DirectCast(_Input_Box, NumericUpDown).Value = LDblSetval
                         End With
                 End Select
         End Select
