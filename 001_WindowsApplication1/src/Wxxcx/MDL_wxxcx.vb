@@ -91,8 +91,8 @@ Module MDL_wxxcx
                 dr.Close()
             End If
             CNmain.RunSql(a1, dr)
-            ' Lines are read in id order. If the document has no detail rows, djmx keeps whatever
-            ' it held before this call.
+            ' Lines are read in id order. If the document has no detail rows, djmx is left empty.
+            DJinfo.djmx = Nothing
             i = -1
             While dr.Read
                 i = i + 1
