@@ -415,7 +415,7 @@ Public Class frmDOC_Tool
 
         If frmFind.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' An empty first code means nothing was chosen.
-            If frmFind.Select_SP_2(0) = "" Then Return
+            If frmFind.Select_SP_2(0) = "" Then frmFind.Dispose() : Return
             批量增加行(frmFind.Select_SP_2, Nothing)
         End If
         frmFind.Dispose()
@@ -567,6 +567,7 @@ Public Class frmDOC_Tool
             Exit Sub
         End If
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 #End Region
@@ -726,6 +727,7 @@ Public Class frmDOC_Tool
         Next
 
         DGV.DataSource = newDT
+        Dt = newDT
         If pdm_cf_spcount > 0 Then
             ' 序号 is renumbered only when a split happened, because otherwise the row order and
             ' count are the same as before.
