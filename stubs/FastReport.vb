@@ -26,6 +26,7 @@ Namespace Global.FastReport
     End Class
 
     Public Class Report
+        Inherits System.ComponentModel.Component
         ''' <summary>Folder the stand-in's Print writes its text files to.</summary>
         Public Shared ReadOnly Property Print_Folder As String
             Get

@@ -39,6 +39,7 @@ Partial Public Class frmDoc_Find
             Exit Sub
         End If
         T.ShowDialog()
+        T.Dispose()
     End Sub
 
     Private Sub btnchgsl_Click(sender As Object, e As EventArgs) Handles btnchgsl.Click
@@ -62,6 +63,7 @@ Partial Public Class frmDoc_Find
             ' The list is reloaded only when the quantity dialog returns OK.
             Call Find_sp("sql", "")
         End If
+        Tfrmdoc_chgkcsl.Dispose()
     End Sub
 
 
@@ -70,6 +72,7 @@ Partial Public Class frmDoc_Find
         If New_Doc_Tool() = False Then Return
         With New FrmDOC_TMC_DH_tm(DGV)
             .ShowDialog()
+            .Dispose()
         End With
 
     End Sub
@@ -127,9 +130,9 @@ Partial Public Class frmDoc_Find
         Call Prn_Dj(1, False, "", False)
     End Sub
     Public Sub Prn_Dj(ByVal PrnCopies As Integer, ByVal _Edit_Flag As Boolean, ByVal _FrxFilename As String, ByVal Prn_Test_Page_Flag As Boolean)
+        Dim Report As FastReport.Report = Nothing
         Try
             Dim TDgv As DataTable = New DataTable
-            Dim Report As FastReport.Report
             Dim ds As DataSet
             Dim Tdt_gsxx As DataTable
             Dim Tdt_Mx As DataTable
@@ -187,10 +190,13 @@ Partial Public Class frmDoc_Find
                 Report.Show(True)
             End If
 
+            Report.Dispose()
             Report = Nothing
         Catch ex As Exception
             MessageBox.Show("打印出错" & vbCrLf & ex.Message)
 
+        Finally
+            If Report IsNot Nothing Then Report.Dispose()
         End Try
     End Sub
 
@@ -295,7 +301,10 @@ Partial Public Class frmDoc_Find
             System.Windows.Forms.Application.DoEvents()
             ' Any exception in these steps is swallowed by the empty Catch, and the steps after it
             ' do not run.
-            Me.TVLB.TopNode = Me.TVLB.Nodes(doc_find_tree_top_node_name)
+            If doc_find_tree_top_node_name <> "" Then
+                Dim top_nodes() As TreeNode = Me.TVLB.Nodes.Find(doc_find_tree_top_node_name, True)
+                If top_nodes.Length > 0 Then Me.TVLB.TopNode = top_nodes(0)
+            End If
             DGV.Focus()
 
         Catch ex As Exception
