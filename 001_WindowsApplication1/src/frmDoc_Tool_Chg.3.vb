@@ -91,6 +91,7 @@ Partial Public Class FrmDoc_Tool_Chg
         frm.btntool.Visible = False
         frm.WindowState = FormWindowState.Normal
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     Private Sub btnchgcpbh_ok_Click(sender As System.Object, e As System.EventArgs) Handles btnchgcpbh_ok.Click
         If txtsoubh.Text = "" Then MessageBox.Show("请先录入原品名中包含的文字！") : txtsoubh.Focus() : Exit Sub
