@@ -170,7 +170,8 @@ Public Class frmhyxx_jf_use
                 Exit Sub
             End If
         Catch ex As Exception
-
+            MessageBox.Show("保存出错！" & vbCrLf & ex.Message)
+            Exit Sub
         Finally
             Me.btnok.Enabled = True
         End Try
@@ -515,6 +516,7 @@ Public Class frmhyxx_jf_use
                 Report.Print()
             End If
 
+            Report.Dispose()
             Report = Nothing
         Catch ex As Exception
             MessageBox.Show("打印出错" & vbCrLf & ex.Message)
@@ -527,6 +529,9 @@ Public Class frmhyxx_jf_use
     Private Sub btnnew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnnew.Click
         txthykh.Text = ""
         clear_val()
+        If Not MyYgxx.Mdl_相关函数_员工.OC_Check_Ygqx("录入单据时制单日期允许更改", False, "") Then
+            DTPrq.Enabled = False
+        End If
         If Me.Visible = True And txthykh.Enabled = True Then
             txthykh.Focus()
         End If
