@@ -56,7 +56,7 @@ Partial Public Class frmkczc_admin
                 Case "完成_有拒收"
                     SqlStr &= " and 数量=接收数量 + 拒收数量  and 拒收数量<>0"
                 Case "等待接收"
-                    SqlStr &= " and 数量<>接收数量"
+                    SqlStr &= " and 数量<>接收数量 + 拒收数量"
             End Select
 
 
@@ -214,7 +214,7 @@ Partial Public Class frmkczc_admin
                 If Check_JZ_Date(datestr_) = False Then Exit Sub
                 '打开输入窗体
                 Dim jgf As New frmkczc_input_nojssl(djbh, spbh)
-                If jgf.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                If jgf.ShowDialog = Windows.Forms.DialogResult.Cancel Then jgf.Dispose() : Exit Sub
                 '读取修改后的数据
                 Dim new_zcsl As Decimal = 0
                 ' Input that is not numeric is taken as 0 rather than refused.
@@ -246,6 +246,7 @@ Partial Public Class frmkczc_admin
                     djhjje = OC_DbFiledVal_Ret_DecimalVal(djhj_reader("hjje"))
                     djhjjs = OC_DbFiledVal_Ret_DecimalVal(djhj_reader("hjjs"))
                     djhjnojs = OC_DbFiledVal_Ret_DecimalVal(djhj_reader("hjnojs"))
+                    djhj_reader.Close()
                     ' Document totals are written to every row sharing the 单据编号. If the sum query
                     ' returns no row, the totals are left as they were.
                     SqlStr = "update 转仓单 set " & _
@@ -256,9 +257,11 @@ Partial Public Class frmkczc_admin
                               " where 单据编号='" & Replace(djbh, "'", "''") & "'"
                     CNmain.RunSql(SqlStr)
                 End If
+                If Not djhj_reader.IsClosed Then djhj_reader.Close()
                 ''记录操作痕迹
                 Dj_Operation_History_Add(YwDj_Type.Zc_zsd, djbh, "更改单据数、拒收数", "商品编号=" & spbh.ToString & ",原单据数:" & jgf.Sou_djsl.ToString(OC_format_Num) & " ,新单据数:" & new_zcsl.ToString(OC_format_Num) & _
                                          ",原拒收数:" & jgf.Sou_nojssl.ToString(OC_format_Num) & " ,新拒收数:" & new_nojssl.ToString(OC_format_Num))
+                jgf.Dispose()
 
                 ' Only the grid that raised the edit is reloaded. The choice goes by control name,
                 ' so a grid not listed is not refreshed.
