@@ -63,7 +63,7 @@ Partial Public Class frmkczc_admin
                 Case "完成_有拒收"
                     SqlStr += " and dj.数量=dj.接收数量 + dj.拒收数量  and dj.拒收数量<>0"
                 Case "等待接收"
-                    SqlStr += " and dj.数量<>接收数量"
+                    SqlStr += " and dj.数量<>dj.接收数量 + dj.拒收数量"
             End Select
 
             ' "sql" takes criteria from the product filter panel, and "outform_in_sqlstr" uses the
@@ -96,9 +96,9 @@ Partial Public Class frmkczc_admin
             Dt_Set_Jszt_hz(Dt)
             Dt_Set_Jszt_mx(Dt)
 
-            ' The three slip totals are selected only so Dt_Set_Jszt_hz can derive 单据接收状态. They
-            ' are dropped once both status columns exist, so these removals must stay below the
-            ' two status calls.
+            ' The slip totals are selected so Dt_Set_Jszt_hz can derive 单据接收状态. 合计数量 and
+            ' 合计接收数 are dropped once both status columns exist, so these removals must stay
+            ' below the two status calls.
             Dt.Columns.Remove("id")
             Dt.Columns.Remove("合计数量")
             Dt.Columns.Remove("合计接收数")
@@ -179,7 +179,7 @@ Partial Public Class frmkczc_admin
                 Case "完成_有拒收"
                     SqlStr += " and 合计数量=合计接收数 + 合计拒收数  and 合计拒收数<>0"
                 Case "等待接收"
-                    SqlStr += " and 合计数量<>合计接收数"
+                    SqlStr += " and 合计数量<>合计接收数 + 合计拒收数"
 
             End Select
 
@@ -279,7 +279,7 @@ Partial Public Class frmkczc_admin
                 Case "完成_有拒收"
                     SqlStr += " and 数量=接收数量 + 拒收数量  and 拒收数量<>0"
                 Case "等待接收"
-                    SqlStr += " and 数量<>接收数量"
+                    SqlStr += " and 数量<>接收数量 + 拒收数量"
             End Select
 
             Select Case Find_Type.ToLower

@@ -231,7 +231,7 @@ Partial Public Class frmkczc_admin
             Case "完成_有拒收"
                 S &= " and " & Sl & "=" & Js & "+" & Nojs & " and " & Nojs & "<>0"
             Case "等待接收"
-                S &= " and " & Sl & "<>" & Js
+                S &= " and " & Sl & "<>" & Js & "+" & Nojs
         End Select
         Return S
     End Function
