@@ -212,6 +212,7 @@ Partial Public Class frmkczc_admin
                 '审核完成后刷新一下
                 Find_temp_sp("sql", "")
             End If
+            frm.Dispose()
         Else
             MsgBox("您还没有选中单据，请点击表格选择单据")
         End If
@@ -366,7 +367,7 @@ Partial Public Class frmkczc_admin
                 Case "完成_有拒收"
                     SqlStr = SqlStr & " and dj.数量=dj.接收数量 + dj.拒收数量  and dj.拒收数量<>0"
                 Case "等待接收"
-                    SqlStr = SqlStr & " and dj.数量<>接收数量"
+                    SqlStr = SqlStr & " and dj.数量<>dj.接收数量 + dj.拒收数量"
             End Select
 
             Select Case Find_Type.ToLower
@@ -481,7 +482,7 @@ Partial Public Class frmkczc_admin
                 Case "完成_有拒收"
                     SqlStr = SqlStr & " and 合计数量=合计接收数 + 合计拒收数  and 合计拒收数<>0"
                 Case "等待接收"
-                    SqlStr = SqlStr & " and 合计数量<>合计接收数"
+                    SqlStr = SqlStr & " and 合计数量<>合计接收数 + 合计拒收数"
             End Select
 
             Select Case Find_Type.ToLower
