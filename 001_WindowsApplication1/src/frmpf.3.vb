@@ -156,7 +156,7 @@ Partial Public Class frmpf
 				If Dj_Type = YwDj_Type.Pf_zsd Then
 					Txtdjbh.Text = GetORSet_New_Djbh(Dj_Type, True, True)
 				Else
-					If Del_YWDJ(Sou_Dj_Type, New String() {Txtdjbh.Text}, True, False) = False Then GoTo Err
+					If Del_YWDJ(Sou_Dj_Type, New String() {Txtdjbh.Text}, False, False) = False Then GoTo Err
 				End If
 			Else
 				Txtdjbh.Text = GetORSet_New_Djbh(Dj_Type, True, True)
@@ -426,8 +426,10 @@ Partial Public Class frmpf
 					Prn_Dj(Dj_Type, "", False, "")
 				End If
 			ElseIf Sou_djbh <> "" Then
-				Sysrec_Add(Now, OC_Curr_Gh, "批发销售-单据审核为正式单-单号:" & newrd_zb.djbh & ",客户:" & Uc_kh1.Getmc() & ",删除原待审核单据:" & Sou_djbh)
-				Del_YWDJ(Sou_Dj_Type, {Sou_djbh}, True, False)
+				If Txtdjbh.Text <> Sou_djbh Then
+					Sysrec_Add(Now, OC_Curr_Gh, "批发销售-单据审核为正式单-单号:" & newrd_zb.djbh & ",客户:" & Uc_kh1.Getmc() & ",删除原待审核单据:" & Sou_djbh)
+					Del_YWDJ(Sou_Dj_Type, {Sou_djbh}, True, False)
+				End If
 			End If
 			Save_dj = Txtdjbh.Text					   '返回单据编号
 			' Without this, success would fall into Err and reset the result to "".
