@@ -215,49 +215,51 @@ Partial Public Class frmpf
             dr("折后单价") = (OC_DbFiledVal_Ret_DecimalVal(dr("单价")) * OC_DbFiledVal_Ret_DecimalVal(dr("折扣"))).ToString(LOA_Str_dj_xsd)
         Next
 
-        Dim FastRprt As New FastReport.Report
-        FastRprt.RegisterData(ds)
-        FastRprt.PrintSettings.ShowDialog = False
-
-        ' Design mode only opens the designer. It neither prints nor records a print.
-        If _Edit_Flag = True Then
-            FastRprt.Load(_FrxFilename)
-            FastRprt.Design()
-        Else
-
-
-            ' pf_cjtzd uses its own template. Otherwise returns use the return template and sales
-            ' use the sales template. The same choice is passed to the dialog below.
-            FastRprt.Load(Application.StartupPath & "\" & IIf(Cur_Dj_Type = YwDj_Type.pf_cjtzd, LOC_Str_PrnFile_pftk, IIf(Not TH_Flag, LOC_Str_PrnFile_pf, LOC_Str_PrnFile_pfth)))
-
-
+        Using FastRprt As New FastReport.Report
+            FastRprt.RegisterData(ds)
             FastRprt.PrintSettings.ShowDialog = False
-            If _PrinterName = "" Then
-                Dim frmprndj As New frmprndj(DGV, IIf(Cur_Dj_Type = YwDj_Type.pf_cjtzd, LOC_Str_PrnFile_pftk, IIf(Not TH_Flag, LOC_Str_PrnFile_pf, LOC_Str_PrnFile_pfth)), Cur_Dj_Type)
 
-
-
-
-                If frmprndj.ShowDialog <> System.Windows.Forms.DialogResult.OK Then
-                    Exit Sub
-                End If
-                ' The template picked in the dialog replaces the one loaded above.
-                FastRprt.Load(Application.StartupPath & "\" & frmprndj.cmbprnfilename.Text)
-                FastRprt.PrintSettings.Printer = frmprndj.CmbPrinter.Text
-                FastRprt.PrintSettings.Copies = frmprndj.NUDcopierNum.Value
-                ' A preview leaves before the print count is recorded.
-                If frmprndj.Pre_Flag Then
-                    FastRprt.Show(True)
-                    Exit Sub
-                End If
+            ' Design mode only opens the designer. It neither prints nor records a print.
+            If _Edit_Flag = True Then
+                FastRprt.Load(_FrxFilename)
+                FastRprt.Design()
             Else
-                FastRprt.PrintSettings.Printer = _PrinterName
-            End If
-            ' The count is recorded before Print runs.
-            Ywdj_Prn_Flag_Set(YwDj_Type.pf_zsd, Txtdjbh.Text)
-            FastRprt.Print()
 
-        End If
+
+                ' pf_cjtzd uses its own template. Otherwise returns use the return template and sales
+                ' use the sales template. The same choice is passed to the dialog below.
+                FastRprt.Load(Application.StartupPath & "\" & IIf(Cur_Dj_Type = YwDj_Type.pf_cjtzd, LOC_Str_PrnFile_pftk, IIf(Not TH_Flag, LOC_Str_PrnFile_pf, LOC_Str_PrnFile_pfth)))
+
+
+                FastRprt.PrintSettings.ShowDialog = False
+                If _PrinterName = "" Then
+                    Using frmprndj As New frmprndj(DGV, IIf(Cur_Dj_Type = YwDj_Type.pf_cjtzd, LOC_Str_PrnFile_pftk, IIf(Not TH_Flag, LOC_Str_PrnFile_pf, LOC_Str_PrnFile_pfth)), Cur_Dj_Type)
+
+
+
+
+                        If frmprndj.ShowDialog <> System.Windows.Forms.DialogResult.OK Then
+                            Exit Sub
+                        End If
+                        ' The template picked in the dialog replaces the one loaded above.
+                        FastRprt.Load(Application.StartupPath & "\" & frmprndj.cmbprnfilename.Text)
+                        FastRprt.PrintSettings.Printer = frmprndj.CmbPrinter.Text
+                        FastRprt.PrintSettings.Copies = frmprndj.NUDcopierNum.Value
+                        ' A preview leaves before the print count is recorded.
+                        If frmprndj.Pre_Flag Then
+                            FastRprt.Show(True)
+                            Exit Sub
+                        End If
+                    End Using
+                Else
+                    FastRprt.PrintSettings.Printer = _PrinterName
+                End If
+                ' The count is recorded before Print runs.
+                Ywdj_Prn_Flag_Set(YwDj_Type.pf_zsd, Txtdjbh.Text)
+                FastRprt.Print()
+
+            End If
+        End Using
 
 
 
