@@ -203,12 +203,12 @@ Partial Public Class frmqt
                 End Select
                 '---------------------------控件处理
                 If IsNothing(loc_btn) = False Then
-                    loc_btn.text = loc_datareader.Item("显示文字")
+                    loc_btn.text = MyProg.Mdl_公共子程序.OC_DbFiledVal_Ret_StrVal(loc_datareader.Item("显示文字"))
 
                 End If
                 '---------------------------菜单条处理
                 If IsNothing(loc_MenuItem) = False Then
-                    loc_MenuItem.Text = loc_datareader.Item("显示文字")
+                    loc_MenuItem.Text = MyProg.Mdl_公共子程序.OC_DbFiledVal_Ret_StrVal(loc_datareader.Item("显示文字"))
                 End If
                 '_----------------------------------
                 If TypeOf (loc_btn) Is Button Then      '退格控件多处理
