@@ -323,7 +323,8 @@ Partial Public Class frmqt
         End Get
         Set(ByVal Value As String)
             _Str_Up_Dj_Info = Value
-            lbUp_Dj_info_And_Jygq.Text = _Str_Up_Dj_Info & _Str_Jygq_Num
+            lbUp_Dj_info_And_Jygq.Text = _Str_Up_Dj_Info & "," & _Str_Jygq_Num
+            If lbUp_Dj_info_And_Jygq.Text = "," Then lbUp_Dj_info_And_Jygq.Text = ""
             ' Keeps the label right-aligned 30 pixels from the form's right edge.
             lbUp_Dj_info_And_Jygq.Left = Me.Width - lbUp_Dj_info_And_Jygq.Width - 30
 
@@ -472,7 +473,7 @@ Partial Public Class frmqt
                 MnuOfflineSale_Down.Visible = False
                 MnuOfflineSale_Upload.Visible = False
             End If
-            Timer_OfflineSale.Enabled = IIf(OffLineSale.Mdl_断网销售.Cur_OffLine_State_Flag = 1, True, False)
+            Timer_OfflineSale.Enabled = IIf(OffLineSale.Mdl_断网销售.Cur_OffLine_State_Flag = True, True, False)
             ' The setting is in minutes and Interval is in milliseconds, so 5 gives 300000. A
             ' value below 1 minute makes Timer reject the interval.
             Timer_OfflineSale.Interval = OffLineSale.Mdl_断网销售.LOC_Int_OffLineSale_Upload_Mode_Sleep_Time * 60000
@@ -513,7 +514,7 @@ Partial Public Class frmqt
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
         ' Placed outside the Try, so the colour scheme is applied even when setup throws part-way.
@@ -535,15 +536,15 @@ Partial Public Class frmqt
             Exit Sub
         End If
         If chkdefault_sl.Checked = True Then
-            Dim Default_Val As Integer = 1
+            Dim Default_Val As Decimal = 1
             Dim SL As String = ""
             Dim Frm As New frmqt_chg_sl
             Frm.Lbzl.Text = "默认数量:"
             Frm.Text = "默认数量"
             Frm.txtsl.Text = txtsl.Text.ToString
             If Frm.ShowDialog = DialogResult.OK Then
-                ' The entry is stored in an Integer, so a fractional quantity is rounded to a
-                ' whole number. For example, 2.6 becomes 3.
+                ' The entry is stored as a Decimal, so a fractional quantity such as a weight
+                ' is kept. For example, 2.6 stays 2.6.
                 Default_Val = CDec(Frm.txtsl.Text)
                 txtsl.Text = Default_Val.ToString(OC_format_Num)
             Else
