@@ -195,7 +195,9 @@ Partial Public Class frmqt
         frm.Pan_find.Visible = False
         ' Cancel gives "", which the caller treats as no selection.
         If frm.ShowDialog() = DialogResult.OK Then
-            Return frm.Select_SP_2(0)
+            select_wmsp = frm.Select_SP_2(0)
+            frm.Dispose()
+            Exit Function
         Else
             frm.Dispose()
             Return ""
@@ -211,6 +213,7 @@ Partial Public Class frmqt
         Dim dj As Decimal
         If frm.ShowDialog() = DialogResult.OK Then
             dj = CDec(frm.txtsl.Text)
+            frm.Dispose()
             ret_val = New _Ret_Input_Val()
             ret_val.spbh = wmsp_spbh
             ' Quantity 1 and factor 1 sell the item once at exactly the entered price.
@@ -219,6 +222,7 @@ Partial Public Class frmqt
             ret_val.Zk = 1
             If Add_row(ret_val, "=", False, False, False) = False Then Exit Sub
         End If
+        frm.Dispose()
         ' Reached after cancel too; a failed Add_row exits before this.
         TxtBhTm_SetFocus()
     End Sub
