@@ -35,13 +35,14 @@ Partial Public Class frmqt
                     Exit Sub
                 End If
                 ' The cash checkout menu is disabled while the payment runs. Finally re-enables it
-                ' whether JYWC returns or throws. Exceptions are discarded, so after a throw the
-                ' scanned code stays in the box.
+                ' whether JYWC returns or throws. Exceptions are shown to the cashier, and after a
+                ' throw the scanned code stays in the box.
                 MnuJs_Cash.Enabled = False
                 JYWC(1, "", txtbhtm.Text)  '微信收款码
                 txtbhtm.Text = ""
                 txtbhtm.Focus()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             Finally
                 MnuJs_Cash.Enabled = True
             End Try
