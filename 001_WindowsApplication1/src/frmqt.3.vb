@@ -26,7 +26,7 @@ Partial Public Class frmqt
             End If
         Next
         Dim I As Integer
-        I = Me.DGV.Rows.Count + 1
+        I = Me.DGV.Rows.Count
 
         Dim Add_ver As New _Ret_Input_Val
         With Add_ver
@@ -292,9 +292,9 @@ Partial Public Class frmqt
                 If IsNumeric(dj) = False Then Exit Sub
                 Dim OC_dj As Decimal = CDec(dj)
 
-                ' Only the typed unit price is compared with the minimum, and Ret_ZK is kept as
-                ' computed.
-                If (OC_dj < Ret_DJ_Zuidi) Then
+                ' The typed unit price times the kept Ret_ZK is compared with the minimum, and
+                ' Ret_ZK is kept as computed.
+                If (OC_dj * Ret_ZK < Ret_DJ_Zuidi) Then
                     MessageBox.Show("您录入的单价低于设置的最低零售价，更改失败！")
                     Exit Sub
                 End If
@@ -548,10 +548,10 @@ Line_Exit:
 
             Call JYWC(1, "", "")
 
-            ' Skipped when JYWC throws, since the error is swallowed.
+            ' Skipped when JYWC throws; the error is shown instead.
             txtbhtm.Focus()
         Catch ex As Exception
-
+            MessageBox.Show("结算失败！" & vbCrLf & ex.Message)
         End Try
 
 
