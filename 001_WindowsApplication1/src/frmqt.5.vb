@@ -706,7 +706,7 @@ Partial Public Class frmqt
                             Case "IC卡"
                                 ' Quotes in the card number are doubled before it is put into the
                                 ' SQL text.
-                                CNmain.RunSql("update IC卡 set 金额 = 金额 - " & Ls_jswc.Qtjs(i).je &
+                                CNmain.RunSql("update IC卡 set 金额 = 金额 " & IIf(optth.Checked, "+ ", "- ") & Ls_jswc.Qtjs(i).je &
                                 ",最新消费日期='" & Lsdj.rq.ToString(OC_format_DateTime) &
                                 "' where 卡号='" & Replace(Ls_jswc.Qtjs(i).hykh, "'", "''") & "'")
 
