@@ -39,7 +39,7 @@ Partial Public Class frmqt
                 ssql = "select 主商品,关联商品,数量 from 关联商品 where 主商品='" & Replace(mainsp(i), "'", "''") & "'"
                 CNmain.RunSql(ssql, xxb)
                 '得到一个主商品的关联 
-                If xxb.HasRows = False Then Return True
+                If xxb.HasRows = False Then Continue For
                 Do While xxb.Read
                     gspindex += 1
                     ReDim Preserve gspbh(gspindex)
@@ -51,6 +51,7 @@ Partial Public Class frmqt
                     '计算出每个主商品相关联的子商品
                 Loop
             Next
+            If gspindex = -1 Then Return True
             '下面开始写入相应的单据
             'KCI设置商品库存及库存动态---------------------------------
             Dim KCI As New Class_SP
@@ -188,6 +189,8 @@ Partial Public Class frmqt
         Catch ex As Exception
             MessageBox.Show("关联商品销售出库失败!" & vbCrLf & ex.Message)
             Return False
+        Finally
+            If IsNothing(xxb) = False Then xxb.Close()
         End Try
     End Function
 
@@ -546,5 +549,6 @@ Partial Public Class frmqt
             Me.DGV.Rows(r).Selected = True
             Call Del_Row(True)
         End If
+        dlg.Dispose()
     End Sub
 End Class
