@@ -251,7 +251,7 @@ CDec(dr.Cells("最低零售价").Value))
             Clear_Val(False)
 
         Catch ex As Exception
-
+            MessageBox.Show("交易挂起失败！" & vbCrLf & ex.Message)
         Finally
             ' Focus is set only while the box can take it, since this also runs on every error and
             ' early return.
@@ -308,7 +308,7 @@ CDec(dr.Cells("最低零售价").Value))
             Str_Jygq_Num = "有" & nm.ToString & "笔挂单"
 
         Catch ex As Exception
-
+            MessageBox.Show("挂起取出失败！" & vbCrLf & ex.Message)
         Finally
             If Me.Visible = True And txtbhtm.Enabled = True And txtbhtm.Visible = True Then txtbhtm.Focus()
         End Try
@@ -336,6 +336,7 @@ CDec(dr.Cells("最低零售价").Value))
             Next
 
         Catch ex As Exception
+            MessageBox.Show("重复打印小票失败！" & vbCrLf & ex.Message)
         Finally
             If Me.Visible = True And txtbhtm.Enabled = True And txtbhtm.Visible = True Then txtbhtm.Focus()
         End Try
