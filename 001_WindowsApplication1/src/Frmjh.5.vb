@@ -195,8 +195,8 @@ Partial Public Class Frmjh
                 myreport.PrintSettings.Printer = _PrinterName
             End If
 
-            Ywdj_Prn_Flag_Set(YwDj_Type.Jh_zsd, Txtdjbh.Text)
             myreport.Print()
+            Ywdj_Prn_Flag_Set(YwDj_Type.Jh_zsd, Txtdjbh.Text)
         End If
     End Sub
 

@@ -127,7 +127,7 @@ Module Mdl_Dj_Window
         Else
             myreport.PrintSettings.Printer = _PrinterName
         End If
-        Ywdj_Prn_Flag_Set(Prn_Type, Djbh)
         myreport.Print()
+        Ywdj_Prn_Flag_Set(Prn_Type, Djbh)
     End Sub
 End Module

@@ -254,9 +254,9 @@ Partial Public Class frmpf
                 Else
                     FastRprt.PrintSettings.Printer = _PrinterName
                 End If
-                ' The count is recorded before Print runs.
-                Ywdj_Prn_Flag_Set(YwDj_Type.pf_zsd, Txtdjbh.Text)
+                ' The count is recorded once Print has run.
                 FastRprt.Print()
+                Ywdj_Prn_Flag_Set(YwDj_Type.pf_zsd, Txtdjbh.Text)
 
             End If
         End Using

@@ -24,7 +24,7 @@ Partial Public Class frmqt
         Dim rs As OleDb.OleDbDataReader = Nothing
         Dim xs As Decimal = 1, Mytabl2 As DataTable, MyDJ_Str As String
 
-        Dim MyFr As Report, MyJSFS() As Decimal, kjjbf As Integer, SrcRow As DataRow, sk_glf_js As Decimal
+        Dim MyFr As Report = Nothing, MyJSFS() As Decimal, kjjbf As Integer, SrcRow As DataRow, sk_glf_js As Decimal
         Dim MyDS As DataSet, zdt As DataTable, hzdt As DataTable, OC_Str_Dj_Xsd_tmp As String, SPbool As Boolean, ii As Integer, jj As Integer
         Dim Str_hyzh As String, MyHY As Class_hy
         Dim My_class_ic As class_ic, MyIC As String
@@ -174,13 +174,13 @@ Partial Public Class frmqt
                     SrcRow("单据_优惠金额") = (OC_DbFiledVal_Ret_DecimalVal(rs("优惠金额")) * xs).ToString(OC_Str_Dj_Xsd_tmp)
                     ' Kilogram lines are shown doubled in quantity and halved in price. For
                     ' example, 1.5 at 20.00 becomes 3 at 10.00. The results are written back
-                    ' without reapplying the number formats.
+                    ' with the same number formats.
                     If LOA_Int_Qtls_Kg_TO_2 = 1 Then
                         Select Case (SP.Spxx.Dw).ToUpper.Trim
                             Case "KG", "公斤", "千克"
-                                SrcRow("单据_数量") = SrcRow("单据_数量") * 2
-                                SrcRow("单据_单价") = SrcRow("单据_单价") / 2
-                                SrcRow("单据_折后单价") = SrcRow("单据_折后单价") / 2
+                                SrcRow("单据_数量") = (OC_DbFiledVal_Ret_DecimalVal(rs("数量")) * xs * 2).ToString(OC_format_Num)
+                                SrcRow("单据_单价") = (OC_DbFiledVal_Ret_DecimalVal(rs("单价")) / 2).ToString(OC_Str_Dj_Xsd_tmp)
+                                SrcRow("单据_折后单价") = (OC_DbFiledVal_Ret_DecimalVal(rs("折后单价")) / 2).ToString(OC_Str_Dj_Xsd_tmp)
                         End Select
                     End If
 
@@ -357,14 +357,14 @@ thetag_iterator:
                 Dt_Add_ColAndVal_Str(zdt, "合计金额_大写", RMB_DX((OC_DbFiledVal_Ret_DecimalVal(rs("合计金额"))) * xs))
                 Dt_Add_ColAndVal_Str(zdt, "合计优惠金额", (OC_DbFiledVal_Ret_DecimalVal(rs("合计优惠金额")) * xs).ToString(OC_Str_Dj_Xsd_tmp))
                 Dt_Add_ColAndVal_Str(zdt, "合计优惠金额_大写", RMB_DX(OC_DbFiledVal_Ret_DecimalVal(rs("合计优惠金额")) * xs))
-                Dt_Add_ColAndVal_Str(zdt, "合计数量", (OC_DbFiledVal_Ret_DecimalVal(rs("合计数量"))) * xs.ToString(OC_format_Num))
-                Dt_Add_ColAndVal_Str(zdt, "合计商品种类", OC_DbFiledVal_Ret_DecimalVal(rs("合计商品种类")) * xs.ToString(OC_format_Num))
+                Dt_Add_ColAndVal_Str(zdt, "合计数量", ((OC_DbFiledVal_Ret_DecimalVal(rs("合计数量"))) * xs).ToString(OC_format_Num))
+                Dt_Add_ColAndVal_Str(zdt, "合计商品种类", (OC_DbFiledVal_Ret_DecimalVal(rs("合计商品种类")) * xs).ToString(OC_format_Num))
                 Dt_Add_ColAndVal_Str(zdt, "合计返点金额", (OC_DbFiledVal_Ret_DecimalVal(rs("合计返点金额")) * xs).ToString(OC_Str_Dj_Xsd_tmp))
                 Dt_Add_ColAndVal_Str(zdt, "合计返点金额_大写", RMB_DX(
             OC_DbFiledVal_Ret_DecimalVal(rs("合计返点金额")) * xs))
                 Dt_Add_ColAndVal_Str(zdt, "客户给付", (OC_DbFiledVal_Ret_DecimalVal(rs("客户给付")) * xs).ToString(OC_Str_Dj_Xsd_tmp))
                 Dt_Add_ColAndVal_Str(zdt, "找零金额", (OC_DbFiledVal_Ret_DecimalVal(rs("找零金额")) * xs).ToString(OC_Str_Dj_Xsd_tmp))
-                Dt_Add_ColAndVal_Str(zdt, "本单积分", OC_DbFiledVal_Ret_DecimalVal(rs("本单积分")) * xs.ToString(OC_format_Num))
+                Dt_Add_ColAndVal_Str(zdt, "本单积分", (OC_DbFiledVal_Ret_DecimalVal(rs("本单积分")) * xs).ToString(OC_format_Num))
                 ' Shows the stored print count plus one, so the first printing reads 1.
                 Dt_Add_ColAndVal_Str(zdt, "打印次数", OC_DbFiledVal_Ret_IntegetVal(rs("打印")) + 1)
                 Str_hyzh = OC_DbFiledVal_Ret_StrVal(rs("会员卡号"))
@@ -449,7 +449,7 @@ thetag_iterator:
             ' Every configured method gets an 实收 column, even at zero, so templates can
             ' reference any of them.
             For kjjbf = 0 To SysVal_Jsfs_name.GetUpperBound(0)
-                Dt_Add_ColAndVal_Str(zdt, "实收" & SysVal_Jsfs_name(kjjbf), MyJSFS(kjjbf) * xs.ToString(OC_Str_Dj_Xsd_tmp))
+                Dt_Add_ColAndVal_Str(zdt, "实收" & SysVal_Jsfs_name(kjjbf), (MyJSFS(kjjbf) * xs).ToString(OC_Str_Dj_Xsd_tmp))
                 If MyJSFS(kjjbf) <> 0 Then
                     ' Only non-zero methods go into the summary text, for example
                     ' "现金:50.00,会员卡:20.00,". The trailing comma is trimmed below, and the text
@@ -461,9 +461,6 @@ thetag_iterator:
             MyDJ_Str = MyDJ_Str.Trim(","c)
             Dt_Add_ColAndVal_Str(zdt, "有结算金额的支付方式", MyDJ_Str)
             Dt_Add_ColAndVal_Str(zdt, "赠券清单", CLdjj.Zjhd_Get_Lsd_Jinfo_To_Prn(djbh))
-            ' Runs before the template is loaded, so the sale is flagged even if loading or
-            ' printing later throws.
-            Ywdj_Prn_Flag_Set(YwDj_Type.Lsd, djbh)
 
 
             MyFr = New Report
@@ -520,6 +517,7 @@ thetag_iterator:
 
 
                 End If
+                MyFr.Dispose()
                 MyFr = Nothing
             Else
                 If _Edit_Flag Then
@@ -562,9 +560,13 @@ thetag_iterator:
 
 
                 End If
+                MyFr.Dispose()
                 MyFr = Nothing
             End If
 
+            ' Runs only after printing has finished, so the sale is not flagged when loading or
+            ' printing throws, or when only the designer is opened.
+            If Not _Edit_Flag OrElse Prn_Test_Page_Flag Then Ywdj_Prn_Flag_Set(YwDj_Type.Lsd, djbh)
 
         Catch ex As Exception
             ' Any failure only shows a message; the caller is not told that printing failed.
@@ -572,6 +574,7 @@ thetag_iterator:
         Finally
             ' Also runs on the early Returns, so the reader is closed on every exit path.
             If Not IsNothing(rs) Then rs.Close()
+            If Not IsNothing(MyFr) Then MyFr.Dispose()
         End Try
 
     End Sub
