@@ -245,13 +245,6 @@ Public Class frmqt_hd_input
                 Return False
             End If
 
-            ' Editing replaces the stored record. The record under the name it was loaded with is
-            ' deleted before the new one is added, so renaming a promotion leaves no entry under
-            ' the old name.
-            If Cur_HDName <> "" Then
-                If Not Del_hdmc(Cur_HDName) Then Return False
-            End If
-
             If OptAll.Checked Or Optsplb.Checked Then
                 t.Salesp_fl_name = 0
             Else
@@ -261,9 +254,22 @@ Public Class frmqt_hd_input
 
             t.Stop_flag = chkstop.Checked
 
-            If Not HD_mjje_Add(t) Then Return False
+            ' Editing replaces the stored record. The record under the name it was loaded with is
+            ' deleted before the new one is added, so renaming a promotion leaves no entry under
+            ' the old name.
+            Dim Old_Hd() As _HD_MJJE = Nothing
+            If Cur_HDName <> "" Then
+                Old_Hd = HD_MJJE_Read_ALL(Cur_HDName, "", False, True)
+                If Not Del_hdmc(Cur_HDName) Then Return False
+            End If
 
-            Return True
+            Try
+                If HD_mjje_Add(t) Then Return True
+            Catch ex As Exception
+                MessageBox.Show("保存活动失败！")
+            End Try
+            If Not IsNothing(Old_Hd) Then HD_mjje_Add(Old_Hd(0))
+            Return False
         Catch ex As Exception
             MessageBox.Show("保存活动失败！")
             Return False
@@ -357,12 +363,16 @@ Public Class frmqt_hd_input
             t.Stop_flag = chkstop.Checked
 
 
+            Dim Old_Hd() As _HD_MJZK = Nothing
             If Cur_HDName <> "" Then
+                Old_Hd = HD_MJZK_Read_ALL(Cur_HDName, "", False, True)
                 If Not Del_hdmc(Cur_HDName) Then Return False
             End If
 
-            If Not HD_MJZK_Add(t) Then Return False
-            Return True
+            If HD_MJZK_Add(t) Then Return True
+            ' A record that could not be added gives the old one back.
+            If Not IsNothing(Old_Hd) Then HD_MJZK_Add(Old_Hd(0))
+            Return False
         Catch ex As Exception
             MessageBox.Show("保存活动失败！")
             Return False
@@ -521,12 +531,16 @@ Public Class frmqt_hd_input
             t.Stop_flag = chkstop.Checked
 
 
+            Dim Old_Hd() As _HD_GSPZSP = Nothing
             If Cur_HDName <> "" Then
+                Old_Hd = HD_GSPZSP_Read_ALL(Cur_HDName, "", "", False, True)
                 If Not Del_hdmc(Cur_HDName) Then Return False
             End If
 
-            If Not HD_GSPZSP_Add(t) Then Return False
-            Return True
+            If HD_GSPZSP_Add(t) Then Return True
+            ' A record that could not be added gives the old one back.
+            If Not IsNothing(Old_Hd) Then HD_GSPZSP_Add(Old_Hd(0))
+            Return False
         Catch ex As Exception
             MessageBox.Show("保存活动失败！")
             Return False
@@ -736,6 +750,7 @@ Public Class frmqt_hd_input
             Next
             dgv.DataSource = dt
         End If
+        tfrmlb.Dispose()
 
     End Sub
 #End Region
@@ -762,7 +777,7 @@ Public Class frmqt_hd_input
             DT_DGV_OPRA.T_table_Name = Me.Name & "." & dgvqtsx.Name
             DT_DGV_OPRA.OC_Dt_To_Dgv()
 
-            dgv.Columns(0).Width = 180
+            dgvqtsx.Columns(0).Width = 180
         Catch ex As Exception
             MsgBox("初始化表格失败！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
         End Try
@@ -799,6 +814,7 @@ Public Class frmqt_hd_input
             Next
             dgvqtsx.DataSource = dt
         End If
+        tfrmlb.Dispose()
     End Sub
 #End Region
 
@@ -823,5 +839,6 @@ Public Class frmqt_hd_input
 
             txthdtime_readme.Text = Hdtime.readme
         End If
+        t.Dispose()
     End Sub
 End Class
