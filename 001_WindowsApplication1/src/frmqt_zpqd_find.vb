@@ -13,7 +13,7 @@ Public Class frmqt_zpqd_find
     End Sub
 
     Private Sub BtnPrn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrn.Click
-        Dim xar As New frmprndgv(DGV, Me.Name & "." & DGV.Name, "出入金记录", "起始时间:" & DTPrq1.Text & vbCrLf & "终止时间:" & DTPrq2.Text)
+        Dim xar As New frmprndgv(DGV, Me.Name & "." & DGV.Name, If(opthz.Checked, opthz.Text, optmx.Text), "起始时间:" & DTPrq1.Text & vbCrLf & "终止时间:" & DTPrq2.Text)
         If xar Is Nothing OrElse xar.IsDisposed Then Exit Sub
         xar.ShowDialog()
         xar.Dispose()
