@@ -77,9 +77,10 @@ Public Class frmreport_spkchzb
 
 
         Dim myprn = New frmprndgv(Me.DGV, Get_Tab_Dgv_Name(), "商品库存汇总表", "起始时间:" & DTPrq1.Text & vbNewLine & "终止时间:" & DTPrq2.Text)
-        If myprn Is Nothing OrElse myprn.IsDisposed Then Exit Sub
-        myprn.ShowDialog()
-        myprn.Dispose()
+        If Not (myprn Is Nothing OrElse myprn.IsDisposed) Then
+            myprn.ShowDialog()
+            myprn.Dispose()
+        End If
 
         For i = 9 To Math.Min(16, DGV.Columns.Count - 1)
             DGV.Columns(i).HeaderText = headtext_cols(i)
