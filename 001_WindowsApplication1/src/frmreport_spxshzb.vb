@@ -319,6 +319,7 @@ Public Class frmreport_spxshzb
                 dr.Cells("供应商").Value = _sp.Get_SpJh_ALLGys_Mc_Jhj_Text(OC_DbFiledVal_Ret_StrVal(dr.Cells("商品编号").Value))
             Next
         Catch ex As Exception
+            MsgBox("显示供应商出错！" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical)
         Finally
             Me.Cursor = Cursors.Default
         End Try
