@@ -62,8 +62,8 @@ Public Class frmreport_wxxcx
             Me.Cursor = Cursors.WaitCursor
             Prompt_Proc_Disp("软件正在处理，请稍等。。。")
             re_cmp_hjje()
-            Find_sp()
             Find_kh()
+            Find_sp()
 
 
             DGV.Focus()
@@ -81,6 +81,7 @@ Public Class frmreport_wxxcx
     End Sub
 
     Private Sub BtnPrn_Click(sender As Object, e As EventArgs) Handles BtnPrn.Click
+        If oper_dgv Is Nothing Then Exit Sub
         Dim frmprn As New frmprndgv(oper_dgv, Me.Name & "." & oper_dgv.Name, "微信小程序传入待处理单据", "")
         If frmprn Is Nothing OrElse frmprn.IsDisposed Then
             Exit Sub
@@ -404,6 +405,7 @@ Public Class frmreport_wxxcx
     End Sub
 
     Private Sub BtnDgvSet_Click(sender As Object, e As EventArgs) Handles BtnDgvSet.Click
+        If oper_dgv Is Nothing Then Exit Sub
         Dim frmgdv As New frmDgvMenu(Me, oper_dgv, Me.Name & "." & oper_dgv.Name, Nothing, Nothing)
         frmgdv.Left = MousePosition.X
         frmgdv.Top = MousePosition.Y
@@ -429,6 +431,7 @@ Public Class frmreport_wxxcx
     End Sub
 
     Private Sub btndel_Click(sender As Object, e As EventArgs) Handles btndel.Click
+        If oper_dgv Is Nothing Then Exit Sub
         If oper_dgv.CurrentRow Is Nothing Then
             MessageBox.Show("请先选择表格中的单据！")
             Exit Sub
@@ -736,7 +739,7 @@ Public Class frmreport_wxxcx
             For Each r As DataGridViewRow In oper_dgv.Rows
                 ' Only rows ticked in 选取 take part. The first ticked row fixes the business type
                 ' that every other ticked row must match.
-                If r.Cells("选取").Value = False Then Continue For
+                If IsDBNull(r.Cells("选取").Value) OrElse r.Cells("选取").Value = False Then Continue For
                 If old_djlx = "" Then
                     old_djlx = r.Cells("业务类型").Value.ToString
                 Else
