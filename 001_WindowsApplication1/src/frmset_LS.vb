@@ -9,7 +9,7 @@ Partial Public Class frmset_LS
 #Region "保存"
     ''' <summary>
     ''' A False result shows nothing here; the failed check has already shown its own message, and
-    ''' an exception returns False silently.
+    ''' an exception shows its message before returning False.
     ''' </summary>
     Private Sub Btnsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btnsave.Click
         If Save() Then
@@ -19,7 +19,7 @@ Partial Public Class frmset_LS
 
     ''' <summary>
     ''' Returns False without saving anything when a first checkout method is blank or
-    ''' write_LS_ButtonAndMenu fails. Any exception also gives False, with no message, and fields
+    ''' write_LS_ButtonAndMenu fails. Any exception also gives False, after showing its message, and fields
     ''' already assigned keep their new values.
     ''' </summary>
     Private Function Save() As Boolean
@@ -249,6 +249,7 @@ Partial Public Class frmset_LS
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show("保存失败：" & ex.Message)
             Return False
 
         End Try
