@@ -16,13 +16,15 @@ Partial Public Class frmset_hy
     ''' Each button opens its own modal dialog, and its result is not read here.
     ''' </summary>
     Private Sub btnjf_hs_hylb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnjf_hs_hylb.Click
-        Dim af As New frmset_hy_jfhs_hylb
-        af.ShowDialog()
+        Using af As New frmset_hy_jfhs_hylb
+            af.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btnjf_hs_splb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnjf_hs_splb.Click
-        Dim af As New frmset_hy_jfhs_splb
-        af.ShowDialog()
+        Using af As New frmset_hy_jfhs_splb
+            af.ShowDialog()
+        End Using
     End Sub
 
     Private Sub Btnhelp_Click(sender As System.Object, e As System.EventArgs) Handles Btnhelp.Click
