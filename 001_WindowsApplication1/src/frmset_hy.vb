@@ -444,6 +444,8 @@ Partial Public Class frmset_hy
             Cursor = Cursors.Default
             MessageBox.Show("保存参数失败！" & vbCrLf & ex.Message)
             Return False
+        Finally
+            Cursor = Cursors.Default
         End Try
     End Function
 
