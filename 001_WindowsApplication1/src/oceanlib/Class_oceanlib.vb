@@ -54,7 +54,7 @@ Namespace oceanlib
                 putstring = putstring + "&dogser=" + MyLiv.living.DOG_Serieal_NO
                 putstring = putstring + "&libuid=" + youxiao
                 putstring += "&softtype=" + oceanlib.check_softtype
-                putstring += "&txm=" + txm
+                putstring += "&txm=" + form_enc(txm)
                 Dim request As System.Net.HttpWebRequest
                 request = System.Net.WebRequest.Create(ASHX.mdl_ashx.LOA_Str_splib)
                 request.Method = "POST"
@@ -70,6 +70,8 @@ Namespace oceanlib
                 Dim response As System.Net.HttpWebResponse = request.GetResponse
                 Dim sr As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream, System.Text.Encoding.UTF8)
                 Dim test As String = sr.ReadToEnd
+                sr.Close()
+                response.Close()
                 Debug.Print(test)
                 Dim jo As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.JsonConvert.DeserializeObject(test)
                 Dim retval As String = jo("retval").ToString
@@ -93,6 +95,7 @@ Namespace oceanlib
                     Dim spclassLIST As List(Of _spinfo) = Newtonsoft.Json.JsonConvert.DeserializeObject(Of List(Of _spinfo))(jo("datalist").ToString())
                     Dim spcount As Integer = spclassLIST.Count
 
+                    Dt.Clear()
                     Dim li As Integer = 0
                     For li = 0 To spcount - 1
                         Dim row As DataRow = Dt.NewRow()
@@ -158,19 +161,19 @@ Namespace oceanlib
                 putstring = putstring + "&dogser=" + MyLiv.living.DOG_Serieal_NO
                 putstring = putstring + "&libuid=" + Class_ocean.SOFTID
                 putstring += "&softtype=cs"
-                putstring += "&txm=" + spinfo.txm
-                putstring += "&mc=" + spinfo.mc
-                putstring += "&lb=" + spinfo.lb
-                putstring += "&dw=" + spinfo.dw
-                putstring += "&dj=" + spinfo.dj
-                putstring += "&spjj=" + spinfo.spjj
+                putstring += "&txm=" + form_enc(spinfo.txm)
+                putstring += "&mc=" + form_enc(spinfo.mc)
+                putstring += "&lb=" + form_enc(spinfo.lb)
+                putstring += "&dw=" + form_enc(spinfo.dw)
+                putstring += "&dj=" + form_enc(spinfo.dj)
+                putstring += "&spjj=" + form_enc(spinfo.spjj)
                 putstring += "&bk_cbs=" + spinfo.bk_cbs
                 putstring += "&bk_zz=" + spinfo.bk_zz
                 putstring += "&bk_ys=" + spinfo.bk_ys
                 putstring += "&bk_cbrq=" + spinfo.bk_cbrq
-                putstring += "&cs_ggxh=" + spinfo.cs_ggxh
-                putstring += "&cs_cd=" + spinfo.cs_cd
-                putstring += "&cs_pp=" + spinfo.cs_pp
+                putstring += "&cs_ggxh=" + form_enc(spinfo.cs_ggxh)
+                putstring += "&cs_cd=" + form_enc(spinfo.cs_cd)
+                putstring += "&cs_pp=" + form_enc(spinfo.cs_pp)
                 Dim request As System.Net.HttpWebRequest
                 request = System.Net.WebRequest.Create(ASHX.mdl_ashx.LOA_Str_splib)
                 request.Method = "POST"
@@ -184,6 +187,8 @@ Namespace oceanlib
                 Dim response As System.Net.HttpWebResponse = request.GetResponse
                 Dim sr As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream, System.Text.Encoding.UTF8)
                 Dim test As String = sr.ReadToEnd
+                sr.Close()
+                response.Close()
                 Debug.Print(test)
                 Dim jo As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.JsonConvert.DeserializeObject(test)
                 Dim retval As String = jo("retval").ToString
@@ -198,6 +203,11 @@ Namespace oceanlib
 
                 Return False
             End Try
+        End Function
+
+        Private Function form_enc(ByVal s As String) As String
+            If s Is Nothing Then Return ""
+            Return Uri.EscapeDataString(s)
         End Function
 
 
