@@ -109,4 +109,18 @@ Public Class ImportTests
         Assert.False(Directory.Exists(Stale))
         Assert.Single(Directory.GetDirectories(Bak, "备份_*"))
     End Sub
+
+    <Fact>
+    Public Sub Both_imports_from_the_main_window_are_refused_without_the_settings_right()
+        Open_Dbs()
+        CNmain.RunSql("insert into 员工信息 (工号,姓名,密码,门店名称,管理员,停用) values ('0002','店员','','总店',0,0)")
+        OC_Curr_Gh = "0002"
+        Using D As New Dialogs, Main As New frmmain
+            Main.Show()
+            For Each Name As String In {"btn导入旧版数据", "btn从销售管理系统导入"}
+                CType(Main.Controls.Find(Name, True)(0), Button).PerformClick()
+            Next
+            Assert.Equal(2, D.Seen.Count)
+        End Using
+    End Sub
 End Class

@@ -2,8 +2,9 @@ Option Compare Text
 
 ''' <summary>
 ''' The front-desk POS (frmqt): products entered by code and barcode in its code box, a sale and a
-''' return settled in cash, a sale cancelled, and the rules the jobs rest on (an unknown barcode,
-''' rights the employee lacks).
+''' return settled in cash, a return paid back onto an IC card, linked goods (关联商品) leaving with
+''' a sale, a sale cancelled, and the rules the jobs rest on (an unknown barcode, rights the
+''' employee lacks).
 ''' </summary>
 Public Class PosTests
     ''' <summary>A fresh database with two products, signed in as the administrator.</summary>
@@ -18,13 +19,15 @@ Public Class PosTests
     Private Shared Dialog_Zl As String
 
     ''' <summary>
-    ''' Presses 结算 and pays Ssje in cash in the settle dialog; returns the change the change dialog
-    ''' shows, or "" when that window (shown, hidden, then shown as a dialog) can't be used.
+    ''' Presses 结算 and pays Ssje in the settle dialog (by its first method, cash unless set; with the
+    ''' card Kh); returns the change the change dialog shows, or "" when that window (shown, hidden,
+    ''' then shown as a dialog) can't be used.
     ''' </summary>
-    Private Shared Function Settle(ByVal F As frmqt, ByVal Ssje As String) As String
+    Private Shared Function Settle(ByVal F As frmqt, ByVal Ssje As String, Optional ByVal Kh As String = "") As String
         Dim Zl As String = ""
         Using D As New Dialogs With {.Fill = Sub(w)
                                                  If TypeOf w Is frmqt_jywc Then
+                                                     CType(w, frmqt_jywc).txtkh1.Text = Kh
                                                      CType(w, frmqt_jywc).txtje1.Text = Ssje
                                                      Dialog_Zl = CType(w, frmqt_jywc).Lbzlje_HJ.Text
                                                      w.AcceptButton.PerformClick()
@@ -99,6 +102,34 @@ Public Class PosTests
         Assert.Equal(-37.5D, Scalar("select 合计金额 from 零售总表 where 退货='退货'"))
         Assert.Equal(-3D, Scalar("select 数量 from 零售明细表"))
         Assert.Equal(103D, Scalar("select 数量 from wj仓库 where 商品编号='SP1'"))
+    End Sub
+
+    <Fact>
+    Public Sub Return_paid_back_by_IC_card_raises_the_cards_balance()
+        New_Db()
+        LOC_Str_Qtls_Jsfs_Mode_NoHY_1 = "IC卡"
+        CNmain.RunSql_Para_Insert("IC卡", "卡号,金额", "IC1", 100D)
+        Dim F As frmqt = Open_Qt()
+        F.optth.PerformClick()
+        Scan(F, "SP1", "2")
+        Settle(F, F.txthjje.Text, "IC1")
+        Close_Qt(F)
+        Assert.Equal(-25D, Scalar("select 合计金额 from 零售总表 where 退货='退货'"))
+        Assert.Equal(125D, Scalar("select 金额 from IC卡 where 卡号='IC1'"))
+    End Sub
+
+    <Fact>
+    Public Sub Linked_goods_of_a_line_after_one_without_links_leave_the_stock_too()
+        New_Db()
+        Add_Sp("SP3", "690000000003", "袋子", 0.5D, 20)
+        CNmain.RunSql_Para_Insert("关联商品", "主商品,关联商品,数量", "SP2", "SP3", 2D)
+        Dim F As frmqt = Open_Qt()
+        Scan(F, "SP1", "1")
+        Scan(F, "SP2", "1")
+        Settle(F, "50")
+        Close_Qt(F)
+        Assert.Equal(2D, Scalar("select 数量 from 零售明细表 where 商品编号='SP3'"))
+        Assert.Equal(18D, Scalar("select 数量 from wj仓库 where 商品编号='SP3'"))
     End Sub
 
     <Fact>

@@ -143,6 +143,29 @@ Public Class PromotionTests
     End Sub
 
     <Fact>
+    Public Sub Any_three_combination_gives_away_the_cheapest_of_each_three_by_price_when_applied_again()
+        New_Db()
+        Dim Codes As String() = {"K10", "K50", "K40", "K30", "K20", "K60", "K05"}
+        For Each Bh In Codes
+            Add_Sp(Bh, "", "文具" & Bh, CDec(Bh.Substring(1)), 100D)
+        Next
+        Dim Hd As New _HD_RXSPZH With {.mc = "任选三件送低价", .bz = "", .HdStoreName = ":所有门店:", .HDsl = 3, .HD_zslowdjsp = "是", .HDdj = -1, .HDZK = -1, .HDspbh = Codes}
+        _hd_time_init(Hd.hdtime)
+        Assert.True(HD_RXSPZH_Add(Hd))
+        Dim F As frmqt = Open_Qt()
+        For Each Bh In {"K05", "K10", "K50", "K40", "K30", "K20", "K60"}
+            Scan(F, Bh, "1")
+        Next
+        ' Deleting a line of the promotion applies it again to the six left: 60 50 40 | 30 20 10.
+        F.DGV.CurrentCell = F.DGV.Rows(0).Cells("商品名称")
+        Using D As New Dialogs
+            F.btndel.PerformClick()
+        End Using
+        Assert.Equal(160D, CDec(F.txthjje.Text))
+        Close_Qt(F)
+    End Sub
+
+    <Fact>
     Public Sub Second_screen_shows_the_sale_and_its_total()
         New_Db()
         Dim F As frmqt = Open_Qt()

@@ -27,6 +27,23 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub POS_warehouse_setting_is_kept_through_the_system_database_upgrade_at_the_start()
+        Open_Dbs()
+        Using D As New Dialogs
+            Dim F As New frmset_LS
+            F.Show()
+            F.chkqtls_chck.Checked = True
+            F.Btnsave.PerformClick()
+            F.Close()
+            DbUpdate_Sys()
+            Assert.DoesNotContain(D.Seen, Function(s) s.Contains("失败"))
+        End Using
+        LOC_Int_QTLS_chck = 0
+        read_gsxx()
+        Assert.Equal(1, LOC_Int_QTLS_chck)
+    End Sub
+
+    <Fact>
     Public Sub Retail_settings_need_a_first_settlement_method_and_distinct_keys()
         Open_Dbs()
         Using D As New Dialogs

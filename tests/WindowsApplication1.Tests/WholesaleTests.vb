@@ -61,6 +61,24 @@ Public Class WholesaleTests
     End Sub
 
     <Fact>
+    Public Sub Draft_opened_again_and_saved_again_as_a_draft_keeps_its_number_and_lines()
+        Dim F As frmpf = New_Pf()
+        F.Uc_kh1.SetBh("K001")
+        Ret_Input_Val = {New _Ret_Input_Val With {.spbh = "SP1", .sl = 2, .Dj = 10, .Zk = 1}}
+        F.批量增加行(False)
+        Using D As New Dialogs
+            Dim Djbh As String = F.Djsave_type(YwDj_Type.Pf_ydd)
+            Dim Draft As New frmpf(YwDj_Type.Pf_zsd, True)
+            Draft.Show()
+            Assert.True(Draft.Set_Window_Work_State("更改待审核单"))
+            Draft.Load_Dj(Djbh, YwDj_Type.Pf_ydd, False)
+            Assert.Equal(Djbh, Draft.Djsave_type(YwDj_Type.Pf_ydd))
+            Assert.Empty(D.Seen)
+        End Using
+        Assert.Equal(1D, Scalar("select count(*) from 批发待审核单明细表"))
+    End Sub
+
+    <Fact>
     Public Sub Saving_without_a_customer_is_refused()
         Dim F As frmpf = New_Pf()
         Ret_Input_Val = {New _Ret_Input_Val With {.spbh = "SP1", .sl = 1, .Dj = 10, .Zk = 1}}
