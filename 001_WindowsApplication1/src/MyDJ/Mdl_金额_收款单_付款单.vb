@@ -3,7 +3,7 @@ Option Compare Text
 Namespace MyDJ
     ''' <summary>
     ''' 业务单据的记录结构 (one structure per document header or line) and, in
-    ''' Mdl_金额_收款单_付款单.2.vb, the functions that write them into their tables.
+    ''' Mdl_金额_收款单_付款单.Add.vb, the functions that write them into their tables.
     ''' Amounts are signed as the callers pass them (a return is already negative).
     ''' </summary>
     Partial Module Mdl_金额_收款单_付款单

@@ -1,4 +1,0 @@
-Partial Class frmset_prn
-    Inherits System.Windows.Forms.Form
-
-End Class
