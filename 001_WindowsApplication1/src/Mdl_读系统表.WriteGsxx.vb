@@ -122,9 +122,9 @@ Partial Module Mdl_读系统表
         Para_Item_name(i) = "服务器密码" : Para_Item_val(i) = LOC_Str_reg_num2
 
         i = i + 1
-        Para_Item_name(i) = "首次运行" : Para_Item_val(i) = LOC_Int_first_run.ToString.ToString
+        Para_Item_name(i) = "首次运行" : Para_Item_val(i) = LOC_Int_first_run.ToString
         i = i + 1
-        Para_Item_name(i) = "退货提醒" : Para_Item_val(i) = LOC_Int_thtx.ToString.ToString
+        Para_Item_name(i) = "退货提醒" : Para_Item_val(i) = LOC_Int_thtx.ToString
 
         i = i + 1
         Para_Item_name(i) = "显示tooltip" : Para_Item_val(i) = LOC_Int_disptooltip.ToString

@@ -19,7 +19,7 @@ Partial Public Class UC_input_key
 
         进行提示并选择处理方式ToolStripMenuItem.Checked = True
 
-        autoenterToolStripMenuItem.Checked = CBool(IIf(LOC_int_uc_input_key_autoenter = 1, True, False))
+        autoenterToolStripMenuItem.Checked = LOC_int_uc_input_key_autoenter = 1
 
         ' Only wholesale and purchase vouchers can show the serial-number panel; every other type
         ' hides both the panel and its menus.
@@ -454,7 +454,7 @@ Partial Public Class UC_input_key
                     商品备注不录入ToolStripMenuItem.Checked = True
                 End If
                 优先使用记忆的上次进货单价ToolStripMenuItem.Visible = True
-                优先使用记忆的上次进货单价ToolStripMenuItem.Checked = CBool(IIf(Loc_int_input_dj_jhd_YXJY = 1, True, False))
+                优先使用记忆的上次进货单价ToolStripMenuItem.Checked = Loc_int_input_dj_jhd_YXJY = 1
         End Select
 
 #End Region

@@ -80,7 +80,7 @@ Public Class Uc_input_Num
                             DirectCast(_Input_Box, ComboBox).Text = ""
                         End If
                     Case "NumericUpDown".ToUpper
-                        ldblVal = OC_DbFiledVal_Ret_DecimalVal(CObj(DirectCast(_Input_Box, NumericUpDown).Value))
+                        ldblVal = OC_DbFiledVal_Ret_DecimalVal(DirectCast(_Input_Box, NumericUpDown).Value)
                         ' Delete does nothing at or below Minimum; otherwise the last character of
                         ' the value's text is cut, e.g. "125" becomes "12", and the result is
                         ' raised to Minimum if it falls below.

@@ -328,7 +328,7 @@ Partial Public Class frmqt
             End If
             ' For example, 250 eligible amount with a divisor of 10 gives 25 points. Any
             ' member-settled amount is taken off before dividing.
-            Kyjf = CDec(Kyjf) / LOA_Sng_hyjf_Hsmode_0_je
+            Kyjf = Kyjf / LOA_Sng_hyjf_Hsmode_0_je
         End If
         If LOA_Str_hy_jffs = "单次消费" Then
             ' Fix truncates toward zero, so 25.7 becomes 25 and -3.5 becomes -3. The other

@@ -488,11 +488,10 @@ Partial Public Class frmqt
                 BtnXLH_Input.Enabled = False
                 MnuXLH_Input.Enabled = False
             End If
-            Dim t_Flag As Boolean = Check_Is_TouchScreen_LS_Windows()
-            If t_Flag = True Then
+            If Check_Is_TouchScreen_LS_Windows() Then
                 Find_maxLb()
             End If
-            Screen2.MdlScreen2.Disp_Screen2(CType(Me, frmqt), False)
+            Screen2.MdlScreen2.Disp_Screen2(Me, False)
             PicDoc.Visible = IIf(LOC_Int_QTLS_disppic = 1, True, False)
             If PanBz.Visible Or PanYwy.Visible Or PanCk.Visible Then
                 PanHeader4.Visible = True
@@ -541,7 +540,7 @@ Partial Public Class frmqt
             Dim Frm As New frmqt_chg_sl
             Frm.Lbzl.Text = "默认数量:"
             Frm.Text = "默认数量"
-            Frm.txtsl.Text = txtsl.Text.ToString
+            Frm.txtsl.Text = txtsl.Text
             If Frm.ShowDialog = DialogResult.OK Then
                 ' The entry is stored as a Decimal, so a fractional quantity such as a weight
                 ' is kept. For example, 2.6 stays 2.6.

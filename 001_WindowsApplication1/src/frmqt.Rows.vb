@@ -428,27 +428,27 @@ Partial Public Class frmqt
             ' rows flagged as such.
             If s1.Cells("返点商品").Value = True Then '是返点商品
                 tmp_fdl = CDec(s1.Cells("返点率").Value)
-                hjsl_fdsphjje = CDec(hjsl_fdsphjje + (dg_je))
+                hjsl_fdsphjje = hjsl_fdsphjje + dg_je
 
             Else
-                tmp_fdl = CDec(0)
+                tmp_fdl = 0
             End If
             If s1.Cells("代销商品").Value = True Then '是代销商品
                 tmp_dxdl = CDec(s1.Cells("代销点数").Value)
 
             Else
-                tmp_dxdl = CDec(0)
+                tmp_dxdl = 0
             End If
 
 
-            hjsl = CDec(hjsl + (dg_Sl))
+            hjsl = hjsl + dg_Sl
 
 
             ' The retail total is quantity × list price over all rows. Subtracting the payable
             ' amount at the end gives the discount, e.g. 100.00 − 90.00 = 10.00.
-            hjsl_ls = CDec(hjsl_ls + ((dg_Sl) * (dg_lsj)))
-            hjsl_fdje = CDec(hjsl_fdje + ((dg_je) * (tmp_fdl)))
-            hjsl_dxje = CDec(hjsl_dxje + ((dg_je) * (tmp_dxdl)))
+            hjsl_ls = hjsl_ls + dg_Sl * dg_lsj
+            hjsl_fdje = hjsl_fdje + dg_je * tmp_fdl
+            hjsl_dxje = hjsl_dxje + dg_je * tmp_dxdl
 
             IsExit_Flag = False
             'dgvHead不能有相同的商品信息

@@ -549,8 +549,7 @@ Public Class frmqt_hd_input
 #End Region
 
     Private Function Save_StoreName() As String
-        Dim s = Uc_Select_StoreName1.Get_Select_StoreName_To_Str
-        Return s
+        Return Uc_Select_StoreName1.Get_Select_StoreName_To_Str
     End Function
     Private Sub Load_StoreName(ByVal HDStoreName As String)
         Uc_Select_StoreName1.DgvStoreName_Set_StoreName_select(HDStoreName)

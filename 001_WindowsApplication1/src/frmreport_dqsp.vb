@@ -73,7 +73,7 @@ Public Class frmreport_dqsp
                 I += 1
                 DR_1("序号") = I
  
-                DR_1("离到期的天数") = DateDiff(DateInterval.Day, Today, CDate(CDate(DR_1("到期日期")).ToString(OC_format_Date)), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                DR_1("离到期的天数") = DateDiff(DateInterval.Day, Today, CDate(DR_1("到期日期")).Date, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
 
             Next
             CLass_Dgv.T_Dt = Dt

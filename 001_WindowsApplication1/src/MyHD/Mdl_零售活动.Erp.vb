@@ -216,8 +216,7 @@ Namespace MyHD
                 IN_HDtype(i) = LSHD.KBXS
             Next
             '完成替换,开始加入商品
-            Dim ret As Boolean = fqt.HD_Add_SP()
-            If ret = False Then Return -1 Else Return 1
+            If fqt.HD_Add_SP() = False Then Return -1 Else Return 1
         End Function
 
 #End Region
