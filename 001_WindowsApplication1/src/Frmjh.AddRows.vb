@@ -227,7 +227,7 @@ Partial Public Class Frmjh
         DGV.Rows(r).Cells("金额").Value = DGV.Rows(r).Cells("数量").Value * DGV.Rows(r).Cells("单价").Value * DGV.Rows(r).Cells("折扣").Value
 
         Sysrec_Add(Now, Mdl_全局变量.OC_Curr_Gh, "采购进货-商品更改数量-编号:" & DGV.Rows(r).Cells("商品编号").Value.ToString & ",品名:" & DGV.Rows(r).Cells("商品名称").Value.ToString & ",原数量:" & Old_SL.ToString & ",新数量:" & New_SL.ToString)
-        JE_Row_Chg(3, DGV.Rows(r), Old_SL, old_je)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.Rows(r), Old_SL, old_je)
     End Sub
     '数量累加
     Private Sub Add_SL(ByVal r As Integer, ByVal Add_SL As Decimal)
@@ -237,7 +237,7 @@ Partial Public Class Frmjh
         DGV.Rows(r).Cells("数量").Value = DGV.Rows(r).Cells("数量").Value + Add_SL
         DGV.Rows(r).Cells("金额").Value = DGV.Rows(r).Cells("数量").Value * DGV.Rows(r).Cells("单价").Value * DGV.Rows(r).Cells("折扣").Value
         Sysrec_Add(Now, Mdl_全局变量.OC_Curr_Gh, "采购进货-商品更改数量-编号:" & DGV.Rows(r).Cells("商品编号").Value.ToString & ",品名:" & DGV.Rows(r).Cells("商品名称").Value.ToString & ",原数量:" & Old_SL.ToString & ",新数量:" & (Old_SL + Add_SL).ToString)
-        JE_Row_Chg(3, DGV.Rows(r), Old_SL, old_je)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.Rows(r), Old_SL, old_je)
     End Sub
     ''' <summary>
     ''' Adds every imported record through Add_row. The flags choose between the imported price and

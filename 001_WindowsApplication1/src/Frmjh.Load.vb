@@ -392,7 +392,7 @@ Partial Public Class Frmjh
         DTPrq.Value = Now
         dtpfkqx.Value = Now
         cmbdjbz.Text = ""
-        JE_Row_Chg(4, Nothing, 0, 0)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ClsAllRow, Nothing, 0, 0)
         txtStoreName.Text = OC_Curr_StoreName
         txtgh.Text = OC_Curr_Gh
         lbgys_qkxx.Text = ""

@@ -70,7 +70,7 @@ Partial Public Class Frmjh
                     .Cells("金额").Value = .Cells("数量").Value * .Cells("单价").Value * .Cells("折扣").Value
                     ' Passes the quantity and amount from before the edit so the totals can be
                     ' adjusted by the difference rather than rebuilt.
-                    Call JE_Row_Chg(3, DGV.Rows(Sel_Row(r)), OLD_SL, OLD_JE)
+                    Call JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.Rows(Sel_Row(r)), OLD_SL, OLD_JE)
                 End With
             Next
             MessageBox.Show("已对 " & Sel_Row.GetUpperBound(0) + 1 & " 行的商品做了数量修改。", "操作完成", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -84,7 +84,7 @@ Partial Public Class Frmjh
         If IsNumeric(txtyfje.Text) Then txtyfje.Text = CDec(txtyfje.Text).ToString(LOA_Str_dj_xsd) Else txtyfje.Text = 0.ToString(LOA_Str_dj_xsd)
         ' Recalculates the totals with no row and zero old values, since this edit is not tied to
         ' an item row.
-        JE_Row_Chg(5 _
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk _
                    , Nothing _
                    , 0 _
                    , 0 _

@@ -19,10 +19,10 @@ Partial Public Class Frmjh
     Public Sub JE_Row_Chg(ByVal Row_Proc As Integer, ByVal dr As DataGridViewRow, ByVal Sousl As Decimal, ByVal Souje As Decimal)
         Dim hjsl As Decimal = 0
         Dim hjje As Decimal = 0
-        If Row_Proc = 1 Or Row_Proc = 3 Then dr.Cells("金额").Value = je_to_zero(OC_DbFiledVal_Ret_DecimalVal(dr.Cells("金额").Value))
-        If Row_Proc <> 4 Then
+        If Row_Proc = MyVal.Con_Row_Proc_Mode.AddRow Or Row_Proc = MyVal.Con_Row_Proc_Mode.ChgRow Then dr.Cells("金额").Value = je_to_zero(OC_DbFiledVal_Ret_DecimalVal(dr.Cells("金额").Value))
+        If Row_Proc <> MyVal.Con_Row_Proc_Mode.ClsAllRow Then
             For Each r As DataGridViewRow In DGV.Rows
-                If Row_Proc = 2 AndAlso r.Index = dr.Index Then Continue For
+                If Row_Proc = MyVal.Con_Row_Proc_Mode.DelRow AndAlso r.Index = dr.Index Then Continue For
                 hjsl += OC_DbFiledVal_Ret_DecimalVal(r.Cells("数量").Value)
                 hjje += OC_DbFiledVal_Ret_DecimalVal(r.Cells("金额").Value)
             Next
@@ -35,18 +35,18 @@ Partial Public Class Frmjh
         txtyfzk.Text = (hjje - OC_DbFiledVal_Ret_DecimalVal(txtyfje.Text) - OC_DbFiledVal_Ret_DecimalVal(txtqlje.Text)).ToString(LOA_Str_dj_xsd)
 
         Select Case Row_Proc
-            Case 1
+            Case MyVal.Con_Row_Proc_Mode.AddRow
                 Dim Rec As _TempSave
                 Rec.Djbh_RQ = TempSave_Djbh_Rq : Rec.dwmc = Uc_Gys1.Getmc() : Rec.Ywlx = YwDj_Type.Jh_zsd : Rec.Ck = cmbck.Text
                 Rec.RowNum = dr.Cells("序号").Value : Rec.Spbh = dr.Cells("商品编号").Value
                 Rec.SL = dr.Cells("数量").Value : Rec.Dj = dr.Cells("单价").Value : Rec.ZK = dr.Cells("折扣").Value
                 Rec.TH_Flag = TH_Flag
                 Add_Rec(Rec)
-            Case 2
+            Case MyVal.Con_Row_Proc_Mode.DelRow
                 Del_Rec(TempSave_Djbh_Rq, dr.Cells("序号").Value)
-            Case 3
+            Case MyVal.Con_Row_Proc_Mode.ChgRow
                 Chg_SL_DJ_ZK(TempSave_Djbh_Rq, dr.Cells("序号").Value, dr.Cells("数量").Value, dr.Cells("单价").Value, dr.Cells("折扣").Value)
-            Case 4
+            Case MyVal.Con_Row_Proc_Mode.ClsAllRow
                 Del_ALL(TempSave_Djbh_Rq)
         End Select
     End Sub
@@ -88,7 +88,7 @@ Partial Public Class Frmjh
             nr("商品保质期单位") = Add_Row_Field.BzqDw & ""
             nr("商品到期日期") = Add_Row_Field.Dqrq & ""
             Dt.Rows.Add(nr)
-            JE_Row_Chg(1, DGV.Rows(DGV.Rows.Count - 1), 0, 0)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.AddRow, DGV.Rows(DGV.Rows.Count - 1), 0, 0)
             If Last_Flag Then
                 DGV.CurrentCell = DGV.Rows(DGV.Rows.Count - 1).Cells("商品编号")
                 Dgvjhjr_Load(Add_Row_Field.spbh, False)
@@ -135,11 +135,11 @@ Partial Public Class Frmjh
         ' From the bottom up, so the temporary copy's renumbering matches the grid's.
         For Each r As DataGridViewRow In Rows.OrderByDescending(Function(x) x.Index)
             Sysrec_Add(Now, OC_Curr_Gh, "采购进货-删除行-商品编号:" & r.Cells("商品编号").Value.ToString & ",数量:" & r.Cells("数量").Value.ToString)
-            JE_Row_Chg(2, r, 0, 0)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.DelRow, r, 0, 0)
             DGV.Rows.Remove(r)
         Next
         Class_Dgv.OC_Dgv_XH_rewrite()
-        If DGV.Rows.Count = 0 Then JE_Row_Chg(4, Nothing, 0, 0)
+        If DGV.Rows.Count = 0 Then JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ClsAllRow, Nothing, 0, 0)
     End Sub
 
     Private Sub Dgv_Row_Move_Up(ByVal D As DataGridView)
@@ -273,7 +273,7 @@ Partial Public Class Frmjh
             Dim Old_Je As Decimal = .Cells("金额").Value
             .Cells(colname).Value = V
             .Cells("金额").Value = .Cells("数量").Value * .Cells("单价").Value * .Cells("折扣").Value
-            JE_Row_Chg(3, DGV.Rows(e.RowIndex), Old_SL, Old_Je)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.Rows(e.RowIndex), Old_SL, Old_Je)
         End With
     End Sub
 
@@ -357,7 +357,7 @@ Partial Public Class Frmjh
             r.Cells("折扣").Value = CDec(s)
             r.Cells("金额").Value = r.Cells("数量").Value * r.Cells("单价").Value * r.Cells("折扣").Value
             Sysrec_Add(Now, OC_Curr_Gh, "采购进货-更改折扣-编号:" & r.Cells("商品编号").Value.ToString & ",新折扣:" & s)
-            JE_Row_Chg(3, r, Old_SL, Old_Je)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, r, Old_SL, Old_Je)
         Next
     End Sub
 
@@ -383,7 +383,7 @@ Partial Public Class Frmjh
         Next
         If colcount > 0 Then
             Class_Dgv.OC_Dgv_XH_rewrite()
-            JE_Row_Chg(5, Nothing, 0, 0)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
             Re_Creat_ALL(TempSave_Djbh_Rq, Uc_Gys1.Getmc(), cmbck.Text, YwDj_Type.Jh_zsd, TH_Flag, DGV)
             Sysrec_Add(Now(), OC_Curr_Gh, "采购进货-相同商品合并")
         End If

@@ -356,7 +356,7 @@ Partial Public Class frmpf
         Me.dtpskqx.Value = Now
 
         Me.cmbdjbz.Text = ""
-        Me.JE_Row_Chg(4, Nothing, 0, 0)
+        Me.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ClsAllRow, Nothing, 0, 0)
         Me.txtStoreName.Text = OC_Curr_StoreName
         Me.txtgh.Text = OC_Curr_Gh
         Me.Uc_kh1.Fill_Val(True, Me.UC_input_key1.TxtSpbh)

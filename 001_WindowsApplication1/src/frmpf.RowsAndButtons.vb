@@ -106,17 +106,17 @@ Partial Public Class frmpf
     Public Sub JE_Row_Chg(ByVal Row_Proc As Integer, ByVal dr As DataGridViewRow, ByVal Sousl As Decimal, ByVal Souje As Decimal)
         Dim hjsl As Decimal = 0
         Dim hjje As Decimal = 0
-        If Row_Proc <> 4 Then
-            If Row_Proc = 1 Or Row_Proc = 3 Then dr.Cells("金额").Value = je_to_zero(OC_DbFiledVal_Ret_DecimalVal(dr.Cells("金额").Value))
+        If Row_Proc <> MyVal.Con_Row_Proc_Mode.ClsAllRow Then
+            If Row_Proc = MyVal.Con_Row_Proc_Mode.AddRow Or Row_Proc = MyVal.Con_Row_Proc_Mode.ChgRow Then dr.Cells("金额").Value = je_to_zero(OC_DbFiledVal_Ret_DecimalVal(dr.Cells("金额").Value))
             For Each r As DataGridViewRow In DGV.Rows
-                If Row_Proc = 2 AndAlso r.Index = dr.Index Then Continue For
+                If Row_Proc = MyVal.Con_Row_Proc_Mode.DelRow AndAlso r.Index = dr.Index Then Continue For
                 hjsl += OC_DbFiledVal_Ret_DecimalVal(r.Cells("数量").Value)
                 hjje += OC_DbFiledVal_Ret_DecimalVal(r.Cells("金额").Value)
             Next
         End If
         txthjsl.Text = hjsl.ToString(OC_format_Num)
         txthjje.Text = hjje.ToString(LOA_Str_dj_xsd)
-        If Row_Proc = 4 Then
+        If Row_Proc = MyVal.Con_Row_Proc_Mode.ClsAllRow Then
             txtysje.Text = 0.ToString(LOA_Str_dj_xsd)
             txtqlje.Text = 0.ToString(LOA_Str_dj_xsd)
         End If
@@ -153,7 +153,7 @@ Partial Public Class frmpf
             nr("提货数量") = Add_Row_Field.thsl
             nr("提货日期") = IIf(Add_Row_Field.thrq Is Nothing, "", Add_Row_Field.thrq)
             Dt.Rows.Add(nr)
-            JE_Row_Chg(1, DGV.Rows(DGV.Rows.Count - 1), 0, 0)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.AddRow, DGV.Rows(DGV.Rows.Count - 1), 0, 0)
             If Last_Flag Then
                 DGV.CurrentCell = DGV.Rows(DGV.Rows.Count - 1).Cells("商品编号")
                 Dgvxsjr_Load(Add_Row_Field.spbh, False)
@@ -211,7 +211,7 @@ Partial Public Class frmpf
             DGV.Rows(I).Cells("数量").Value = IIf(Proc_Flag = 1, Old_SL + Add_Row_Field.sl, Add_Row_Field.sl)
             DGV.Rows(I).Cells("金额").Value = DGV.Rows(I).Cells("数量").Value * DGV.Rows(I).Cells("单价").Value * DGV.Rows(I).Cells("折扣").Value
             Sysrec_Add(Now, OC_Curr_Gh, "批发销售-商品更改数量-编号:" & Add_Row_Field.spbh & ",原数量:" & Old_SL.ToString & ",新数量:" & DGV.Rows(I).Cells("数量").Value.ToString)
-            JE_Row_Chg(3, DGV.Rows(I), Old_SL, old_je)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.Rows(I), Old_SL, old_je)
         End If
         Return Proc_Flag
     End Function
@@ -250,7 +250,7 @@ Partial Public Class frmpf
             DGV.Rows.Remove(r)
         Next
         Class_Dgv.OC_Dgv_XH_rewrite()
-        JE_Row_Chg(IIf(DGV.Rows.Count = 0, 4, 5), Nothing, 0, 0)
+        JE_Row_Chg(IIf(DGV.Rows.Count = 0, MyVal.Con_Row_Proc_Mode.ClsAllRow, MyVal.Con_Row_Proc_Mode.RepComputYsYfZk), Nothing, 0, 0)
     End Sub
 
     Private Sub Dgv_Row_Move(ByVal Stp As Integer)
@@ -292,7 +292,7 @@ Partial Public Class frmpf
     Public Function Djsave_type(ByVal Default_save_type As String) As String
         ' A caller may have set the amount received in code (no LostFocus), so the amount owed is
         ' worked out again first.
-        JE_Row_Chg(5, Nothing, 0, 0)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
         Dim Djbh As String = Save_dj("保存", Default_save_type)
         If Djbh = "" Then Return ""
         Clear_val(False)
@@ -368,7 +368,7 @@ Partial Public Class frmpf
             If Not Copy_Flag Then
                 txtysje.Text = (OC_DbFiledVal_Ret_DecimalVal(H("已收款")) * Fh).ToString(LOA_Str_dj_xsd)
                 txtqlje.Text = (OC_DbFiledVal_Ret_DecimalVal(H("去零")) * Fh).ToString(LOA_Str_dj_xsd)
-                JE_Row_Chg(5, Nothing, 0, 0)
+                JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
             End If
             ' A final document can no longer be changed here; a draft stays editable.
             If DjType <> YwDj_Type.Pf_ydd And Not Copy_Flag Then Set_Window_Work_State("查看")
@@ -416,7 +416,7 @@ Partial Public Class frmpf
             r.Cells("金额").Value = r.Cells("数量").Value * r.Cells("单价").Value * r.Cells("折扣").Value
             Sysrec_Add(Now, OC_Curr_Gh, "批发销售-更改折扣-编号:" & r.Cells("商品编号").Value.ToString & ",新折扣:" & s)
         Next
-        JE_Row_Chg(5, Nothing, 0, 0)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
     End Sub
 
     Private Sub Chg_SL()
@@ -441,7 +441,7 @@ Partial Public Class frmpf
             r.Cells("数量").Value = SL_New
             r.Cells("金额").Value = r.Cells("数量").Value * r.Cells("单价").Value * r.Cells("折扣").Value
         Next
-        JE_Row_Chg(5, Nothing, 0, 0)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
     End Sub
 
     ''' <summary>Shows the sales history of a product (summed per customer, or the last 20 lines).</summary>
@@ -535,7 +535,7 @@ Partial Public Class frmpf
             Dim V As Decimal = CDec(e.FormattedValue.ToString)
             .Cells("金额").Value = IIf(colname = "数量", V, .Cells("数量").Value) * IIf(colname = "单价", V, .Cells("单价").Value) * IIf(colname = "折扣", V, .Cells("折扣").Value)
             If colname = "数量" Then .Cells("数量").Value = V
-            JE_Row_Chg(3, DGV.Rows(e.RowIndex), Old_SL, Old_Je)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.Rows(e.RowIndex), Old_SL, Old_Je)
         End With
     End Sub
 
@@ -616,7 +616,7 @@ Partial Public Class frmpf
     Private Sub txtqlje_LostFocus(sender As Object, e As EventArgs) Handles txtqlje.LostFocus, txtysje.LostFocus
         If IsNumeric(txtqlje.Text) Then txtqlje.Text = CDec(txtqlje.Text).ToString(LOA_Str_dj_xsd) Else txtqlje.Text = 0.ToString(LOA_Str_dj_xsd)
         If IsNumeric(txtysje.Text) Then txtysje.Text = CDec(txtysje.Text).ToString(LOA_Str_dj_xsd) Else txtysje.Text = 0.ToString(LOA_Str_dj_xsd)
-        JE_Row_Chg(5, Nothing, 0, 0)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
     End Sub
 
     Private Sub 上移ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 上移ToolStripMenuItem.Click

@@ -97,7 +97,7 @@ Partial Public Class frmqt
             End If
 
             ' The old quantity and amount must be read before the cell is overwritten below,
-            ' because JE_Row_Chg(3, ...) needs both to adjust the totals.
+            ' because JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, ...) needs both to adjust the totals.
             Dim ori_sl As Decimal = DGV.CurrentRow.Cells("数量").Value
             Dim ori_je As Decimal = DGV.CurrentRow.Cells("金额").Value
             '二.检查库存
@@ -117,12 +117,12 @@ Partial Public Class frmqt
             ' Example: 12.50 * 3 * 0.9 = 33.75 before rounding.
             DGV.CurrentRow.Cells("金额").Value = MyDJ.je_to_zero(CDec(DGV.CurrentRow.Cells("单价").Value * DGV.CurrentRow.Cells("数量").Value * DGV.CurrentRow.Cells("折扣").Value))
             Dim curr_index As Integer = DGV.CurrentRow.Index
-            JE_Row_Chg(3, DGV.CurrentRow, ori_sl, ori_je)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.CurrentRow, ori_sl, ori_je)
             ' The row is read by its saved index rather than through CurrentRow.
             Pd_Disp("商品", DGV.Rows(curr_index).Cells("商品名称").Value.ToString, DGV.Rows(curr_index).Cells("单价").Value, txthjje.Text, 0)
 
             ' If the row belongs to a promotion, the rows for that promotion name are cleared and
-            ' promotions are rechecked. After that, totals are recomputed with JE_Row_Chg(5, ...),
+            ' promotions are rechecked. After that, totals are recomputed with JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, ...),
             ' so this order must be kept.
             If DGV.CurrentRow.Cells("活动名称").Value.ToString <> "" Then
                 Dim tmp_str() As String = {DGV.CurrentRow.Cells("活动名称").Value.ToString}
@@ -131,7 +131,7 @@ Partial Public Class frmqt
             Dim Frm As frmqt
             Frm = Me
             Check_HD(Frm, "")
-            JE_Row_Chg(5, Nothing, 0, 0)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
             txtbhtm.Focus()
 
             Return True
@@ -316,7 +316,7 @@ Partial Public Class frmqt
         Next i
         ' Totals are recomputed only when prices may have been replaced.
         If LOA_Int_FDJG_Use = 1 Then
-            Call JE_Row_Chg(5, Nothing, 0, 0)
+            Call JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
         End If
     End Sub
 

@@ -86,7 +86,7 @@ CDec(dr.Cells("最低零售价").Value))
                 dr.Cells("金额").Value = je_to_zero(CDec(dr.Cells("单价").Value * dr.Cells("数量").Value * dr.Cells("折扣").Value))
                 Dim rowIdx = dr.Index
                 '更新合计信息
-                JE_Row_Chg(3, dr, sl_old, je_old)
+                JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, dr, sl_old, je_old)
                 Pd_Disp("商品", DGV.Rows(rowIdx).Cells("商品名称").Value.ToString, CDec(DGV.Rows(rowIdx).Cells("单价").Value), CDec(txthjje.Text), 0)
             End If
             txtbhtm.Focus()
@@ -166,7 +166,7 @@ CDec(dr.Cells("最低零售价").Value))
                 dr.Cells("折扣").Value = zk
                 dr.Cells("金额").Value = je_to_zero(CDec(dr.Cells("单价").Value * dr.Cells("数量").Value * dr.Cells("折扣").Value))
                 '更新合计信息
-                JE_Row_Chg(3, dr, sl_old, je_old)
+                JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, dr, sl_old, je_old)
             Next
 
             ' The total is shown once after every row has been updated.

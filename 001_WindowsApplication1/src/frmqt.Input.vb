@@ -380,7 +380,7 @@ NotShow_Select_sp_批量增加行: '显示完,  选择
         End If
 
         '重新合计一遍总数量金额
-        Call JE_Row_Chg(5, Nothing, 0, 0)
+        Call JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
         cmbdjbz.Text = "微商城订单:" & HY_wxxcx.mdl_wxxcx_hy_para.ORDER_INFO.djbh
         If HY_wxxcx.mdl_wxxcx_hy_para.ORDER_INFO.psmoney > 0 Then
             cmbdjbz.Text &= ",收取配送费:" & HY_wxxcx.mdl_wxxcx_hy_para.ORDER_INFO.psmoney.ToString("0.00")

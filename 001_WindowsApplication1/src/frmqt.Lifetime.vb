@@ -185,7 +185,7 @@ Partial Public Class frmqt
         PicDoc.Image = Nothing
         PicDoc.Tag = ""
         abort_dj.Mdl_异常结算单据.cls()
-        JE_Row_Chg(4, Nothing, 0, 0)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ClsAllRow, Nothing, 0, 0)
         YD_Close()
     End Sub
 
@@ -208,7 +208,7 @@ Partial Public Class frmqt
             r.Cells("单价").Value = Dj
             r.Cells("折扣").Value = Zk
             r.Cells("金额").Value = je_to_zero(Dj * Sou_Sl * Zk)
-            JE_Row_Chg(3, r, Sou_Sl, Sou_Je)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, r, Sou_Sl, Sou_Je)
         Next
     End Sub
 
@@ -237,7 +237,7 @@ Partial Public Class frmqt
                 Dim Sou_Je As Decimal = CDec(r.Cells("金额").Value)
                 r.Cells("数量").Value = Sou_Sl + Add_Row_Field.sl
                 r.Cells("金额").Value = je_to_zero(CDec(r.Cells("单价").Value * r.Cells("数量").Value * r.Cells("折扣").Value))
-                JE_Row_Chg(3, r, Sou_Sl, Sou_Je)
+                JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, r, Sou_Sl, Sou_Je)
                 Return 1
             End If
         Next
@@ -270,13 +270,13 @@ Partial Public Class frmqt
         If LOA_Int_Qtls_Sysrec_ALL = 1 Then
             Sysrec_Add(Now, OC_Curr_Gh, "前台零售-删除商品-商品编号:" & Spbh & ",数量:" & r.Cells("数量").Value.ToString & ",金额:" & r.Cells("金额").Value.ToString)
         End If
-        JE_Row_Chg(2, r, 0, 0)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.DelRow, r, 0, 0)
         Dt.Rows.Remove(CType(r.DataBoundItem, DataRowView).Row)
         abort_dj.Mdl_异常结算单据.del(YwDj_Type.Lsd, txtdjbh.Text, Spbh)
         Class_Dgv.OC_Dgv_XH_rewrite()
         If Hdmc <> "" Then Clear_Hdmc_Samp_Row(Hdmc)
         Check_HD(Me, "")
-        JE_Row_Chg(5, Nothing, 0, 0)
+        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
         Pd_Disp("总计", "", 0, CDec(txthjje.Text), 0)
     End Sub
 
@@ -326,7 +326,7 @@ Partial Public Class frmqt
     Private Sub btnhjje_del_xsd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnhjje_del_xsd.Click, Mnuhjje_del_xsd.Click
         If DGV.Rows.Count > 0 Then
             Hjje_Del_Xsd_Flag = Not Hjje_Del_Xsd_Flag
-            JE_Row_Chg(5, Nothing, 0, 0)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
             If LOA_Int_Qtls_Sysrec_ALL = 1 Then Sysrec_Add(Now, OC_Curr_Gh, "前台零售-合计抹零,合计金额:" & txthjje.Text)
             Pd_Disp("总计", "", 0, CDec(txthjje.Text), 0)
         End If
@@ -383,14 +383,14 @@ Partial Public Class frmqt
                 abort_dj.Mdl_异常结算单据.insert(YwDj_Type.Lsd, txtdjbh.Text, dr.Cells("商品编号").Value.ToString, dj, CDec(dr.Cells("折扣").Value), dj, zk, "修改整单金额:" & Je_New.ToString(LOA_Str_dj_xsd))
                 dr.Cells("折扣").Value = zk
                 dr.Cells("金额").Value = je_to_zero(dj * sl_old * zk)
-                JE_Row_Chg(3, dr, sl_old, Row_Je)
+                JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, dr, sl_old, Row_Je)
                 Last_Row = dr
             Next
             Dim Diff As Decimal = Je_New - CDec(txthjje_sou.Text)
             If Not Zdj_Flag AndAlso Diff <> 0 Then
                 Dim Last_Je As Decimal = CDec(Last_Row.Cells("金额").Value)
                 Last_Row.Cells("金额").Value = Last_Je + Diff
-                JE_Row_Chg(3, Last_Row, CDec(Last_Row.Cells("数量").Value), Last_Je)
+                JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, Last_Row, CDec(Last_Row.Cells("数量").Value), Last_Je)
             End If
             If LOA_Int_Qtls_Sysrec_ALL = 1 Then
                 Sysrec_Add(Now, OC_Curr_Gh, "前台零售-修改整单金额,原金额:" & Je_Old.ToString(LOA_Str_dj_xsd) & ",新金额:" & txthjje.Text)

@@ -413,7 +413,7 @@ Partial Public Class frmqt
                     Dim cur_row_index As Integer = Me.DGV.CurrentRow.Index
                     ' The quantity and amount read before the reset are passed as the line's
                     ' previous values.
-                    Call JE_Row_Chg(3, dgvrow, SL_BF, JE_BF)
+                    Call JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, dgvrow, SL_BF, JE_BF)
                 Next
             End If
             ' Activities are re-checked for the whole cart, and then the summary row is
@@ -523,7 +523,7 @@ Partial Public Class frmqt
                 dgvrow.Cells("金额").Value = je_to_zero(dgvrow.Cells("数量").Value * dgvrow.Cells("单价").Value * dgvrow.Cells("折扣").Value)
                 ' hj_sl and hj_je hold the values from before the reprice and are passed as the
                 ' previous values.
-                Call JE_Row_Chg(3, dgvrow, hj_sl, hj_je)
+                Call JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, dgvrow, hj_sl, hj_je)
             Next
             Call Pd_Disp("总计", "", 0, CDec(Me.txthjje.Text), 0)
             Return True

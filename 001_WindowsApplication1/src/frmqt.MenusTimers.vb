@@ -211,7 +211,7 @@ Partial Public Class frmqt
 
                     ' Must run after the cells are zeroed. It receives the old quantity and amount
                     ' to adjust the totals.
-                    JE_Row_Chg(3, DGV.Rows(i), OC_Dj_Dj_sl, OC_Dj_Dj_JE)
+                    JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.Rows(i), OC_Dj_Dj_sl, OC_Dj_Dj_JE)
                     Zssp_flag = True
                 End If
             End If
@@ -237,7 +237,7 @@ Partial Public Class frmqt
                     DGV.CurrentRow.Cells("活动名称").Value = "赠送商品"
                     DGV.CurrentRow.Cells("活动类型").Value = "赠送商品"
                     abort_dj.Mdl_异常结算单据.insert(YwDj_Type.Lsd, txtdjbh.Text, DGV.CurrentRow.Cells("商品编号").Value, OC_Dj, OC_dj_Disc, DGV.CurrentRow.Cells("单价").Value, DGV.CurrentRow.Cells("折扣").Value, "赠送商品")
-                    JE_Row_Chg(3, DGV.CurrentRow, OC_Dj_Dj_sl, OC_Dj_Dj_JE)
+                    JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.CurrentRow, OC_Dj_Dj_sl, OC_Dj_Dj_JE)
                     Zssp_flag = True
                 End If
             End If
@@ -409,9 +409,9 @@ Partial Public Class frmqt
 
             Dt.Rows.Add(NewRow)
             DGV.DataSource = Dt
-            JE_Row_Chg(3, DGV.Rows(DgvRowNum), OldSL, OldJE)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.Rows(DgvRowNum), OldSL, OldJE)
             ' Dt.Rows.Add appends, so the copy is taken to be the grid's last row.
-            JE_Row_Chg(3, DGV.Rows(DGV.Rows.Count - 1), OldSL, OldJE)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, DGV.Rows(DGV.Rows.Count - 1), OldSL, OldJE)
             DGV_Row_SPLIT = True
         Catch ex As Exception
             MessageBox.Show("表格行:" & (DgvRowNum + 1).ToString & " 拆分失败！" & vbCrLf & ex.Message)

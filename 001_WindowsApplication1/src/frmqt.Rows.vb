@@ -42,7 +42,7 @@ Partial Public Class frmqt
                     ' Rows are removed from the end backwards so each RemoveAt leaves the indices
                     ' still to visit unchanged. Totals are reduced while the row still exists.
                     For J = DGV.Rows.Count - 1 To I Step -1 '将刚写入的所有行都清空
-                        JE_Row_Chg(2, DGV.Rows(J), CDec(DGV.Rows(J).Cells("数量").Value), CDec(DGV.Rows(J).Cells("金额").Value))
+                        JE_Row_Chg(MyVal.Con_Row_Proc_Mode.DelRow, DGV.Rows(J), CDec(DGV.Rows(J).Cells("数量").Value), CDec(DGV.Rows(J).Cells("金额").Value))
                         DGV.Rows.RemoveAt(J)
                     Next
                     Return False
@@ -116,7 +116,7 @@ Partial Public Class frmqt
                 DGV.DataSource = Dt
                 ' Adds this row to the running totals, and the call with 5 below then rebuilds
                 ' every total from the grid.
-                JE_Row_Chg(1, DGV.Rows(DGV.Rows.Count - 1), 0, 0)
+                JE_Row_Chg(MyVal.Con_Row_Proc_Mode.AddRow, DGV.Rows(DGV.Rows.Count - 1), 0, 0)
                 Class_Dgv.DgvRow_Row_Set_Color(DGV.Rows(DGV.Rows.Count - 1), "数量") '根据属性设置行颜色
                 ' Setting wsc_Flag suppresses the customer display, the product picture and
                 ' Check_HD.
@@ -134,7 +134,7 @@ Partial Public Class frmqt
             End If
             If PlaySound_Flag = True Then PlaySound_Fn(2)
             If wsc_Flag = False Then Check_HD(Me, "")
-            JE_Row_Chg(5, Nothing, 0, 0)
+            JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
             If LOA_Int_Qtls_Sysrec_ALL = 1 Then
                 Sysrec_Add(Now, Mdl_全局变量.OC_Curr_Gh, "前台零售-录入商品-商品编号:" & DGV.Rows(DGV.Rows.Count - 1).Cells("商品编号").Value.ToString & ",数量:" & DGV.Rows(DGV.Rows.Count - 1).Cells("数量").Value.ToString & ",单价:" & DGV.Rows(DGV.Rows.Count - 1).Cells("单价").Value.ToString & ",折扣:" & DGV.Rows(DGV.Rows.Count - 1).Cells("折扣").Value.ToString & ",金额:" & DGV.Rows(DGV.Rows.Count - 1).Cells("金额").Value.ToString)
             End If
@@ -358,33 +358,33 @@ Partial Public Class frmqt
         ' Cases 1 to 3 adjust the text-box totals by this row's change. Case 5 changes nothing
         ' here and relies on the full recalculation below.
         Select Case Row_Proc
-            Case 1 '增加
+            Case MyVal.Con_Row_Proc_Mode.AddRow '增加
                 dr.Cells("金额").Value = je_to_zero(CDec(dr.Cells("金额").FormattedValue))
                 Row_hjSL = CDec(dr.Cells("金额").FormattedValue)
                 Row_sl = CDec(dr.Cells("数量").FormattedValue)
                 txthjje_sou.Text = (Un_je + Row_hjSL).ToString(LOA_Str_dj_xsd)
                 txthjsl.Text = (UN_sl + Row_sl).ToString(OC_format_Num)
 
-            Case 3 '修改
+            Case MyVal.Con_Row_Proc_Mode.ChgRow '修改
                 dr.Cells("金额").Value = je_to_zero(CDec(dr.Cells("金额").FormattedValue))
                 Row_hjSL = CDec(dr.Cells("金额").FormattedValue)
                 Row_sl = CDec(dr.Cells("数量").FormattedValue)
                 txthjje_sou.Text = (Un_je - Souje + Row_hjSL).ToString(LOA_Str_dj_xsd)
                 txthjsl.Text = (UN_sl - Sousl + Row_sl).ToString(OC_format_Num)
-            Case 2 '删除
+            Case MyVal.Con_Row_Proc_Mode.DelRow '删除
                 dr.Cells("金额").Value = je_to_zero(CDec(dr.Cells("金额").FormattedValue))
                 Row_hjSL = CDec(dr.Cells("金额").FormattedValue)
                 Row_sl = CDec(dr.Cells("数量").FormattedValue)
                 txthjje_sou.Text = (Un_je - Row_hjSL).ToString(LOA_Str_dj_xsd)
                 txthjsl.Text = (UN_sl - Row_sl).ToString(OC_format_Num)
-            Case 4 '无商品
+            Case MyVal.Con_Row_Proc_Mode.ClsAllRow '无商品
                 txthjje.Text = "0"
                 txthjje_sou.Text = 0.ToString(LOA_Str_dj_xsd)
                 txthjsl.Text = 0.ToString(OC_format_Num)
                 txthjspzl.Text = "0"
                 txthjLsjje.Text = "0"
                 txthjyhje.Text = "0"
-            Case 5 '重算合计得到行号
+            Case MyVal.Con_Row_Proc_Mode.RepComputYsYfZk '重算合计得到行号
 
 
         End Select
@@ -414,7 +414,7 @@ Partial Public Class frmqt
 
             ' Callers remove a row only after this call, so a row being deleted is still in the
             ' grid and must be left out of the totals here.
-            If (Row_Proc = 2) AndAlso (s1.Index = dr.Index) Then '删除时候跳过要删除的行
+            If (Row_Proc = MyVal.Con_Row_Proc_Mode.DelRow) AndAlso (s1.Index = dr.Index) Then '删除时候跳过要删除的行
                 ' Works as Continue For.
                 GoTo Line_Exit
             End If

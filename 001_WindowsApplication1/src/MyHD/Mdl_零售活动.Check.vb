@@ -291,7 +291,7 @@ Partial Module Mdl_零售活动
             Rest -= Je_Old - Je_New
             dr.Cells("折扣").Value = CDec(dr.Cells("折扣").Value) * Je_New / Je_Old
             dr.Cells("金额").Value = Je_New
-            Fqt.JE_Row_Chg(3, dr, CDec(dr.Cells("数量").Value), Je_Old)
+            Fqt.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, dr, CDec(dr.Cells("数量").Value), Je_Old)
         Next
     End Sub
     ''' <summary>

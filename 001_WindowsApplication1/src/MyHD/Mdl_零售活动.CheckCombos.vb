@@ -106,7 +106,7 @@ Partial Module Mdl_零售活动
                     ' The discount is a factor: 2 × 10 × 0.8 gives 16, 1 means full price, and 0
                     ' makes the line free.
                     Fqt.DGV.Rows(k).Cells("金额").Value = Fqt.DGV.Rows(k).Cells("数量").Value * Fqt.DGV.Rows(k).Cells("单价").Value * Fqt.DGV.Rows(k).Cells("折扣").Value
-                    Fqt.JE_Row_Chg(3, Fqt.DGV.Rows(k), Fqt.DGV.Rows(k).Cells("数量").Value, Fqt.DGV.Rows(k).Cells("金额").Value)
+                    Fqt.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, Fqt.DGV.Rows(k), Fqt.DGV.Rows(k).Cells("数量").Value, Fqt.DGV.Rows(k).Cells("金额").Value)
                     has = True
                 Next
             Next
@@ -323,14 +323,14 @@ Partial Module Mdl_零售活动
                         Fqt.DGV.Rows(index).Cells("单价").Value = sp_slb.Get_Sp_Dj(Fqt.DGV.Rows(index).Cells("商品编号").Value, "零售价")
                         Fqt.DGV.Rows(index).Cells("折扣").Value = 1
                         Fqt.DGV.Rows(index).Cells("金额").Value = Fqt.DGV.Rows(index).Cells("数量").Value * Fqt.DGV.Rows(index).Cells("单价").Value * Fqt.DGV.Rows(index).Cells("折扣").Value
-                        Fqt.JE_Row_Chg(3, Fqt.DGV.Rows(index), Fqt.DGV.Rows(index).Cells("数量").Value, Fqt.DGV.Rows(index).Cells("金额").Value)
+                        Fqt.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, Fqt.DGV.Rows(index), Fqt.DGV.Rows(index).Cells("数量").Value, Fqt.DGV.Rows(index).Cells("金额").Value)
                     End If
                     Fqt.DGV.Rows(index_1).Cells("活动类型").Value = hdtype
                     Fqt.DGV.Rows(index_1).Cells("活动名称").Value = HD_RXSPZH.mc
                     Fqt.DGV.Rows(index_1).Cells("单价").Value = sp_slb.Get_Sp_Dj(Fqt.DGV.Rows(index_1).Cells("商品编号").Value, "零售价")
                     Fqt.DGV.Rows(index_1).Cells("折扣").Value = 1
                     Fqt.DGV.Rows(index_1).Cells("金额").Value = Fqt.DGV.Rows(index_1).Cells("数量").Value * Fqt.DGV.Rows(index_1).Cells("单价").Value * Fqt.DGV.Rows(index_1).Cells("折扣").Value
-                    Fqt.JE_Row_Chg(3, Fqt.DGV.Rows(index_1), Fqt.DGV.Rows(index_1).Cells("数量").Value, Fqt.DGV.Rows(index_1).Cells("金额").Value)
+                    Fqt.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, Fqt.DGV.Rows(index_1), Fqt.DGV.Rows(index_1).Cells("数量").Value, Fqt.DGV.Rows(index_1).Cells("金额").Value)
                     ii += 1
                 Loop
 
@@ -351,7 +351,7 @@ Partial Module Mdl_零售活动
                     Fqt.DGV.Rows(j).Cells("活动名称").Value = HD_RXSPZH.mc
                     Fqt.DGV.Rows(j).Cells("折扣").Value = 0
                     Fqt.DGV.Rows(j).Cells("金额").Value = Fqt.DGV.Rows(j).Cells("数量").Value * Fqt.DGV.Rows(j).Cells("单价").Value * Fqt.DGV.Rows(j).Cells("折扣").Value
-                    Fqt.JE_Row_Chg(3, Fqt.DGV.Rows(j), Fqt.DGV.Rows(j).Cells("数量").Value, Fqt.DGV.Rows(j).Cells("金额").Value)
+                    Fqt.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, Fqt.DGV.Rows(j), Fqt.DGV.Rows(j).Cells("数量").Value, Fqt.DGV.Rows(j).Cells("金额").Value)
                     ret = True
                 Next
                 Dgv_Samp_HB(Fqt.DGV, hdtype, HD_RXSPZH.mc)
@@ -380,7 +380,7 @@ Partial Module Mdl_零售活动
                         Fqt.DGV.Rows(j).Cells("折扣").Value = HD_RXSPZH.HDZK
                     End If
                     Fqt.DGV.Rows(j).Cells("金额").Value = Fqt.DGV.Rows(j).Cells("数量").Value * Fqt.DGV.Rows(j).Cells("单价").Value * Fqt.DGV.Rows(j).Cells("折扣").Value
-                    Fqt.JE_Row_Chg(3, Fqt.DGV.Rows(j), Fqt.DGV.Rows(j).Cells("数量").Value, Fqt.DGV.Rows(j).Cells("金额").Value)
+                    Fqt.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, Fqt.DGV.Rows(j), Fqt.DGV.Rows(j).Cells("数量").Value, Fqt.DGV.Rows(j).Cells("金额").Value)
                     hd_sp_zslowdj_sl -= dgv_sl
                     ret = True
                 Next

@@ -73,7 +73,7 @@ Partial Module Mdl_零售活动
                             Fqt.DGV.Rows(i).Cells("折扣").Value = HD_DPZK.HDspzk(j)
                             ' Amount = qty x price x discount, e.g. 2 x 10 x 0.8 = 16.
                             Fqt.DGV.Rows(i).Cells("金额").Value = Fqt.DGV.Rows(i).Cells("数量").Value * Fqt.DGV.Rows(i).Cells("单价").Value * Fqt.DGV.Rows(i).Cells("折扣").Value
-                            Fqt.JE_Row_Chg(3, Fqt.DGV.Rows(i), Fqt.DGV.Rows(i).Cells("数量").Value, Fqt.DGV.Rows(i).Cells("金额").Value)
+                            Fqt.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, Fqt.DGV.Rows(i), Fqt.DGV.Rows(i).Cells("数量").Value, Fqt.DGV.Rows(i).Cells("金额").Value)
                             Flag = True
                         End If
 
@@ -84,7 +84,7 @@ Partial Module Mdl_零售活动
                         Fqt.DGV.Rows(i).Cells("单价").Value = HD_DPZK.HDspdj(j)
                         Fqt.DGV.Rows(i).Cells("折扣").Value = HD_DPZK.HDspzk(j)
                         Fqt.DGV.Rows(i).Cells("金额").Value = Fqt.DGV.Rows(i).Cells("数量").Value * Fqt.DGV.Rows(i).Cells("单价").Value * Fqt.DGV.Rows(i).Cells("折扣").Value
-                        Fqt.JE_Row_Chg(3, Fqt.DGV.Rows(i), Fqt.DGV.Rows(i).Cells("数量").Value, Fqt.DGV.Rows(i).Cells("金额").Value)
+                        Fqt.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, Fqt.DGV.Rows(i), Fqt.DGV.Rows(i).Cells("数量").Value, Fqt.DGV.Rows(i).Cells("金额").Value)
                         Flag = True
                     End If
                 Next
@@ -196,7 +196,7 @@ Partial Module Mdl_零售活动
                     ' rule.
                     Fqt.DGV.Rows(i).Cells("折扣").Value = 0
                     Fqt.DGV.Rows(i).Cells("金额").Value = Fqt.DGV.Rows(i).Cells("数量").Value * Fqt.DGV.Rows(i).Cells("单价").Value * Fqt.DGV.Rows(i).Cells("折扣").Value
-                    Fqt.JE_Row_Chg(3, Fqt.DGV.Rows(i), Fqt.DGV.Rows(i).Cells("数量").Value, Fqt.DGV.Rows(i).Cells("金额").Value)
+                    Fqt.JE_Row_Chg(MyVal.Con_Row_Proc_Mode.ChgRow, Fqt.DGV.Rows(i), Fqt.DGV.Rows(i).Cells("数量").Value, Fqt.DGV.Rows(i).Cells("金额").Value)
                     Flag = True
                     ThsplitZsl -= thsl
                 End If
