@@ -35,7 +35,7 @@ Partial Public Class frmqt
         Dim str_rets As String = ""
         Select Case JS_Type
             ' Check_Save is skipped for types 2, 4 and 5.
-            Case 2, 4, 5
+            Case MyVal.Con_QTJS_Type.HyJfhg, MyVal.Con_QTJS_Type.Wsc, MyVal.Con_QTJS_Type.HyCzzssp
                 '这些类型不需要判断
             Case Else
                 If Check_Save() = False Then Return ""
@@ -64,7 +64,7 @@ Partial Public Class frmqt
 
         Select Case JS_Type
             ' These types return without clearing the form.
-            Case 2, 3, 4, 5
+            Case MyVal.Con_QTJS_Type.HyJfhg, MyVal.Con_QTJS_Type.SouDjTh, MyVal.Con_QTJS_Type.Wsc, MyVal.Con_QTJS_Type.HyCzzssp
                 Return str_rets
             Case Else
                 ' The card number is kept before Clear_Val so it can be entered again for the next
@@ -283,7 +283,7 @@ Partial Public Class frmqt
         End If
 
         ' Type 6 is self-service and carries the card number.
-        Dim Rets As String = Save_Lsdj(6, "", WX_ZFB_skm, hykh)
+        Dim Rets As String = Save_Lsdj(MyVal.Con_QTJS_Type.Zzsy, "", WX_ZFB_skm, hykh)
 
         If Rets <> "" Then
             ' The close prompt is turned off just for this close, then turned back on.

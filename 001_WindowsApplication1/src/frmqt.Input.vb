@@ -38,7 +38,7 @@ Partial Public Class frmqt
                 ' whether JYWC returns or throws. Exceptions are shown to the cashier, and after a
                 ' throw the scanned code stays in the box.
                 MnuJs_Cash.Enabled = False
-                JYWC(1, "", txtbhtm.Text)  '微信收款码
+                JYWC(MyVal.Con_QTJS_Type.LsJs, "", txtbhtm.Text)  '微信收款码
                 txtbhtm.Text = ""
                 txtbhtm.Focus()
             Catch ex As Exception
@@ -162,7 +162,7 @@ GetTc_SL:
         '.2014-12-10 12:20秘革改进：
         BHtm_sp_arr = Select_Simp_sp("多选", txtbhtm.Text, cmbck.Text, IIf(optth.Checked = True, "增加", "减少"), LOC_Int_QTLS_nodisp_zerokc <> 0, Compare_mode)
         If IsNothing(BHtm_sp_arr) = True Then
-            MyProg.Mdl_公共子程序.PlaySound_Fn(3, False, "")
+            MyProg.Mdl_公共子程序.PlaySound_Fn(MyVal.Con_SoundType.Input_Sp_Err, False, "")
             Dim frmprompt_nosp_tmp As New frmprompt_nosp
             If optth.Checked = True Or LOC_Int_QTLS_nodisp_zerokc = 0 Then
                 frmprompt_nosp_tmp.lbtext.Text = "查不到该商品，请检查编码输入是否有误!"
@@ -392,7 +392,7 @@ NotShow_Select_sp_批量增加行: '显示完,  选择
         cmbck.Text = order_ckname
         txtStoreName.Text = order_storename
         ' Mode 4 writes the document, and its result is returned.
-        Return JYWC(4, "", "")  '写入单据
+        Return JYWC(MyVal.Con_QTJS_Type.Wsc, "", "")  '写入单据
     End Function
 
     Public Function TH_Sou_Djbh(ByVal Hykh As String, ByVal ywy As String, ByVal SouDjbh As String, ByVal djbz As String, ByVal ALL_Flag As Boolean) As String
@@ -419,7 +419,7 @@ NotShow_Select_sp_批量增加行: '显示完,  选择
         Dim Next_Djbh As String
         ' An empty result means the return was not written, and the original receipt is left
         ' unchanged.
-        Next_Djbh = JYWC(3, SouDjbh, "")
+        Next_Djbh = JYWC(MyVal.Con_QTJS_Type.SouDjTh, SouDjbh, "")
         If Next_Djbh <> "" Then
             For il_Rec = 0 To MyInData.Mdl_导入数据.IN_Rec_num
                 ' Returned quantities are added to the original lines by id, and only after the

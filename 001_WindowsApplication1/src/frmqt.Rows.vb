@@ -132,7 +132,7 @@ Partial Public Class frmqt
             If DGV.RowCount > 0 Then
                 DGV.CurrentCell = DGV.Rows(DGV.Rows.Count - 1).Cells(0)
             End If
-            If PlaySound_Flag = True Then PlaySound_Fn(2)
+            If PlaySound_Flag = True Then PlaySound_Fn(MyVal.Con_SoundType.Input_Sp_Success)
             If wsc_Flag = False Then Check_HD(Me, "")
             JE_Row_Chg(MyVal.Con_Row_Proc_Mode.RepComputYsYfZk, Nothing, 0, 0)
             If LOA_Int_Qtls_Sysrec_ALL = 1 Then
@@ -546,7 +546,7 @@ Line_Exit:
     Private Sub Start_JS()
         Try
 
-            Call JYWC(1, "", "")
+            Call JYWC(MyVal.Con_QTJS_Type.LsJs, "", "")
 
             ' Skipped when JYWC throws; the error is shown instead.
             txtbhtm.Focus()

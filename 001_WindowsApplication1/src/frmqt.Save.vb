@@ -105,7 +105,7 @@ Partial Public Class frmqt
             Case Else
                 ' If type 6 comes with an empty card number, it falls through to the settlement
                 ' dialog like the other types.
-                If JS_Type = 6 And js_Hykh <> "" Then
+                If JS_Type = MyVal.Con_QTJS_Type.Zzsy And js_Hykh <> "" Then
                     ReDim Ls_jswc.Qtjs(0)
                     Ls_jswc.Qtjs(0).name = "会员卡"
                     Ls_jswc.Qtjs(0).je = txthjje.Text
@@ -114,7 +114,7 @@ Partial Public Class frmqt
                     Exit Select
                 End If
 
-                If JS_Type = 3 And SouDjbh <> "" Then
+                If JS_Type = MyVal.Con_QTJS_Type.SouDjTh And SouDjbh <> "" Then
                     Ls_jswc.Set_TH_Soudjbh(SouDjbh)
                 End If
                 Ls_jswc.txtje1.Focus()
@@ -223,7 +223,7 @@ Partial Public Class frmqt
             txtdjbh.Text = txtdjbh.Text + "-off"
         End If
 
-        If JS_Type = 4 Then
+        If JS_Type = MyVal.Con_QTJS_Type.Wsc Then
             txtdjbh.Text = txtdjbh.Text + "-wsc"
         End If
 
@@ -653,7 +653,7 @@ Partial Public Class frmqt
                             ' For type 4, point deduction, payment rows, card balance deduction
                             ' and voucher use are all skipped. Only the balance read and the
                             ' notification arrays run.
-                            If JS_Type <> 4 Then
+                            If JS_Type <> MyVal.Con_QTJS_Type.Wsc Then
                                 hy.Jf_Add_Dec(Ls_jswc.Qtjs(i).hykh, Decimal.MinusOne * Use_Jf_Num, Lsdj.rq, hy.Jf_Add_Dec_Ywlx.UseJf, "零售使用积分结算,使用积分:" & Use_Jf_Num.ToString("0") & ",零售单号:" & Lsdj.djbh & "," & Lsdj.djbz, False)
 
 
@@ -670,7 +670,7 @@ Partial Public Class frmqt
                             Crjjr_Record.Bz = Lsdj.djbz & IIf(Ls_jswc.Qtjs(i).name = "会员积分", ",零售使用积分结算,使用积分:" & Use_Jf_Num.ToString("0"), "")
                         End If
 
-                        If JS_Type <> 4 Then
+                        If JS_Type <> MyVal.Con_QTJS_Type.Wsc Then
                             If Not MyDJ.Mdl_金额_收款单_付款单.Crjjr_Add(Crjjr_Record) Then
                                 Return ""
                             End If
@@ -686,7 +686,7 @@ Partial Public Class frmqt
 
                         Select Case Ls_jswc.Qtjs(i).name
                             Case "会员卡"
-                                If JS_Type <> 4 Then
+                                If JS_Type <> MyVal.Con_QTJS_Type.Wsc Then
                                     ' A sale takes the amount off the card balance and a return
                                     ' adds it back.
                                     If Not hy.Hy_knye_Add(Ls_jswc.Qtjs(i).hykh, IIf(optth.Checked, Ls_jswc.Qtjs(i).je, Ls_jswc.Qtjs(i).je * -1)) Then
@@ -713,7 +713,7 @@ Partial Public Class frmqt
                                 all_hykye = all_hykye & "I C 卡号 : " & Ls_jswc.Qtjs(i).hykh & " , 余额 : " & MyIC.Get_IC_kh_je_From_DB(Ls_jswc.Qtjs(i).hykh).ToString("0.00") & vbCrLf
 
                             Case "代金券"
-                                If JS_Type <> 4 Then
+                                If JS_Type <> MyVal.Con_QTJS_Type.Wsc Then
                                     ' The first argument is True only when the sale has no source
                                     ' document.
                                     If Not CLdjj.Jhm_Check_Use(IIf(SouDjbh = "", True, False),
@@ -911,7 +911,7 @@ Partial Public Class frmqt
                 MyProg.Mdl_公共子程序.Sysrec_Add(Now, OC_Curr_Gh, "零售单--保存--打印完成:" & Now.Millisecond.ToString)
             End If
 
-            MyProg.Mdl_公共子程序.PlaySound_Fn(4, False, "")
+            MyProg.Mdl_公共子程序.PlaySound_Fn(MyVal.Con_SoundType.Jywc, False, "")
 
             If Ls_Zl_Jmb.Visible Then
 

@@ -328,6 +328,6 @@ Partial Public Class frmset_LS
             MessageBox.Show("文件不存在，请确认！")
             Exit Sub
         End If
-        PlaySound_Fn(5, True, tmp_filename)
+        PlaySound_Fn(MyVal.Con_SoundType.Other, True, tmp_filename)
     End Sub
 End Class

@@ -434,10 +434,10 @@ Namespace MyProg
         Public Sub PlaySound_Fn(ByVal Sound_Type As Integer, Optional ByVal Test_Flag As Boolean = False, Optional ByVal FileName As String = "")
             If Loc_Int_Sound_Use = 0 AndAlso Not Test_Flag Then Exit Sub
             Select Case Sound_Type
-                Case 1 : FileName = Loc_Str_SoundFileName_OpenCash
-                Case 2 : FileName = Loc_Str_SoundFileName_SP_Input
-                Case 3 : FileName = Loc_Str_SoundFileName_SP_NoFind
-                Case 4 : FileName = Loc_Str_SoundFileName_Qtls_Jywc
+                Case MyVal.Con_SoundType.Open_Cash : FileName = Loc_Str_SoundFileName_OpenCash
+                Case MyVal.Con_SoundType.Input_Sp_Success : FileName = Loc_Str_SoundFileName_SP_Input
+                Case MyVal.Con_SoundType.Input_Sp_Err : FileName = Loc_Str_SoundFileName_SP_NoFind
+                Case MyVal.Con_SoundType.Jywc : FileName = Loc_Str_SoundFileName_Qtls_Jywc
             End Select
             If FileName = "" OrElse Not IO.File.Exists(FileName) Then
                 If Test_Flag Then MsgBox("声音文件不存在！" & vbCrLf & FileName)
