@@ -29,8 +29,8 @@ Public Class frmqt_DPZK
             Lb.SetBounds(15, Top + 3, 80, 24)
             P.Nud.SetBounds(100, Top, 180, 24)
             P.Nud.DecimalPlaces = P.Xsd
-            P.Nud.Maximum = 99999999
-            P.Nud.Minimum = If(Sp_Sl < 0 And P.Nud Is nudje, -99999999, 0)
+            P.Nud.Maximum = MyVal.OC_Max_Val
+            P.Nud.Minimum = If(Sp_Sl < 0 And P.Nud Is nudje, MyVal.OC_Min_Val, 0)
             Me.Controls.AddRange(New Control() {Lb, P.Nud})
             Top += 35
         Next
