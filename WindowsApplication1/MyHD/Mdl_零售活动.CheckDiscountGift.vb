@@ -28,11 +28,13 @@ Partial Module Mdl_零售活动
             Next
         Next
 
-        ' This runs backwards so RemoveAt does not shift rows still to be visited. Every row with
-        ' an empty code is removed, not only merged ones.
+        ' This runs backwards so a removal does not shift rows still to be visited. Every row with
+        ' an empty code is removed, not only merged ones. The row goes from the grid's table, as
+        ' Mono's RemoveAt on a bound grid removes another row.
         For i As Integer = dgv.Rows.Count - 1 To 0 Step -1
             If dgv.Rows(i).Cells("商品编号").Value = "" Then
-                dgv.Rows.RemoveAt(i)
+                Dim R As DataRow = CType(dgv.Rows(i).DataBoundItem, DataRowView).Row
+                R.Table.Rows.Remove(R)
             End If
         Next
     End Sub

@@ -166,6 +166,25 @@ Public Class PromotionTests
     End Sub
 
     <Fact>
+    Public Sub Units_of_one_product_in_an_any_three_combination_are_merged_into_one_line()
+        New_Db()
+        Dim Codes As String() = {"K10", "K40", "K50"}
+        For Each Bh In Codes
+            Add_Sp(Bh, "", "文具" & Bh, CDec(Bh.Substring(1)), 100D)
+        Next
+        Dim Hd As New _HD_RXSPZH With {.mc = "任选三件送低价", .bz = "", .HdStoreName = ":所有门店:", .HDsl = 3, .HD_zslowdjsp = "是", .HDdj = -1, .HDZK = -1, .HDspbh = Codes}
+        _hd_time_init(Hd.hdtime)
+        Assert.True(HD_RXSPZH_Add(Hd))
+        Dim F As frmqt = Open_Qt()
+        Scan(F, "K10", "1")
+        Scan(F, "K40", "1")
+        Scan(F, "K50", "5")
+        Assert.Equal(210D, CDec(F.txthjje.Text))
+        Assert.DoesNotContain(F.DGV.Rows.Cast(Of DataGridViewRow), Function(R) R.Cells("商品编号").Value.ToString = "")
+        Close_Qt(F)
+    End Sub
+
+    <Fact>
     Public Sub Second_screen_shows_the_sale_and_its_total()
         New_Db()
         Dim F As frmqt = Open_Qt()
