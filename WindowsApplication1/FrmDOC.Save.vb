@@ -10,11 +10,12 @@ Partial Public Class FrmDOC
 
     ''' <summary>
     ''' Copies every field and grid of the form into SP before it is saved. When
-    ''' check_allow_user_flag returns False nothing is copied, and SP keeps whatever it held before.
+    ''' check_allow_user_flag returns False nothing is copied, SP keeps whatever it held before and
+    ''' the result is False, so the caller saves nothing.
     ''' </summary>
-    Public Sub Write_xx_To_SP(ByRef SP As Class_SP)
+    Public Function Write_xx_To_SP(ByRef SP As Class_SP) As Boolean
         If UC_imglist1.check_allow_user_flag() = False Then
-            Exit Sub
+            Return False
         End If
         Dim i As Integer
         SP.Spxx.Spbh = Mdl_公共子程序.OC_Str_Rules(TxtSpbh.Text)
@@ -351,8 +352,8 @@ Partial Public Class FrmDOC
                 SP.XLH(0).Spbh = ""
             End If
         End With
-
-    End Sub
+        Return True
+    End Function
 
 
     Private Sub 获取最新商品编码依据自动创建规则F8ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 获取最新商品编码依据自动创建规则F8ToolStripMenuItem.Click
@@ -387,11 +388,8 @@ Partial Public Class FrmDOC
         Save_Add(True)
     End Sub
     Private Function Save_Add(Optional ByVal Clear_Windows As Boolean = True) As Boolean
-        If UC_imglist1.check_allow_user_flag() = False Then
-            Return False
-        End If
         Me.Cursor = Cursors.WaitCursor
-        Write_xx_To_SP(SP)
+        If Not Write_xx_To_SP(SP) Then Me.Cursor = Cursors.Default : Return False
         ' The category is captured before Clear_Val so it can be put back for the next item.
         Dim lb As String = CmbLb.Text
         If SP.SP_Add("增加商品", True) = False Then
@@ -435,11 +433,8 @@ Partial Public Class FrmDOC
                     Exit Sub
                 End If
             End If
-            If UC_imglist1.check_allow_user_flag() = False Then
-                Exit Sub
-            End If
             Me.Cursor = Cursors.WaitCursor
-            Write_xx_To_SP(SP)
+            If Not Write_xx_To_SP(SP) Then Me.Cursor = Cursors.Default : Exit Sub
             If SP.SP_Chg(LbSou_Spbh.Text, "更改商品") = False Then
                 Me.Cursor = Cursors.Default
                 Exit Sub
