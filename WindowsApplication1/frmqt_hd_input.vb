@@ -254,22 +254,7 @@ Public Class frmqt_hd_input
 
             t.Stop_flag = chkstop.Checked
 
-            ' Editing replaces the stored record. The record under the name it was loaded with is
-            ' deleted before the new one is added, so renaming a promotion leaves no entry under
-            ' the old name.
-            Dim Old_Hd() As _HD_MJJE = Nothing
-            If Cur_HDName <> "" Then
-                Old_Hd = HD_MJJE_Read_ALL(Cur_HDName, "", False, True)
-                If Not Del_hdmc(Cur_HDName) Then Return False
-            End If
-
-            Try
-                If HD_mjje_Add(t) Then Return True
-            Catch ex As Exception
-                MessageBox.Show("保存活动失败！")
-            End Try
-            If Not IsNothing(Old_Hd) Then HD_mjje_Add(Old_Hd(0))
-            Return False
+            Return Replace_Hd(t, Function() HD_MJJE_Read_ALL(Cur_HDName, "", False, True), AddressOf HD_mjje_Add)
         Catch ex As Exception
             MessageBox.Show("保存活动失败！")
             Return False
@@ -363,16 +348,7 @@ Public Class frmqt_hd_input
             t.Stop_flag = chkstop.Checked
 
 
-            Dim Old_Hd() As _HD_MJZK = Nothing
-            If Cur_HDName <> "" Then
-                Old_Hd = HD_MJZK_Read_ALL(Cur_HDName, "", False, True)
-                If Not Del_hdmc(Cur_HDName) Then Return False
-            End If
-
-            If HD_MJZK_Add(t) Then Return True
-            ' A record that could not be added gives the old one back.
-            If Not IsNothing(Old_Hd) Then HD_MJZK_Add(Old_Hd(0))
-            Return False
+            Return Replace_Hd(t, Function() HD_MJZK_Read_ALL(Cur_HDName, "", False, True), AddressOf HD_MJZK_Add)
         Catch ex As Exception
             MessageBox.Show("保存活动失败！")
             Return False
@@ -531,22 +507,29 @@ Public Class frmqt_hd_input
             t.Stop_flag = chkstop.Checked
 
 
-            Dim Old_Hd() As _HD_GSPZSP = Nothing
-            If Cur_HDName <> "" Then
-                Old_Hd = HD_GSPZSP_Read_ALL(Cur_HDName, "", "", False, True)
-                If Not Del_hdmc(Cur_HDName) Then Return False
-            End If
-
-            If HD_GSPZSP_Add(t) Then Return True
-            ' A record that could not be added gives the old one back.
-            If Not IsNothing(Old_Hd) Then HD_GSPZSP_Add(Old_Hd(0))
-            Return False
+            Return Replace_Hd(t, Function() HD_GSPZSP_Read_ALL(Cur_HDName, "", "", False, True), AddressOf HD_GSPZSP_Add)
         Catch ex As Exception
             MessageBox.Show("保存活动失败！")
             Return False
         End Try
     End Function
 #End Region
+
+    ''' <summary>
+    ''' Saves New_Hd. Editing replaces the stored record: the record under the name it was loaded
+    ''' with (read by Read_Old) is deleted before the new one is added, so renaming a promotion
+    ''' leaves no entry under the old name. A record that could not be added gives the old one back.
+    ''' </summary>
+    Private Function Replace_Hd(Of T)(ByVal New_Hd As T, ByVal Read_Old As Func(Of T()), ByVal Add As Func(Of T, Boolean)) As Boolean
+        Dim Old_Hd() As T = Nothing
+        If Cur_HDName <> "" Then
+            Old_Hd = Read_Old()
+            If Not Del_hdmc(Cur_HDName) Then Return False
+        End If
+        If Add(New_Hd) Then Return True
+        If Not IsNothing(Old_Hd) Then Add(Old_Hd(0))
+        Return False
+    End Function
 
     Private Function Save_StoreName() As String
         Return Uc_Select_StoreName1.Get_Select_StoreName_To_Str
