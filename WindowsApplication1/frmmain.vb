@@ -49,14 +49,8 @@ Public Class frmmain
         Add_Entry("报表", "商品库存汇总表", Sub() Open_Form(New frmreport_spkchzb))
         Add_Entry("报表", "商品销售汇总表", Sub() Open_Form(New frmreport_spxshzb))
         Add_Entry("系统工具", "系统设置", Sub() Call New frmset().Show())
-        Add_Entry("系统工具", "导入旧版数据", Sub()
-                                            Dim Frm As New FrmSet_In_old_mdb
-                                            If Not Frm.IsDisposed Then Frm.ShowDialog()
-                                        End Sub)
-        Add_Entry("系统工具", "从销售管理系统导入", Sub()
-                                                 Dim Frm As New Frmset_in_old_jxcsoft_mdb
-                                                 If Not Frm.IsDisposed Then Frm.ShowDialog()
-                                             End Sub)
+        Add_Entry("系统工具", "导入旧版数据", Sub() Open_Form(New FrmSet_In_old_mdb, True))
+        Add_Entry("系统工具", "从销售管理系统导入", Sub() Open_Form(New Frmset_in_old_jxcsoft_mdb, True))
         Add_Entry("系统工具", "设置主数据库", Sub() Mdb_Db_Select(False, False, "access"))
         Dim Btn_Exit As New Uc_Btn_Mid With {.Text = "退出", .Image = My.Resources.主窗口左边_退出, .Size = New Size(120, 40), .Name = "btnexit"}
         AddHandler Btn_Exit.Click, Sub() Close()
@@ -68,9 +62,10 @@ Public Class frmmain
         AddHandler Shown, Sub() If LOC_Int_Auto_Open_LS = 1 Then Open_Form(New frmqt(True))
     End Sub
 
-    ''' <summary>Shows a form unless it closed itself in New (a right the employee lacks).</summary>
-    Private Sub Open_Form(ByVal Frm As Form)
-        If Not Frm.IsDisposed Then Frm.Show()
+    ''' <summary>Shows a form, as a dialog when Modal, unless it closed itself in New (a right the employee lacks).</summary>
+    Private Sub Open_Form(ByVal Frm As Form, Optional ByVal Modal As Boolean = False)
+        If Frm.IsDisposed Then Exit Sub
+        If Modal Then Frm.ShowDialog() Else Frm.Show()
     End Sub
 
     Private Sub Add_Group(ByVal Side As FlowLayoutPanel, ByVal Name As String, ByVal Art As Image)
