@@ -324,9 +324,8 @@ Partial Public Class Class_SP
                         MessageBox.Show("商品:" & spbh & " 的序列号:" & Xlharray(XLH_index) & " 已经有进货记录，操作失败！" & vbCrLf & "您可以在商品档案的序列号表格里先删除序列号或清空进货信息")
                         Return False
                     End If
-                    Dim Class_GYS_upd As Class_GYS = New Class_GYS()
-                    SqlStr = "update [序列号] set 进货日期='" & Replace(Jhrq, "'", "''") & "',进货单号='" & Replace(Jhdh, "'", "''") & "',供应商编号='" & Replace(Gysbh, "'", "''") & "',供应商='" & Replace(Class_GYS_upd.Get_Gys_Mc(Gysbh), "'", "''") & "' where 商品编号='" & Replace(spbh, "'", "''") & "' and 序列号='" & Replace(Xlharray(XLH_index), "'", "''") & "'"
-                    CNmain.RunSql(SqlStr.ToString)
+                    CNmain.RunSql_Para("update [序列号] set 进货日期=?,进货单号=?,供应商编号=?,供应商=? where 商品编号=? and 序列号=?",
+                                       Jhrq, Jhdh, Gysbh, New Class_GYS().Get_Gys_Mc(Gysbh), spbh, Xlharray(XLH_index))
                     Continue For
                 End If
                 Dim Class_GYS_samp As Class_GYS = New Class_GYS()
