@@ -142,16 +142,20 @@ Public Class PromotionTests
         Z.Close()
     End Sub
 
-    <Fact>
-    Public Sub Any_three_combination_gives_away_the_cheapest_of_each_three_by_price_when_applied_again()
-        New_Db()
-        Dim Codes As String() = {"K10", "K50", "K40", "K30", "K20", "K60", "K05"}
+    ''' <summary>Products priced by their codes (K10 costs 10) in an any-three combination that gives the cheapest away.</summary>
+    Private Shared Sub Add_Any_Three(ByVal Codes As String())
         For Each Bh In Codes
             Add_Sp(Bh, "", "文具" & Bh, CDec(Bh.Substring(1)), 100D)
         Next
         Dim Hd As New _HD_RXSPZH With {.mc = "任选三件送低价", .bz = "", .HdStoreName = ":所有门店:", .HDsl = 3, .HD_zslowdjsp = "是", .HDdj = -1, .HDZK = -1, .HDspbh = Codes}
         _hd_time_init(Hd.hdtime)
         Assert.True(HD_RXSPZH_Add(Hd))
+    End Sub
+
+    <Fact>
+    Public Sub Any_three_combination_gives_away_the_cheapest_of_each_three_by_price_when_applied_again()
+        New_Db()
+        Add_Any_Three({"K10", "K50", "K40", "K30", "K20", "K60", "K05"})
         Dim F As frmqt = Open_Qt()
         For Each Bh In {"K05", "K10", "K50", "K40", "K30", "K20", "K60"}
             Scan(F, Bh, "1")
@@ -168,13 +172,7 @@ Public Class PromotionTests
     <Fact>
     Public Sub Units_of_one_product_in_an_any_three_combination_are_merged_into_one_line()
         New_Db()
-        Dim Codes As String() = {"K10", "K40", "K50"}
-        For Each Bh In Codes
-            Add_Sp(Bh, "", "文具" & Bh, CDec(Bh.Substring(1)), 100D)
-        Next
-        Dim Hd As New _HD_RXSPZH With {.mc = "任选三件送低价", .bz = "", .HdStoreName = ":所有门店:", .HDsl = 3, .HD_zslowdjsp = "是", .HDdj = -1, .HDZK = -1, .HDspbh = Codes}
-        _hd_time_init(Hd.hdtime)
-        Assert.True(HD_RXSPZH_Add(Hd))
+        Add_Any_Three({"K10", "K40", "K50"})
         Dim F As frmqt = Open_Qt()
         Scan(F, "K10", "1")
         Scan(F, "K40", "1")
