@@ -473,7 +473,7 @@ Partial Public Class frmqt
                 MnuOfflineSale_Down.Visible = False
                 MnuOfflineSale_Upload.Visible = False
             End If
-            Timer_OfflineSale.Enabled = IIf(OffLineSale.Mdl_断网销售.Cur_OffLine_State_Flag = True, True, False)
+            Timer_OfflineSale.Enabled = OffLineSale.Mdl_断网销售.Cur_OffLine_State_Flag
             ' The setting is in minutes and Interval is in milliseconds, so 5 gives 300000. A
             ' value below 1 minute makes Timer reject the interval.
             Timer_OfflineSale.Interval = OffLineSale.Mdl_断网销售.LOC_Int_OffLineSale_Upload_Mode_Sleep_Time * 60000
