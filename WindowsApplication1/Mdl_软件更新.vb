@@ -509,8 +509,8 @@ Module Mdl_软件更新
                 ' than NULL.
                 UpDB.RunSql("update 会员信息 set 累计积分=0")
                 ' Runs only in the same pass that adds 累计积分, right after every member was zeroed,
-                ' so the recount happens once per database. It reads and writes CNmain, not UpDB.
-                cmp_hy_ljjf_write_hy_table()
+                ' so the recount happens once per database, in UpDB.
+                cmp_hy_ljjf_write_hy_table(UpDB)
             End If
             If UpDB.DB_Table_Check_exist("书单总表") = False Then
                 Dim objThisCells(-1) As String
@@ -980,7 +980,7 @@ Module Mdl_软件更新
     ''' returns True only when every update ran. On any exception it shows a message and returns
     ''' False, so some members may already have been updated.
     ''' </summary>
-    Private Function cmp_hy_ljjf_write_hy_table() As Boolean
+    Private Function cmp_hy_ljjf_write_hy_table(ByRef UpDB As MyDB) As Boolean
         cmp_hy_ljjf_write_hy_table = False
         Dim SQLstr = ""
         Dim dr As OleDbDataReader = Nothing
@@ -996,7 +996,7 @@ Module Mdl_软件更新
             SQLstr = "select 会员卡号, sum(积分变化) as ljjf" & _
                     " from 会员积分表 where 业务 in (" & strAddjf & ")" & _
                     " group by 会员卡号"
-            CNmain.RunSql(SQLstr, dr)
+            UpDB.RunSql(SQLstr, dr)
             ' Collects every card number and its sum into parallel arrays first, because the
             ' updates that follow use the same connection. For example, a card with two matching
             ' rows of +100 and +50 gets 累计积分=150. Rows whose 业务 is not in the list are left out of
@@ -1014,10 +1014,10 @@ Module Mdl_软件更新
             ' called.
             For i = 0 To intIdx
                 ' Runs only after the reader is closed, so no update is issued while a reader is
-                ' still open on CNmain. The card number has single quotes doubled before it goes
+                ' still open on UpDB. The card number has single quotes doubled before it goes
                 ' into the literal. The summed decimal is written unquoted.
                 SQLstr = "update 会员信息 set 累计积分=" & decLjjf(i) & " where 会员卡号='" & Replace(arrHyh(i), "'", "''") & "'"
-                CNmain.RunSql(SQLstr)
+                UpDB.RunSql(SQLstr)
             Next
             cmp_hy_ljjf_write_hy_table = True
         Catch ex As Exception

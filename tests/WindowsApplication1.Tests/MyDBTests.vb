@@ -37,6 +37,21 @@ Public Class MyDBTests
         Assert.Equal(Schema, Schema_Text())
     End Sub
 
+    <Fact>
+    Public Sub Upgrade_of_another_database_counts_the_members_points_in_that_database()
+        Dim Folder As String = Open_Dbs()
+        Dim Other As New MyDB
+        Other.OpenDb("access", Make_Db("wjjxc", IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "other")).FullName), "", "", "")
+        Other.RunSql("alter table 会员信息 drop column 累计积分")
+        Other.RunSql_Para_Insert("会员信息", "会员卡号", "H1")
+        Other.RunSql_Para_Insert("会员积分表", "会员卡号,积分变化,业务", "H1", 100D, Class_hy.Jf_Add_Dec_Ywlx.AddJf)
+        Other.RunSql_Para_Insert("会员积分表", "会员卡号,积分变化,业务", "H1", 50D, Class_hy.Jf_Add_Dec_Ywlx.LsAddJf)
+        Other.RunSql_Para_Insert("会员积分表", "会员卡号,积分变化,业务", "H1", -30D, Class_hy.Jf_Add_Dec_Ywlx.UseJf)
+        DbUpdate_Main("access", Other)
+        Assert.Equal(150D, CDec(Other.RunSql_Para_Scalar("select 累计积分 from 会员信息 where 会员卡号='H1'")))
+        Other.Close()
+    End Sub
+
     Private Function Schema_Text() As String
         Dim Reader = CNmain.RunSql_Para_Reader("select sql from sqlite_master order by name")
         Dim Text As New System.Text.StringBuilder
