@@ -167,8 +167,10 @@ Module Mdl_促销
                     End If
 
                     Sqlstr &= " and ([促销门店] like '%:所有门店:%' or [促销门店] like '%:" & Replace(StoreName, "'", "''") & ":%')"
-                    ' Any line with quota left qualifies, and the whole Sl is added to it.
+                    ' Any line with quota left qualifies, and the whole Sl is added to it. A sale
+                    ' goes to the line whose price it took: the first that covers the whole Sl.
                     Sqlstr &= " and ([数量]-[已销售数量]>0)"
+                    Sqlstr &= " and ([数量]-[已销售数量]>=" & CStr(Sl) & ")"
 
                     Sqlstr &= " order by mx.[单据编号]"
 

@@ -235,6 +235,24 @@ Public Class PromotionTests
         Close_Qt(F)
     End Sub
     <Fact>
+    Public Sub Sale_at_a_promotion_documents_price_is_counted_on_that_document()
+        New_Db()
+        LOA_Int_spcxj_CX_TYPE = 2
+        ' CX01 has 3 left at 10, too few for 5; CX02 gives its price of 11.
+        For Each Doc In {({"CX01", 10D, 7D, 10D}), ({"CX02", 20D, 0D, 11D})}
+            CNmain.RunSql_Para_Insert("商品促销单总表", "单据编号,起始时间,终止时间,促销门店,有效,只限会员参加,合计已销售数量", Doc(0), Now.AddDays(-1), Now.AddDays(1), ":所有门店:", True, False, Doc(2))
+            CNmain.RunSql_Para_Insert("商品促销单明细表", "单据编号,商品编号,数量,已销售数量,单价,折扣", Doc(0), "SP1", Doc(1), Doc(2), Doc(3), 1D)
+        Next
+        Dim F As frmqt = Open_Qt()
+        Scan(F, "SP1", "5")
+        Assert.Equal(55D, Settle(F, "100"))
+        Close_Qt(F)
+        Assert.Equal(7D, CDec(Scalar("select 已销售数量 from 商品促销单明细表 where 单据编号='CX01'")))
+        Assert.Equal(5D, CDec(Scalar("select 已销售数量 from 商品促销单明细表 where 单据编号='CX02'")))
+        Assert.Equal(5D, CDec(Scalar("select 合计已销售数量 from 商品促销单总表 where 单据编号='CX02'")))
+    End Sub
+
+    <Fact>
     Public Sub Weight_sent_by_the_DaHua_scale_fills_the_quantity()
         New_Db()
         CNmain.RunSql_Para("update 新商品信息 set 称重商品=? where 商品编号='SP1'", True)
