@@ -30,7 +30,7 @@ Partial Public Class frmDoc_Find
         For i = 0 To DGV.Rows.Count - 1
             m_sp = DGV.Rows(i).Cells("商品编号").Value.ToString
             If m_sp <> "" Then
-                If DGV.Rows(i).Cells("选取").Value = True Then
+                If OC_DbFiledVal_Ret_BooleanVal(DGV.Rows(i).Cells("选取").Value) = True Then
                     ReDim Preserve Select_SP_2(k)
                     Select_SP_2(k) = m_sp
                     k += 1
@@ -77,11 +77,11 @@ Partial Public Class frmDoc_Find
         Dim DeletedIds() As String = {}
         Dim Ik As Integer = -1
 
-        ' Walk backwards so a removal does not shift rows not yet visited; starting at Count - 2
-        ' always leaves the last row alone.
-        For i = DGV.Rows.Count - 2 To 0 Step -1
+        ' Walk backwards so a removal does not shift rows not yet visited; the sum row, with no
+        ' product code, is left alone.
+        For i = DGV.Rows.Count - 1 To 0 Step -1
 
-            If DGV.Rows(i).Cells("选取").Value = True Then
+            If OC_DbFiledVal_Ret_BooleanVal(DGV.Rows(i).Cells("选取").Value) = True And DGV.Rows(i).Cells("商品编号").Value.ToString <> "" Then
 
                 Ik += 1
                 ReDim Preserve DeletedIds(Ik)
@@ -176,11 +176,12 @@ Partial Public Class frmDoc_Find
 
         Dim Ik As Integer = -1
         Dim Dgv_Mul_Row(0) As String
-        ' Stopping at Count - 2 leaves the last row out of the export.
-        For i = 0 To DGV.Rows.Count - 2
+        ' The sum row, with no product code, is left out of the export.
+        For i = 0 To DGV.Rows.Count - 1
+            If DGV.Rows(i).Cells("商品编号").Value.ToString = "" Then Continue For
             ' With res other than 1, DialogResult.Yes And the tick test is non-zero only for
             ' ticked rows, so only those are exported.
-            If res = 1 Or (DialogResult.Yes And DGV.Rows(i).Cells("选取").Value = True) Then
+            If res = 1 Or (DialogResult.Yes And OC_DbFiledVal_Ret_BooleanVal(DGV.Rows(i).Cells("选取").Value) = True) Then
                 Ik += 1
                 ReDim Preserve Dgv_Mul_Row(Ik)
                 Dgv_Mul_Row(Ik) = DGV.Rows(i).Cells("商品编号").Value
@@ -392,7 +393,7 @@ Partial Public Class frmDoc_Find
         End If
 
         For j = DGV.Rows.Count - 1 To 0 Step -1
-            If DGV.Rows(j).Cells("选取").Value = False Then DGV.Rows(j).DataBoundItem.Delete()
+            If OC_DbFiledVal_Ret_BooleanVal(DGV.Rows(j).Cells("选取").Value) = False Then DGV.Rows(j).DataBoundItem.Delete()
         Next
         ' The serial column is read-only, so it is unlocked only while the remaining rows are
         ' renumbered from 1, then locked again.

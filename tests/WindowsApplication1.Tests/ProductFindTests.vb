@@ -136,6 +136,36 @@ Public Class ProductFindTests
     End Sub
 
     <Fact>
+    Public Sub Ticked_last_product_is_exported_and_deleted_beside_rows_a_search_added_unticked()
+        Init()
+        CNmain.RunSql("update wj仓库 set 数量=0")
+        Dim F As frmDoc_Find = Find("香蕉")
+        ' 不清除表格 adds the apples' rows to the banana's with no tick value.
+        F.ChkNo_Clear_Dgv.Checked = True
+        F.UC_find_windows_sp1.Txtspmc.Text = "苹果"
+        F.BtnFind.PerformClick()
+        ' A tool run on all products takes the sum row off.
+        Using Answers As New Dialogs With {.Answer = DialogResult.OK}
+            F.批量更改ToolStripMenuItem.PerformClick()
+        End Using
+        Assert.Equal("P2", F.DGV.Rows(2).Cells("商品编号").Value)
+        F.DGV.Rows(2).Cells("选取").Value = True
+        ' Exported as the ticked product (选中的商品 answers Yes), with the template laid beside the program.
+        IO.File.Copy(Make_Db("wjjxc_emp", IO.Path.GetDirectoryName(MyVal.Mdl_全局常量.Sys_Mdb_PathFilename)), IO.Path.Combine(Application.StartupPath, MyVal.Mdl_全局常量.Main_Mdb_EMP_Filename), True)
+        Using Answers As New Dialogs
+            Answers.Fill = Sub(W) Answers.Answer = If(TypeOf W Is frmselect_window, DialogResult.Yes, DialogResult.OK)
+            F.导出为mdb文件ToolStripMenuItem.PerformClick()
+            Assert.Contains(Answers.Seen, Function(S) S.Contains("导出文件:"))
+        End Using
+        Using Answers As New Dialogs With {.Answer = DialogResult.Yes}
+            F.BtnDel.PerformClick()
+            Assert.Contains(Answers.Seen, Function(S) S.Contains("删除操作完成"))
+        End Using
+        Assert.Equal({"P1", "P3"}, CNmain.RunSql_Para_Table("select 商品编号 from 新商品信息 order by 商品编号").Rows.Cast(Of DataRow).Select(Function(R) R(0).ToString))
+        F.Close()
+    End Sub
+
+    <Fact>
     Public Sub Categories_added_in_the_editor_are_searched_with_their_sub_categories()
         Init()
         Dim Lb As New FrmLb With {.Set_Item_Type = "商品", .Allow_Edit = True}
