@@ -77,6 +77,7 @@ Partial Public Class frmqt
 
         For intCount = intCount To 0 Step -1
             FlowLayoutDocSPLBmin.Controls.Remove(ControlArray(intCount))
+            ControlArray(intCount).Dispose()
             ControlArray(intCount) = Nothing
         Next
         Me.ResizeRedraw = True
@@ -248,8 +249,8 @@ LOOP_END:
 
     End Sub
     ''' <summary>
-    ''' Only uc_spinfo tiles are removed; any other control in FlowLayoutDoc stays. The scroll
-    ''' returns to the top afterwards.
+    ''' Only uc_spinfo tiles are removed, and released; any other control in FlowLayoutDoc stays.
+    ''' The scroll returns to the top afterwards.
     ''' </summary>
     Private Sub Cls_Doc()
         Dim Obj As Control
@@ -267,6 +268,7 @@ LOOP_END:
         Next
         For intCount = intCount To 0 Step -1
             FlowLayoutDoc.Controls.Remove(ControlArray(intCount))
+            ControlArray(intCount).Dispose()
             ControlArray(intCount) = Nothing
         Next
         Me.ResizeRedraw = True

@@ -133,6 +133,21 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Touch_screen_search_shows_a_tile_for_each_product_found_and_releases_the_tiles_it_replaces()
+        New_Db()
+        Dim F As frmqt = Open_Qt()
+        F.chkTouchScreen.Checked = True
+        F.chklike.Checked = True
+        F.txtcpbh.Text = "SP"
+        Dim Tiles As List(Of uc_spinfo) = F.FlowLayoutDoc.Controls.OfType(Of uc_spinfo).ToList
+        Assert.Equal({"SP1", "SP2"}, Tiles.Select(Function(T) T.DocBh))
+        F.txtcpbh.Text = "SP2"
+        Assert.Equal({"SP2"}, F.FlowLayoutDoc.Controls.OfType(Of uc_spinfo).Select(Function(T) T.DocBh))
+        Assert.All(Tiles, Sub(T) Assert.True(T.IsDisposed))
+        Close_Qt(F)
+    End Sub
+
+    <Fact>
     Public Sub Cancelled_sale_leaves_nothing()
         New_Db()
         Dim F As frmqt = Open_Qt()
