@@ -127,11 +127,18 @@ Get_SL:
                 ' txtsl is used instead.
                 If Serial_Open(Me.SerialPort_Dahua) = False Then GoTo GetTc_SL
                 If send_data(Me.SerialPort_Dahua, "P") = False Then GoTo GetTc_SL '获取数量
-                ' This loop waits until the port is closed and has no other exit. DoEvents keeps
-                ' the form processing messages meanwhile.
+                ' This loop waits until the port is closed, or closes it when the scale has not
+                ' answered in 3 seconds; the quantity typed is used then. DoEvents keeps the form
+                ' processing messages meanwhile.
+                Dim Scale_Wait_End As Date = Now.AddSeconds(3)
                 While True
                     System.Windows.Forms.Application.DoEvents()
                     If Me.SerialPort_Dahua.IsOpen = False Then Exit While
+                    If Now > Scale_Wait_End Then
+                        Serial_Close(Me.SerialPort_Dahua)
+                        MessageBox.Show("称没有回应，使用录入的数量！")
+                        Exit While
+                    End If
                 End While
             End If
             If LOC_Int_TaiChen_DaHua_JJC_Use = 1 And LOC_Str_TaiChen_type.ToUpper = "顶尖OS2".ToUpper Then

@@ -255,7 +255,7 @@ Public Class PromotionTests
     <Fact>
     Public Sub Weight_sent_by_the_DaHua_scale_fills_the_quantity()
         New_Db()
-        CNmain.RunSql_Para("update 新商品信息 set 称重商品=? where 商品编号='SP1'", True)
+        CNmain.RunSql_Para("update 新商品信息 set 称重商品=?", True)
         ' The scale's port is one end of a pseudo-terminal pair; the other answers "P" as the scale
         ' does: 1.250 kg as STX, sign, digits with the point, CR.
         Dim Port As String = IO.Path.Combine(Folder, "ttyA"), Peer As String = IO.Path.Combine(Folder, "ttyB")
@@ -276,11 +276,19 @@ Public Class PromotionTests
                 P.Close()
             End Using
             Dim F As frmqt = Open_Qt()
-            ' The POS waits for the scale with no time limit of its own.
+            ' Should the POS wait for the scale with no time limit, the watchdog ends the wait.
             Dim Watchdog As New Threading.Timer(Sub() F.SerialPort_Dahua.Close(), Nothing, 15000, -1)
             Try
                 Scan(F, "SP1", "1")
                 Assert.Equal(1.25D, CDec(F.DGV.Rows(0).Cells("数量").Value))
+                ' The scale has gone silent: the POS stops waiting, says so and takes the quantity typed.
+                Dim Watch As Stopwatch = Stopwatch.StartNew
+                Using D As New Dialogs
+                    Scan(F, "SP2", "2")
+                    Assert.Contains(D.Seen, Function(s) s.Contains("称没有回应"))
+                End Using
+                Assert.True(Watch.ElapsedMilliseconds < 10000)
+                Assert.Equal(2D, CDec(F.DGV.Rows(1).Cells("数量").Value))
             Finally
                 Watchdog.Dispose()
                 LOC_Int_TaiChen_DaHua_JJC_Use = 0
