@@ -107,14 +107,15 @@ Partial Public Class frmDoc_Find
         End If
 
         ' DeletedIds can still be empty here when nothing is ticked and there is no current row;
-        ' the closing message follows IsDeleted, not the array.
+        ' the closing message follows IsDeleted, not the array, and a refusal by SP_Del has
+        ' shown its own message.
         Me.Cursor = Cursors.WaitCursor
-        My_Class.SP_Del(DeletedIds)
+        Dim Del_Ok As Boolean = My_Class.SP_Del(DeletedIds)
         Class_Dgv.OC_Dgv_XH_rewrite()
         Me.Cursor = Cursors.Default
-        If IsDeleted Then
+        If IsDeleted And Del_Ok Then
             MsgBox("删除操作完成！", MsgBoxStyle.Information)
-        Else
+        ElseIf Not IsDeleted Then
             MsgBox("您还没有选中商品，请点击表格选择商品")
         End If
     End Sub

@@ -138,7 +138,7 @@ Public Class ProductFindTests
     <Fact>
     Public Sub Ticked_last_product_is_exported_and_deleted_beside_rows_a_search_added_unticked()
         Init()
-        CNmain.RunSql("update wj仓库 set 数量=0")
+        CNmain.RunSql("update wj仓库 set 数量=0 where 商品编号<>'P3'")
         Dim F As frmDoc_Find = Find("香蕉")
         ' 不清除表格 adds the apples' rows to the banana's with no tick value.
         F.ChkNo_Clear_Dgv.Checked = True
@@ -162,6 +162,13 @@ Public Class ProductFindTests
             Assert.Contains(Answers.Seen, Function(S) S.Contains("删除操作完成"))
         End Using
         Assert.Equal({"P1", "P3"}, CNmain.RunSql_Para_Table("select 商品编号 from 新商品信息 order by 商品编号").Rows.Cast(Of DataRow).Select(Function(R) R(0).ToString))
+        ' The banana still in stock is refused, and no success follows the refusal.
+        F.DGV.Rows(0).Cells("选取").Value = True
+        Using Answers As New Dialogs With {.Answer = DialogResult.Yes}
+            F.BtnDel.PerformClick()
+            Assert.Contains(Answers.Seen, Function(S) S.Contains("还有库存"))
+            Assert.DoesNotContain(Answers.Seen, Function(S) S.Contains("删除操作完成"))
+        End Using
         F.Close()
     End Sub
 
